@@ -1,0 +1,56 @@
+Partial Class A000_FormBase
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents BindingNavigator1 As System.Windows.Forms.BindingNavigator
+    Friend WithEvents bnList As System.Windows.Forms.ToolStripButton
+    Private WithEvents bnAddNew As System.Windows.Forms.ToolStripButton
+    Friend WithEvents bnEdit As System.Windows.Forms.ToolStripButton
+    Friend WithEvents bnDelete As System.Windows.Forms.ToolStripButton
+    Friend WithEvents bnPrint As System.Windows.Forms.ToolStripButton
+    Friend WithEvents bnSave As System.Windows.Forms.ToolStripButton
+    Friend WithEvents bnCancel As System.Windows.Forms.ToolStripButton
+    Friend WithEvents bnSeparator1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents bnMoveFirst As System.Windows.Forms.ToolStripButton
+    Friend WithEvents bnMovePrevious As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripLabel1 As System.Windows.Forms.ToolStripLabel
+    Friend WithEvents bnSeparator2 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents bnPosition As System.Windows.Forms.ToolStripTextBox
+    Friend WithEvents bnSeparator3 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents bnMoveNext As System.Windows.Forms.ToolStripButton
+    Friend WithEvents bnMoveLast As System.Windows.Forms.ToolStripButton
+    Friend WithEvents bnSeparator4 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents bnExit As System.Windows.Forms.ToolStripButton
+    Friend WithEvents Panel3 As System.Windows.Forms.Panel
+    Friend WithEvents txtModifyDate As System.Windows.Forms.TextBox
+    Friend WithEvents txtModiftUser As System.Windows.Forms.TextBox
+    Friend WithEvents Label26 As System.Windows.Forms.Label
+    Friend WithEvents txtModifyUser As System.Windows.Forms.TextBox
+    Friend WithEvents Label25 As System.Windows.Forms.Label
+    Friend WithEvents Label24 As System.Windows.Forms.Label
+    Friend WithEvents Label23 As System.Windows.Forms.Label
+    Friend WithEvents TxtCreateUser As System.Windows.Forms.TextBox
+    Friend WithEvents SplitContainer1 As System.Windows.Forms.SplitContainer
+    Friend WithEvents TabPage1 As System.Windows.Forms.TabPage
+    Friend WithEvents dgListGrid As System.Windows.Forms.DataGridView
+    Friend WithEvents Panel4 As System.Windows.Forms.Panel
+    Friend WithEvents DateTimePicker2 As System.Windows.Forms.DateTimePicker
+    Friend WithEvents Label21 As System.Windows.Forms.Label
+    Friend WithEvents DateTimePicker1 As System.Windows.Forms.DateTimePicker
+    Friend WithEvents Label20 As System.Windows.Forms.Label
+    Friend WithEvents ComboBox1 As System.Windows.Forms.ComboBox
+    Friend WithEvents Label19 As System.Windows.Forms.Label
+    Friend WithEvents TabPage2 As System.Windows.Forms.TabPage
+    Friend WithEvents TabPage3 As System.Windows.Forms.TabPage
+    Friend WithEvents dgDeliveryList As System.Windows.Forms.DataGridView
+    Friend WithEvents Panel5 As System.Windows.Forms.Panel
+    Friend WithEvents ComboBox3 As System.Windows.Forms.ComboBox
+    Friend WithEvents Label28 As System.Windows.Forms.Label
+    Friend WithEvents DGDetails As System.Windows.Forms.DataGridView
+    Friend WithEvents Panel2 As System.Windows.Forms.Panel
+    Friend WithEvents Label15 As System.Windows.Forms.Label
+    Friend WithEvents LabSubpoenaNo As System.Windows.Forms.Label
+    Friend WithEvents LabStockNo As System.Windows.Forms.Label
+    Friend WithEvents LabReturnSum As System.Windows.Forms.Label
+    Friend WithEvents LabSumTotal As System.Windows.Forms.Label
+    Friend WithEvents Label18 As System.Windows.Forms.Label
+End Class

@@ -1,0 +1,55 @@
+Partial Class F011A_獎金管理
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents Label5 As System.Windows.Forms.Label
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents Panel2 As System.Windows.Forms.Panel
+    Friend WithEvents Label16 As System.Windows.Forms.Label
+    Friend WithEvents Label17 As System.Windows.Forms.Label
+    Friend WithEvents txtExplain As System.Windows.Forms.TextBox
+    Friend WithEvents txtPayMonth As System.Windows.Forms.TextBox
+    Friend WithEvents txtID As System.Windows.Forms.TextBox
+    Friend WithEvents dgListGrid As System.Windows.Forms.DataGridView
+    Friend WithEvents LabSumTotal As System.Windows.Forms.Label
+    Friend WithEvents LabReturnSum As System.Windows.Forms.Label
+    Friend WithEvents LabStockNo As System.Windows.Forms.Label
+    Friend WithEvents txtModifyDate As System.Windows.Forms.TextBox
+    Friend WithEvents TxtCreateUser As System.Windows.Forms.TextBox
+    Friend WithEvents Panel3 As System.Windows.Forms.Panel
+    Friend WithEvents Label24 As System.Windows.Forms.Label
+    Friend WithEvents Label23 As System.Windows.Forms.Label
+    Friend WithEvents Label26 As System.Windows.Forms.Label
+    Friend WithEvents Label25 As System.Windows.Forms.Label
+    Private WithEvents txtCreateDate As System.Windows.Forms.TextBox
+    Private WithEvents TabControl1 As System.Windows.Forms.TabControl
+    Friend WithEvents txtModiftUser As System.Windows.Forms.TextBox
+    Friend WithEvents bnList As System.Windows.Forms.ToolStripButton
+    Private WithEvents bnAddNew As System.Windows.Forms.ToolStripButton
+    Friend WithEvents bnEdit As System.Windows.Forms.ToolStripButton
+    Friend WithEvents bnDelete As System.Windows.Forms.ToolStripButton
+    Friend WithEvents bnPrint As System.Windows.Forms.ToolStripButton
+    Friend WithEvents bnSave As System.Windows.Forms.ToolStripButton
+    Friend WithEvents bnCancel As System.Windows.Forms.ToolStripButton
+    Friend WithEvents bnSeparator1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents bnMoveFirst As System.Windows.Forms.ToolStripButton
+    Friend WithEvents bnMovePrevious As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripLabel1 As System.Windows.Forms.ToolStripLabel
+    Friend WithEvents bnSeparator2 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents bnPosition As System.Windows.Forms.ToolStripTextBox
+    Friend WithEvents bnSeparator3 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents bnMoveNext As System.Windows.Forms.ToolStripButton
+    Friend WithEvents bnMoveLast As System.Windows.Forms.ToolStripButton
+    Friend WithEvents bnSeparator4 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents bnExit As System.Windows.Forms.ToolStripButton
+    Friend WithEvents BindingNavigator1 As System.Windows.Forms.BindingNavigator
+    Friend WithEvents Panel4 As System.Windows.Forms.Panel
+    Friend WithEvents ComboBox1 As System.Windows.Forms.ComboBox
+    Friend WithEvents Label19 As System.Windows.Forms.Label
+    Friend WithEvents ComboBox2 As System.Windows.Forms.ComboBox
+    Friend WithEvents ContextMenuStrip1 As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents Label15 As System.Windows.Forms.Label
+    Friend WithEvents ComboBox4 As System.Windows.Forms.ComboBox
+    Friend WithEvents ComboBox5 As System.Windows.Forms.ComboBox
+    Friend WithEvents ToolStripSeparator1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ToolTip1 As System.Windows.Forms.ToolTip
+End Class

@@ -1,0 +1,49 @@
+Partial Class F041_銷項發票管理
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents SplitContainer1 As System.Windows.Forms.SplitContainer
+    Friend WithEvents TabPage1 As System.Windows.Forms.TabPage
+    Friend WithEvents Panel1 As System.Windows.Forms.Panel
+    Friend WithEvents DGDetails As System.Windows.Forms.DataGridView
+    Friend WithEvents Label6 As System.Windows.Forms.Label
+    Friend WithEvents Label3 As System.Windows.Forms.Label
+    Friend WithEvents Label2 As System.Windows.Forms.Label
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents txtExplain As System.Windows.Forms.TextBox
+    Friend WithEvents txtInvoiceAccount As System.Windows.Forms.TextBox
+    Friend WithEvents txtInvoiceDate As System.Windows.Forms.TextBox
+    Friend WithEvents txtID As System.Windows.Forms.TextBox
+    Friend WithEvents dgListGrid As System.Windows.Forms.DataGridView
+    Friend WithEvents txtModifyDate As System.Windows.Forms.TextBox
+    Friend WithEvents TxtCreateUser As System.Windows.Forms.TextBox
+    Friend WithEvents Panel3 As System.Windows.Forms.Panel
+    Friend WithEvents Label24 As System.Windows.Forms.Label
+    Friend WithEvents Label23 As System.Windows.Forms.Label
+    Friend WithEvents Label26 As System.Windows.Forms.Label
+    Friend WithEvents Label25 As System.Windows.Forms.Label
+    Private WithEvents txtCreateDate As System.Windows.Forms.TextBox
+    Private WithEvents TabControl1 As System.Windows.Forms.TabControl
+    Friend WithEvents txtModiftUser As System.Windows.Forms.TextBox
+    Friend WithEvents bnList As System.Windows.Forms.ToolStripButton
+    Private WithEvents bnAddNew As System.Windows.Forms.ToolStripButton
+    Friend WithEvents bnEdit As System.Windows.Forms.ToolStripButton
+    Friend WithEvents bnDelete As System.Windows.Forms.ToolStripButton
+    Friend WithEvents bnPrint As System.Windows.Forms.ToolStripButton
+    Friend WithEvents bnSave As System.Windows.Forms.ToolStripButton
+    Friend WithEvents bnCancel As System.Windows.Forms.ToolStripButton
+    Friend WithEvents bnSeparator1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents bnMoveFirst As System.Windows.Forms.ToolStripButton
+    Friend WithEvents bnMovePrevious As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripLabel1 As System.Windows.Forms.ToolStripLabel
+    Friend WithEvents bnSeparator2 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents bnPosition As System.Windows.Forms.ToolStripTextBox
+    Friend WithEvents bnSeparator3 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents bnMoveNext As System.Windows.Forms.ToolStripButton
+    Friend WithEvents bnMoveLast As System.Windows.Forms.ToolStripButton
+    Friend WithEvents bnSeparator4 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents bnExit As System.Windows.Forms.ToolStripButton
+    Friend WithEvents BindingNavigator1 As System.Windows.Forms.BindingNavigator
+    Friend WithEvents Panel4 As System.Windows.Forms.Panel
+    Friend WithEvents DateTimePicker2 As System.Windows.Forms.DateTimePicker
+    Friend WithEvents Label21 As System.Windows.Forms.Label
+End Class
