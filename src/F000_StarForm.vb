@@ -8,49 +8,49 @@ Public Class F000_StarForm
             Case "001"
                 F001_應付對帳系統.Show()
             Case "002"
-                F002_銷貨退回管理.ShowDialog()
+                'F002_銷貨退回管理.ShowDialog() 'staged: issue 7 brings this screen into the build
             Case "003"
                 F003_獎金規則設定.ShowDialog()
             Case "004"
-                F004_新增留言.ShowDialog()
+                'F004_新增留言.ShowDialog() 'staged: issue 11 brings this screen into the build
                 Me.Close()
                 Me.Dispose()
             Case "005"
-                F025_歷史訊息.ShowDialog()
+                'F025_歷史訊息.ShowDialog() 'staged: issue 11 brings this screen into the build
             Case "006"
                 F005_會計傳票.ShowDialog()
             Case "007"
                 F005_閱讀留言.ShowDialog()
             Case "008"
-                F006_日記帳報表.ShowDialog()
+                'F006_日記帳報表.ShowDialog() 'staged: issue 6 brings this screen into the build
             Case "009"
-                F007_分類帳報表.ShowDialog()
+                'F007_分類帳報表.ShowDialog() 'staged: issue 6 brings this screen into the build
             Case "010"
-                F010_產品盤點調整.ShowDialog()
+                'F010_產品盤點調整.ShowDialog() 'staged: issue 5 brings this screen into the build
             Case "011"
-                F008_損益表.ShowDialog()
+                'F008_損益表.ShowDialog() 'staged: issue 6 brings this screen into the build
             Case "012"
-                F011A_獎金管理.ShowDialog()
+                'F011A_獎金管理.ShowDialog() 'staged: issue 8 brings this screen into the build
             Case "013"
-                F012_獎金查詢.ShowDialog()
+                'F012_獎金查詢.ShowDialog() 'staged: issue 6 brings this screen into the build
             Case "014"
                 F074_公司帳戶設定1.ShowDialog()
             Case "015"
                 F080_發票簿管理.ShowDialog()
             Case "016"
-                F041_銷項發票管理.ShowDialog()
+                'F041_銷項發票管理.ShowDialog() 'staged: issue 10 brings this screen into the build
             Case "019"
                 F139_客戶業績排名.ShowDialog()
             Case "137"
                 F137_公司基本資料設定.ShowDialog()
             Case "300"
-                K001_製版管理系統.ShowDialog()
+                'K001_製版管理系統.ShowDialog() 'staged: issue 11 brings this screen into the build
             Case "096"
                 F096_物料基資.ShowDialog()
             Case "107"
-                F107_簡訊報表查詢.ShowDialog()
+                'F107_簡訊報表查詢.ShowDialog() 'staged: issue 11 brings this screen into the build
             Case "083"
-                F083_應收帳款查詢.ShowDialog()
+                'F083_應收帳款查詢.ShowDialog() 'staged: issue 11 brings this screen into the build
             Case Else
                 MsgBox("參數錯誤。")
         End Select

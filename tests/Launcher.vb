@@ -1,0 +1,28 @@
+''' <summary>
+''' Test helper: started as "mono GarnoNor.Tests.exe &lt;start-up argument&gt;", it runs the program's
+''' own start with that argument (connection setting from GARNONOR_SQL), writes each message box
+''' text and each screen that opens to standard output, answers the boxes with their first button
+''' and closes each screen, so that a test can follow a whole start in another process.
+''' </summary>
+Public Module Launcher
+    Public Sub Main(args As String())
+        If Environment.GetEnvironmentVariable("GARNONOR_SQL") IsNot Nothing Then GarnoNor.My.Settings.SqlServerSource = Environment.GetEnvironmentVariable("GARNONOR_SQL")
+        Dim seen As New HashSet(Of Form)
+        Dim watch As New Timer With {.Interval = 100}
+        AddHandler watch.Tick, Sub()
+                                   Dim open = Application.OpenForms.Cast(Of Form)().ToArray()
+                                   For Each f In open
+                                       If f.GetType().Name = "MessageBoxForm" AndAlso seen.Add(f) Then
+                                           Console.WriteLine("BOX " & CStr(f.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(f)))
+                                           f.DialogResult = DialogResult.OK
+                                       ElseIf Not TypeOf f Is GarnoNor.F000_StarForm AndAlso f.Visible AndAlso seen.Add(f) Then
+                                           Console.WriteLine("FORM " & f.GetType().Name & If(open.Any(Function(o) TypeOf o Is GarnoNor.F000_StarForm), "", " after F000 closed"))
+                                           f.Close()
+                                       End If
+                                   Next
+                               End Sub
+        watch.Start()
+        GarnoNor.My.MyApplication.Main(args)
+        Console.WriteLine("ENDED")
+    End Sub
+End Module
