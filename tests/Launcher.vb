@@ -16,7 +16,7 @@ Public Module Launcher
                                            Console.WriteLine("BOX " & CStr(f.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(f)))
                                            f.DialogResult = DialogResult.OK
                                        ElseIf Not TypeOf f Is GarnoNor.F000_StarForm AndAlso f.Visible AndAlso seen.Add(f) Then
-                                           Console.WriteLine("FORM " & f.GetType().Name & If(open.Any(Function(o) TypeOf o Is GarnoNor.F000_StarForm), "", " after F000 closed"))
+                                           Console.WriteLine("FORM " & f.GetType().Name & If(open.Any(Function(o) TypeOf o Is GarnoNor.F000_StarForm AndAlso Not o.IsDisposed), "", " after F000 closed"))
                                            f.Close()
                                        End If
                                    Next

@@ -16,7 +16,7 @@ Public Module StandIn
     Public Source As String
 
     Public Function RepoRoot() As String
-        Dim d = New DirectoryInfo(AppDomain.CurrentDomain.BaseDirectory)
+        Dim d = New DirectoryInfo(Path.GetDirectoryName(GetType(StandIn).Assembly.Location))
         Do Until File.Exists(Path.Combine(d.FullName, "src", "GarnoNor.vbproj"))
             d = d.Parent
         Loop

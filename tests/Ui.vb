@@ -2,7 +2,7 @@ Imports System.Reflection
 
 ''' <summary>
 ''' Test helper: answers the message boxes that the program opens (the test queues the answers;
-''' a box with no answer queued gets its first button) and records their texts, and shows a
+''' a box with no answer queued gets its first button: OK, Yes, Abort or Retry) and records their texts, and shows a
 ''' screen modally, as F000 does, while a step drives it.
 ''' </summary>
 Public Module Ui
@@ -31,10 +31,18 @@ Public Module Ui
             If f.GetType().Name <> "MessageBoxForm" OrElse Not f.Visible Then Continue For
             Dim flags = BindingFlags.NonPublic Or BindingFlags.Instance
             Texts.Add(CStr(f.GetType().GetField("msgbox_text", flags).GetValue(f)))
-            Dim buttons = CType(f.GetType().GetField("buttons", flags).GetValue(f), Button())
-            f.DialogResult = If(Answers.Count > 0, Answers.Dequeue(), buttons.First(Function(b) b IsNot Nothing).DialogResult)
+            f.DialogResult = If(Answers.Count > 0, Answers.Dequeue(), FirstButton(CType(f.GetType().GetField("msgbox_buttons", flags).GetValue(f), MessageBoxButtons)))
         Next
     End Sub
+
+    Private Function FirstButton(buttons As MessageBoxButtons) As DialogResult
+        Select Case buttons
+            Case MessageBoxButtons.YesNo, MessageBoxButtons.YesNoCancel : Return DialogResult.Yes
+            Case MessageBoxButtons.AbortRetryIgnore : Return DialogResult.Abort
+            Case MessageBoxButtons.RetryCancel : Return DialogResult.Retry
+            Case Else : Return DialogResult.OK
+        End Select
+    End Function
 
     ''' <summary>
     ''' Shows the form with ShowDialog, runs the step once it is shown, then closes it (when the
