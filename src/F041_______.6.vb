@@ -246,14 +246,14 @@ Partial Public Class F041_銷項發票管理
             ' rolled back, so an invoice is never left half voided.
             StrSql = "Update D014_SalesInvoice_Main set Iinvalid ='Y',SubTotal=0, TaxAmount=0,SumTotal=0 ,Explain='作廢' Where (InvoiceNo='" & Replace(TempID, "'", "''") & "')"
 
-            If Not Command_Transaction(StrSql, Po_Conn, SqlTrans) Then
+            If Not SqlCommandFun交易(StrSql, Po_Conn, SqlTrans) Then
                 SqlTrans.Rollback()
                 Exit Sub
             End If
 
             Str2 = "Update D014_SalesInvoice_Details set UnitPrice =0,Amount=0  Where (InvoiceNo='" & Replace(TempID, "'", "''") & "')"
 
-            If Not Command_Transaction(Str2, Po_Conn, SqlTrans) Then
+            If Not SqlCommandFun交易(Str2, Po_Conn, SqlTrans) Then
                 SqlTrans.Rollback()
                 Exit Sub
             End If

@@ -98,10 +98,13 @@ CREATE TABLE D004_Subpoena_Details (
 
 -- ===== Production and stock =====
 
--- D002_LabelWorkMain: label work orders (F011A restores NotDeliveredQuantity).
+-- D002_LabelWorkMain: label work orders (F011A restores NotDeliveredQuantity; F041's 取得料號訂單號 reads
+-- the part and order numbers of a print job for an invoice line's remark).
 CREATE TABLE D002_LabelWorkMain (
     LabNo nvarchar(20) NOT NULL,
     NotDeliveredQuantity decimal(18,2) NULL,
+    PartNo nvarchar(50) NULL,
+    OrderNo nvarchar(50) NULL,
     CONSTRAINT PK_D002_LabelWorkMain PRIMARY KEY (LabNo)
 );
 
@@ -300,9 +303,11 @@ CREATE TABLE D014_SalesInvoice_Details (
 );
 
 -- D030_InvoiceBook: invoice books (F041 takes the next number, F080 maintains them).
+-- InvoiceType: the kind of book, shown in F041's Label4 and choosing its print (電子發票, 401發票, 手開發票).
 CREATE TABLE D030_InvoiceBook (
     InvoiceBookMonth nvarchar(20) NOT NULL,
     InvoiceAccount nvarchar(20) NULL,
+    InvoiceType nvarchar(20) NULL,
     StartNo nvarchar(12) NULL,
     EndNo nvarchar(12) NULL,
     NowNo nvarchar(12) NULL,
