@@ -2,10 +2,10 @@ Imports System.Data.SqlClient
 Partial Public Class F127_電子發票列印設定
     Inherits System.Windows.Forms.Form
 
-    Private WithEvents FBindingSource As BindingSource
-    Private WithEvents FMainDa As SqlDataAdapter  '主檔的DataAdapter
+    Private WithEvents FBindingSource As New BindingSource
+    Private WithEvents FMainDa As New SqlDataAdapter  '主檔的DataAdapter
     Private WithEvents FMainoledbDa As OleDb.OleDbDataAdapter  '主檔的DataAdapter
-    Private WithEvents FDs As DataSet
+    Private WithEvents FDs As New DataSet
     Public Sub SetButtons()
 
         bnMoveFirst.Enabled = (FStatus = "0")
@@ -30,7 +30,7 @@ Partial Public Class F127_電子發票列印設定
     End Sub
     Private Sub F096_物料基資_FormClosed(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosedEventArgs)
     End Sub
-    Private Sub frmBase_Load(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub frmBase_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Me.WindowState = FormWindowState.Maximized
         ' Status "0" is view mode; it must be set before SetButtons, which reads it.
         MyTableStatus = "0"
@@ -309,6 +309,9 @@ Partial Public Class F127_電子發票列印設定
     Public Overridable Sub Find()
 
     End Sub
+    Public Overridable Sub SetTextBox()
+
+    End Sub
 
     Public Sub SaveMain1()  '新增時，把資料填到程式產生的DataTable
 
@@ -402,8 +405,10 @@ Partial Public Class F127_電子發票列印設定
         End If
         WheSTR = ""
         SorSTR = ""
-        ' With the filter and sort parts empty this selects every row of the table in no set
-        ' order.
+        ' The list is ordered by the column chosen in the sort box; any other text leaves it in no
+        ' set order.
+        If CombSort.Text = "單據編號" Then SorSTR = " ORDER BY " & MyIDFieldName
+        If CombSort.Text = "銀行名稱" Then SorSTR = " ORDER BY Bank"
         ListSqlSTR = "SELECT " & MyTableName & ".* FROM " & MyTableName & " " & WheSTR & SorSTR
         Call S001_Load載入清單(ListSqlSTR)
         Return True

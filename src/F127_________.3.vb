@@ -415,7 +415,7 @@ Partial Public Class F127_電子發票列印設定
         End If
     End Sub
 
-    Private Sub fmBase_FormClosing(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosingEventArgs)
+    Private Sub fmBase_FormClosing(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         ' Layout settings are assigned before the prompt, so they are kept even if the close is
         ' cancelled.
         My.Settings.PD_SplitterDistance = SplitContainer1.SplitterDistance
@@ -550,6 +550,7 @@ Partial Public Class F127_電子發票列印設定
             ' Update.
             Dim cb As New SqlClient.SqlCommandBuilder(MainDa)
         Else
+            MainOledbDa = New OleDb.OleDbDataAdapter
             MainOledbDa.SelectCommand = New OleDb.OleDbCommand(" SELECT  " & MyTableName & ".* FROM " & MyTableName, OledbConn)
             Dim cb As New OleDb.OleDbCommandBuilder(MainOledbDa)
         End If
@@ -611,6 +612,119 @@ Partial Public Class F127_電子發票列印設定
         End Try
         ' The cursor is reset even when loading failed.
         Me.Cursor = Cursors.Default
+    End Sub
+
+    ''' <summary>
+    ''' Reads the layout with this number into DtEdit (table "Edit" of Ds) and fills the controls
+    ''' from it; a number not found, or "", shows an empty form with no current record. The fonts
+    ''' are filled before the positions, so each label is redrawn in its font and then placed.
+    ''' </summary>
+    Public Sub OpenMdb(ByVal ID As String)
+        Dim strSql As String = "SELECT " & MyTableName & ".* FROM " & MyTableName & " WHERE " & MyIDFieldName & " = @ID"
+        Try
+            If Ds.Tables.Contains("Edit") Then Ds.Tables("Edit").Clear()
+            If SqlVerFlag Then
+                Dim mDa As New SqlClient.SqlDataAdapter(strSql, TelverelConn)
+                mDa.SelectCommand.Parameters.AddWithValue("@ID", If(ID, ""))
+                mDa.MissingSchemaAction = MissingSchemaAction.AddWithKey
+                mDa.Fill(Ds, "Edit")
+            Else
+                Dim mDa As New OleDbDataAdapter(strSql, OledbConn)
+                mDa.SelectCommand.Parameters.AddWithValue("@ID", If(ID, ""))
+                mDa.MissingSchemaAction = MissingSchemaAction.AddWithKey
+                mDa.Fill(Ds, "Edit")
+            End If
+            DtEdit = Ds.Tables("Edit")
+            If DtEdit.Rows.Count > 0 Then MyID = ID Else MyID = ""
+            bnPosition.Text = MyID
+
+            ' A new row, not added to the table, stands for "no record": every column DBNull.
+            Dim R As DataRow = If(DtEdit.Rows.Count > 0, DtEdit.Rows(0), DtEdit.NewRow())
+            txtID.Text = NoNull(R("CheckSetNo"))
+            TextBank.Text = NoNull(R("Bank"))
+            TextTitleFontName.Text = NoNull(R("InvoiceeNo_FontName"))
+            TextTitleFontSize.Text = NoNull(R("InvoiceeNo_FontSize"))
+            TextTitleFontBold.Text = NoNull(R("InvoiceeNo_FontBold"))
+            TextCapitalizationFontName.Text = NoNull(R("Customer_FontName"))
+            TextCapitalizationFontSize.Text = NoNull(R("Customer_FontSize"))
+            TextCapitalizationFontBold.Text = NoNull(R("Customer_FontBold"))
+            TextAmountFontName.Text = NoNull(R("Address_FontName"))
+            TextAmountFontSize.Text = NoNull(R("Address_FontSize"))
+            TextAmountFontBold.Text = NoNull(R("Address_FontBold"))
+            TextYearFontName.Text = NoNull(R("YearFontName"))
+            TextYearFontSize.Text = NoNull(R("YearFontSize"))
+            TextYearFontBold.Text = NoNull(R("YearFontBold"))
+
+            TextPaper_Left.Value = Val(NoNull(R("Paper_Left")))
+            TextPaper_Top.Value = Val(NoNull(R("Paper_Top")))
+            TextPaper_Distance.Value = Val(NoNull(R("Paper_Distance")))
+            TextTitleTop.Value = Val(NoNull(R("InvoiceeNo_Top")))
+            TextTitleLeft.Value = Val(NoNull(R("InvoiceeNo_Left")))
+            TextCapitalizationTop.Value = Val(NoNull(R("Customer_Top")))
+            TextCapitalizationLeft.Value = Val(NoNull(R("Customer_Left")))
+            TextAmountTop.Value = Val(NoNull(R("Address_Top")))
+            TextAmountLeft.Value = Val(NoNull(R("Address_Left")))
+            TextYearTop.Value = Val(NoNull(R("YearTop")))
+            TextYearLeft.Value = Val(NoNull(R("YearLeft")))
+            TextMonthTop.Value = Val(NoNull(R("MonthTop")))
+            TextMonthLeft.Value = Val(NoNull(R("MonthLeft")))
+            TextDayTop.Value = Val(NoNull(R("DayTop")))
+            TextDayLeft.Value = Val(NoNull(R("DayLeft")))
+
+            TxtCreateUser.Text = NoNull(R("CreateUser"))
+            txtCreateDate.Text = NoNull(R("CreateDate"))
+            txtModiftUser.Text = NoNull(R("ModifyUser"))
+            txtModifyDate.Text = NoNull(R("ModifyDate"))
+            AfterOpenMdb()
+            SetButtons()
+        Catch ex As Exception
+            MsgBox(ex.Message)
+        End Try
+    End Sub
+
+    Public Sub 最後一筆()
+        bnLast_Click(Me, EventArgs.Empty)
+    End Sub
+
+    ''' <summary>
+    ''' Keeps the current number for a cancel, and puts one new row, with the controls emptied,
+    ''' into DtEdit; the save numbers it.
+    ''' </summary>
+    Public Sub ToAddNew()
+        If BeforeAddNew() Then
+            OldID = MyID
+            OpenMdb("")
+            DtEdit.Rows.Add(DtEdit.NewRow())
+            beAddNew = True
+            MyTableStatus = "1"
+            ControlsStatus(True)
+            SetButtons()
+        End If
+    End Sub
+
+    Public Sub ToEdit()
+        OldID = MyID
+        beEdit = True
+        MyTableStatus = "2"
+        ControlsStatus(True)
+        AfterEdit()
+        SetButtons()
+    End Sub
+
+    ''' <summary>
+    ''' Reopens the record shown before adding or editing, so the controls show it as saved.
+    ''' </summary>
+    Private Sub bnCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bnCancel.Click
+        If BeforeCancelEdit() Then
+            OpenMdb(OldID)
+            beAddNew = False
+            beEdit = False
+            IsChangeFlag = False
+            MyTableStatus = "0"
+            ControlsStatus(False)
+            AfterCancelEdit()
+            SetButtons()
+        End If
     End Sub
 
 End Class

@@ -21,10 +21,6 @@ Partial Public Class F127_電子發票列印設定
         End With
     End Sub
 
-    Public Property beEdit As Boolean
-
-    Public Property beAddNew As Boolean
-
     Public Sub 外部呼叫(ByVal tf As String)
         ' An empty key is ignored. Otherwise the key is shown in the position box and passed to
         ' OpenMdb.
@@ -37,6 +33,15 @@ Partial Public Class F127_電子發票列印設定
 
     Private Sub bnPosition_Click(sender As Object, e As EventArgs) Handles bnPosition.Click
 
+    End Sub
+
+    Private Sub bnPosition_KeyPress(sender As Object, e As KeyPressEventArgs) Handles bnPosition.KeyPress
+        ' 13 is the Enter key: the typed number is opened.
+        If Asc(e.KeyChar) = 13 Then
+            If Not bnPosition.Text.Trim = "" Then
+                OpenMdb(bnPosition.Text.Trim)
+            End If
+        End If
     End Sub
 
     Private Sub TextBox3_TextChanged(sender As Object, e As EventArgs)
@@ -53,7 +58,7 @@ Partial Public Class F127_電子發票列印設定
 
     End Sub
 
-    Private Sub TextCapitalizationFontBold_KeyPress(sender As Object, e As KeyPressEventArgs) Handles TextCapitalizationFontSize.KeyPress, TextCapitalizationFontName.KeyPress, TextCapitalizationFontBold.KeyPress
+    Private Sub TextCapitalizationFontBold_KeyPress(sender As Object, e As KeyPressEventArgs) Handles TextCapitalizationFontSize.KeyPress, TextCapitalizationFontName.KeyPress, TextCapitalizationFontBold.KeyPress, TextBank.KeyPress, TextPaper_Left.KeyPress, TextPaper_Top.KeyPress, TextPaper_Distance.KeyPress, txtID.KeyPress
         If Not beEdit And Not beAddNew Then
             ' Replacing the character with Nothing drops the keystroke, so these boxes take no
             ' typing unless a record is being edited or added.
@@ -167,7 +172,7 @@ Partial Public Class F127_電子發票列印設定
         mbMoving = False
     End Sub
 
-    Private Sub F057_支票樣式設定_Resize(sender As Object, e As EventArgs)
+    Private Sub F057_支票樣式設定_Resize(sender As Object, e As EventArgs) Handles Me.Resize
         Try
 
             With picDst2
@@ -507,5 +512,35 @@ Partial Public Class F127_電子發票列印設定
     ''' </summary>
     Private Sub TextYearTop_ValueChanged(sender As Object, e As EventArgs) Handles TextDayTop.ValueChanged, TextMonthLeft.ValueChanged, TextMonthTop.ValueChanged, TextYearLeft.ValueChanged, TextYearTop.ValueChanged, TextDayLeft.ValueChanged
         設定讀取字型("LabYear")
+    End Sub
+
+    Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click
+        重新整理()
+    End Sub
+
+    Private Sub CombSort_SelectedIndexChanged(sender As Object, e As EventArgs) Handles CombSort.SelectedIndexChanged
+        重新整理()
+    End Sub
+
+    ''' <summary>
+    ''' 讀圖: a picture (such as a scanned invoice) is shown in the preview, fitted into it.
+    ''' </summary>
+    Private Sub Button2_Click(sender As Object, e As EventArgs) Handles Button2.Click
+        Dim dlg As New OpenFileDialog
+        dlg.Filter = "圖片|*.bmp;*.jpg;*.jpeg;*.gif;*.png|*.*|*.*"
+        If dlg.ShowDialog() = System.Windows.Forms.DialogResult.OK Then
+            picSrc2.Image = Image.FromFile(dlg.FileName)
+            mblnPhotoExist = True
+            PhotoAdjustment(picDst2, picSrc2, imgView2, mblnPhotoExist)
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' 刪圖: the picture is dropped from the preview.
+    ''' </summary>
+    Private Sub Button3_Click(sender As Object, e As EventArgs) Handles Button3.Click
+        picSrc2.Image = Nothing
+        mblnPhotoExist = False
+        PhotoAdjustment(picDst2, picSrc2, imgView2, mblnPhotoExist)
     End Sub
 End Class

@@ -68,8 +68,8 @@ Partial Public Class F127_電子發票列印設定
     Private FTableName As String
     Private FIDFieldName As String
     Private FConnection As System.Data.SqlClient.SqlConnection
-    Private FAllowAddNew As Boolean
-    Private FAllowEdit As Boolean
+    Private FAllowAddNew As Boolean = True
+    Private FAllowEdit As Boolean = True
     Private FAllowPrint As Boolean
     Private fIsShowFindId As Boolean
     Private FdtBrowse As System.Data.DataTable
