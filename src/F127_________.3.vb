@@ -513,9 +513,7 @@ Partial Public Class F127_電子發票列印設定
         Dim Btn As MsgBoxResult
         Btn = MsgBox("離開嗎", MsgBoxStyle.YesNo, "詢問")
         If Btn = MsgBoxResult.Yes Then
-            ' Dispose does not raise FormClosing, so the unsaved-data prompt is not shown on this
-            ' path.
-            Me.Dispose()
+            Me.Close()
         End If
     End Sub
 
@@ -616,8 +614,8 @@ Partial Public Class F127_電子發票列印設定
 
     ''' <summary>
     ''' Reads the layout with this number into DtEdit (table "Edit" of Ds) and fills the controls
-    ''' from it; a number not found, or "", shows an empty form with no current record. The fonts
-    ''' are filled before the positions, so each label is redrawn in its font and then placed.
+    ''' from it; a number not found, or "", shows an empty form with no current record. The
+    ''' positions go in as text, which 設定讀取字型 and 紙張位置 read back to place the preview.
     ''' </summary>
     Public Sub OpenMdb(ByVal ID As String)
         Dim strSql As String = "SELECT " & MyTableName & ".* FROM " & MyTableName & " WHERE " & MyIDFieldName & " = @ID"
@@ -642,6 +640,21 @@ Partial Public Class F127_電子發票列印設定
             Dim R As DataRow = If(DtEdit.Rows.Count > 0, DtEdit.Rows(0), DtEdit.NewRow())
             txtID.Text = NoNull(R("CheckSetNo"))
             TextBank.Text = NoNull(R("Bank"))
+            TextPaper_Left.Text = Val(NoNull(R("Paper_Left")))
+            TextPaper_Top.Text = Val(NoNull(R("Paper_Top")))
+            TextPaper_Distance.Text = Val(NoNull(R("Paper_Distance")))
+            TextTitleTop.Text = Val(NoNull(R("InvoiceeNo_Top")))
+            TextTitleLeft.Text = Val(NoNull(R("InvoiceeNo_Left")))
+            TextCapitalizationTop.Text = Val(NoNull(R("Customer_Top")))
+            TextCapitalizationLeft.Text = Val(NoNull(R("Customer_Left")))
+            TextAmountTop.Text = Val(NoNull(R("Address_Top")))
+            TextAmountLeft.Text = Val(NoNull(R("Address_Left")))
+            TextYearTop.Text = Val(NoNull(R("YearTop")))
+            TextYearLeft.Text = Val(NoNull(R("YearLeft")))
+            TextMonthTop.Text = Val(NoNull(R("MonthTop")))
+            TextMonthLeft.Text = Val(NoNull(R("MonthLeft")))
+            TextDayTop.Text = Val(NoNull(R("DayTop")))
+            TextDayLeft.Text = Val(NoNull(R("DayLeft")))
             TextTitleFontName.Text = NoNull(R("InvoiceeNo_FontName"))
             TextTitleFontSize.Text = NoNull(R("InvoiceeNo_FontSize"))
             TextTitleFontBold.Text = NoNull(R("InvoiceeNo_FontBold"))
@@ -655,26 +668,15 @@ Partial Public Class F127_電子發票列印設定
             TextYearFontSize.Text = NoNull(R("YearFontSize"))
             TextYearFontBold.Text = NoNull(R("YearFontBold"))
 
-            TextPaper_Left.Value = Val(NoNull(R("Paper_Left")))
-            TextPaper_Top.Value = Val(NoNull(R("Paper_Top")))
-            TextPaper_Distance.Value = Val(NoNull(R("Paper_Distance")))
-            TextTitleTop.Value = Val(NoNull(R("InvoiceeNo_Top")))
-            TextTitleLeft.Value = Val(NoNull(R("InvoiceeNo_Left")))
-            TextCapitalizationTop.Value = Val(NoNull(R("Customer_Top")))
-            TextCapitalizationLeft.Value = Val(NoNull(R("Customer_Left")))
-            TextAmountTop.Value = Val(NoNull(R("Address_Top")))
-            TextAmountLeft.Value = Val(NoNull(R("Address_Left")))
-            TextYearTop.Value = Val(NoNull(R("YearTop")))
-            TextYearLeft.Value = Val(NoNull(R("YearLeft")))
-            TextMonthTop.Value = Val(NoNull(R("MonthTop")))
-            TextMonthLeft.Value = Val(NoNull(R("MonthLeft")))
-            TextDayTop.Value = Val(NoNull(R("DayTop")))
-            TextDayLeft.Value = Val(NoNull(R("DayLeft")))
-
             TxtCreateUser.Text = NoNull(R("CreateUser"))
             txtCreateDate.Text = NoNull(R("CreateDate"))
             txtModiftUser.Text = NoNull(R("ModifyUser"))
             txtModifyDate.Text = NoNull(R("ModifyDate"))
+            紙張位置()
+            設定讀取字型("LabTitle")
+            設定讀取字型("LabCapitalization")
+            設定讀取字型("LabAmount")
+            設定讀取字型("LabYear")
             AfterOpenMdb()
             SetButtons()
         Catch ex As Exception
@@ -694,7 +696,10 @@ Partial Public Class F127_電子發票列印設定
         If BeforeAddNew() Then
             OldID = MyID
             OpenMdb("")
-            DtEdit.Rows.Add(DtEdit.NewRow())
+            ' The number is a key that takes no null; the save replaces it with a new number.
+            Dim R As DataRow = DtEdit.NewRow()
+            R("CheckSetNo") = txtID.Text
+            DtEdit.Rows.Add(R)
             beAddNew = True
             MyTableStatus = "1"
             ControlsStatus(True)
