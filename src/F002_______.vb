@@ -93,7 +93,7 @@ Partial Public Class F002_銷貨退回管理
     End Sub
 
 
-    Private Sub bnCancel_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub bnCancel_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles bnCancel.Click
         ' Answering No keeps the edit open and unchanged.
         If MsgBox("確定放棄編輯? ", MsgBoxStyle.YesNo) = MsgBoxResult.No Then
             Exit Sub
@@ -106,7 +106,7 @@ Partial Public Class F002_銷貨退回管理
 
 #Region "取Main的資料樣行做畫面中的最前面，排前面，中間，後面，最後面"
 
-    Private Sub bnMoveFirst_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub bnMoveFirst_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles bnMoveFirst.Click
 
         Dim St As String
         Dim ID As String = ""
@@ -182,7 +182,7 @@ Partial Public Class F002_銷貨退回管理
     End Function
 
 
-    Private Sub bnMovePrevious_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub bnMovePrevious_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles bnMovePrevious.Click
         Dim St As String
         Dim ID As String = ""
 
@@ -202,7 +202,7 @@ Partial Public Class F002_銷貨退回管理
         End Try
     End Sub
 
-    Private Sub bnMoveNext_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub bnMoveNext_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles bnMoveNext.Click
         Dim St As String
         Dim ID As String = ""
 
@@ -220,7 +220,7 @@ Partial Public Class F002_銷貨退回管理
         End Try
     End Sub
 
-    Private Sub bnMoveLast_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub bnMoveLast_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles bnMoveLast.Click
         Dim St As String
         Dim ID As String = ""
 
@@ -239,15 +239,15 @@ Partial Public Class F002_銷貨退回管理
 
 #End Region
 
-    Private Sub bnPosition_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub bnPosition_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles bnPosition.Click
 
     End Sub
 
-    Private Sub bnPosition_Enter(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub bnPosition_Enter(ByVal sender As Object, ByVal e As System.EventArgs) Handles bnPosition.Enter
 
     End Sub
 
-    Private Sub bnPosition_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub bnPosition_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles bnPosition.KeyPress
         ' 13 is the Enter key. The trimmed text is opened as a return number.
         If Asc(e.KeyChar) = 13 Then
             If Not bnPosition.Text.Trim = "" Then
@@ -259,7 +259,7 @@ Partial Public Class F002_銷貨退回管理
 
 #Region "刪除(Delete)"
 
-    Private Sub bnDelete_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub bnDelete_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles bnDelete.Click
 
         ToDelete()
 
@@ -473,7 +473,7 @@ Partial Public Class F002_銷貨退回管理
 
     End Function
 
-    Private Sub bnSave_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub bnSave_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles bnSave.Click
 
         ToSave2()
 
@@ -582,6 +582,147 @@ Partial Public Class F002_銷貨退回管理
         LabReturnSum.DataBindings.Add("Text", Ds, "Edit.ReturnSum", True, DataSourceUpdateMode.OnPropertyChanged)
         LabStockNo.DataBindings.Add("Text", Ds, "Edit.StockNo", True, DataSourceUpdateMode.OnPropertyChanged)
         LabSubpoenaNo.DataBindings.Add("Text", Ds, "Edit.SubpoenaNo", True, DataSourceUpdateMode.OnPropertyChanged)
+    End Sub
+
+    Private Sub F002_銷貨退回管理_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
+        Try
+            ' The list starts on 1 January of last year and ends today, sorted by return number.
+            DateTimePicker1.Value = New Date(Now.Year - 1, 1, 1)
+            DateTimePicker2.Value = Now
+            ComboBox1.SelectedIndex = 0
+            CreateMainAdapter1()
+            CreateDetailsAdapter()
+            CustomizeListGridView()
+            CustomizeMyDataGridView()
+            ContrlButtonStyls(False)
+            S001_Load載入清單()
+            StartFlage = False
+            bnMoveLast_Click(Nothing, New System.EventArgs)
+        Catch ex As Exception
+            MsgBox(ex.Message)
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Opens the return with that number: its header into table "Edit" of Ds (the boxes are bound to
+    ''' it on the first open), its invoice kind as text, and its lines.
+    ''' </summary>
+    Sub OpenMdb(ByVal ID As String)
+        ' The columns are those of CreateMainAdapter1, in its order, as SaveMain writes them by position.
+        Dim MainAdapter As New SqlClient.SqlDataAdapter(MainDateAdapter.SelectCommand.CommandText & "WHERE DeliveryReturnNo=@ID", TelverelConn)
+        MainAdapter.SelectCommand.Parameters.AddWithValue("@ID", If(ID, ""))
+        If Not DtEdit Is Nothing Then
+            DtEdit.Rows.Clear()
+            DtEdit.AcceptChanges()
+            MainAdapter.Fill(Ds, "Edit")
+        Else
+            MainAdapter.Fill(Ds, "Edit")
+            DtEdit = Ds.Tables("Edit")
+            LinkText()
+        End If
+        MyId = ID
+        bnPosition.Text = MyId
+
+        ' txtInvoiceTypeStr is not bound: it shows the kind whose number is stored.
+        txtInvoiceTypeStr.Text = ""
+        For Each Kind As String In New String() {"隨貨附發票", "月結開發票", "隨訂單開發票", "不開發票", "自訂發票"}
+            If DtEdit.Rows.Count > 0 AndAlso NoNull(DtEdit.Rows(0).Item("InvoiceType")) = CStr(發票狀況ToInt(Kind)) Then txtInvoiceTypeStr.Text = Kind
+        Next
+        ReadDetil(MyId)
+    End Sub
+
+    ''' <summary>Fills the list with the returns created in the date range of Panel4, in the order ComboBox1 names.</summary>
+    Sub S001_Load載入清單()
+        Dim SortStr As String = "DeliveryReturnNo"
+        Select Case ComboBox1.SelectedIndex
+            Case 1
+                SortStr = "CustomerName, DeliveryReturnNo"
+            Case 2
+                SortStr = "CreateDate, DeliveryReturnNo"
+        End Select
+        Dim ListAdapter As New SqlClient.SqlDataAdapter("SELECT DeliveryReturnNo, CustomerName, CreateDate, DeliveryNo FROM D023_DeliveryReturn_Main " & _
+                                                        "WHERE CreateDate BETWEEN @D1 AND @D2 ORDER BY " & SortStr, TelverelConn)
+        ListAdapter.SelectCommand.Parameters.AddWithValue("@D1", CInt(Format(DateTimePicker1.Value, "yyyyMMdd")))
+        ListAdapter.SelectCommand.Parameters.AddWithValue("@D2", CInt(Format(DateTimePicker2.Value, "yyyyMMdd")))
+        If Not dtBrowse Is Nothing Then dtBrowse.Clear()
+        ListAdapter.Fill(Ds, "Browse")
+        dtBrowse = Ds.Tables("Browse")
+        dgListGrid.DataSource = dtBrowse
+    End Sub
+
+    Sub ToAddNew()
+        ' With no return opened yet (an empty table), opening none creates the tables and bindings.
+        If DtEdit Is Nothing Then OpenMdb("")
+        OldID = MyId
+        DtEdit.Rows.Clear()
+        DtEdit.AcceptChanges()
+        DtEdit.Rows.Add(DtEdit.NewRow)
+        Ds.Tables("Details").Rows.Clear()
+        Ds.Tables("Details").AcceptChanges()
+        txtInvoiceTypeStr.Text = ""
+        beAddnew = True
+        ContrlButtonStyls(True)
+    End Sub
+
+    Sub ToEdit()
+        OldID = MyId
+        beEdit = True
+        ContrlButtonStyls(True)
+    End Sub
+
+    Private Sub bnAddNew_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles bnAddNew.Click
+        ToAddNew()
+    End Sub
+
+    Private Sub bnEdit_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles bnEdit.Click
+        ToEdit()
+    End Sub
+
+    Private Sub bnList_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles bnList.Click
+        If TabControl1.Visible = True Then
+            TabControl1.Visible = False
+            SplitContainer1.Panel1Collapsed = True
+        Else
+            TabControl1.Visible = True
+            SplitContainer1.Panel1Collapsed = False
+        End If
+    End Sub
+
+    Private Sub F002_銷貨退回管理_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
+        ' Asks only while adding or editing; the default button is No.
+        If beAddnew Or beEdit Then
+            If MessageBox.Show("資料尚未儲存, 仍要離開本作業嗎?", "資料未儲存", MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2) = Windows.Forms.DialogResult.No Then
+                e.Cancel = True
+            End If
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Replaces the lines with those of the delivery note (銷貨管理明細), then works out the totals again.
+    ''' </summary>
+    Sub 載入銷貨明細(ByVal DeliveryNo As String)
+        Dim Lines As New DataTable
+        Dim LineAdapter As New SqlClient.SqlDataAdapter("SELECT * FROM 銷貨管理明細 WHERE 單據編號=@No ORDER BY 項次", TelverelConn)
+        LineAdapter.SelectCommand.Parameters.AddWithValue("@No", DeliveryNo)
+        LineAdapter.Fill(Lines)
+        With Ds.Tables("Details")
+            For I As Integer = .Rows.Count - 1 To 0 Step -1
+                .Rows(I).Delete()
+            Next
+            For Each Line As DataRow In Lines.Rows
+                Dim NewRow As DataRow = .NewRow
+                NewRow("ItemNo") = Line("項次")
+                NewRow("LabNo") = Line("印件編號")
+                NewRow("ProductName") = Line("品名")
+                NewRow("ReturnsQuantity") = Line("出貨數量")
+                NewRow("ValuationQuantity") = Line("請款數量")
+                NewRow("UnitPrice") = Line("單價")
+                NewRow("SubTotal") = Line("小計")
+                NewRow("Explain") = Line("備註")
+                .Rows.Add(NewRow)
+            Next
+        End With
+        計算(0)
     End Sub
 
 End Class

@@ -64,4 +64,40 @@ Module M001_StarModule
         If Value Is Nothing OrElse IsDBNull(Value) Then Return ""
         Return Value.ToString
     End Function
+
+    'F002_銷貨退回管理
+    ''' <summary>
+    ''' Fills the combo with the customers' short names (EL12.EL121) that start with Filter; "" lists all.
+    ''' </summary>
+    Public Sub LoadFactoryNameToComboxa(ByVal Combo As ComboBox, ByVal Filter As String)
+        Combo.Items.Clear()
+        Using Cmd As New SqlCommand("SELECT EL121 FROM EL12 WHERE EL121 LIKE @Filter ORDER BY EL121", TelverelConn)
+            Cmd.Parameters.AddWithValue("@Filter", Filter & "%")
+            Using Reader As SqlDataReader = Cmd.ExecuteReader
+                Do While Reader.Read
+                    Combo.Items.Add(NoNull(Reader("EL121")))
+                Loop
+            End Using
+        End Using
+    End Sub
+
+    ''' <summary>The salesperson (EL12.業務) of the customer with that short name; "" when none.</summary>
+    Public Function 取得業務名稱(ByVal CustomerName As String) As String
+        Using Cmd As New SqlCommand("SELECT 業務 FROM EL12 WHERE EL121=@Name", TelverelConn)
+            Cmd.Parameters.AddWithValue("@Name", CustomerName)
+            Return NoNull(Cmd.ExecuteScalar)
+        End Using
+    End Function
+
+    ''' <summary>Fills the combo with the delivery-note numbers (銷貨管理主表.單據編號), newest first.</summary>
+    Public Sub 載入銷貨單號清單(ByVal Combo As ComboBox)
+        Combo.Items.Clear()
+        Using Cmd As New SqlCommand("SELECT 單據編號 FROM 銷貨管理主表 ORDER BY 單據編號 DESC", TelverelConn)
+            Using Reader As SqlDataReader = Cmd.ExecuteReader
+                Do While Reader.Read
+                    Combo.Items.Add(NoNull(Reader("單據編號")))
+                Loop
+            End Using
+        End Using
+    End Sub
 End Module
