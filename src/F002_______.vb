@@ -594,10 +594,14 @@ Partial Public Class F002_銷貨退回管理
             CreateDetailsAdapter()
             CustomizeListGridView()
             CustomizeMyDataGridView()
+            ' Under Mono the grid takes its source before ReadDetil names the member (setting the source
+            ' clears the member), and its new-row placeholder once the columns are in and bound.
+            DGDetails.DataSource = Ds
             ContrlButtonStyls(False)
             S001_Load載入清單()
             StartFlage = False
             bnMoveLast_Click(Nothing, New System.EventArgs)
+            DGDetails.AllowUserToAddRows = True
         Catch ex As Exception
             MsgBox(ex.Message)
         End Try

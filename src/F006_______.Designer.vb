@@ -268,6 +268,7 @@ Partial Class F002_銷貨退回管理
         Me.ComboBox3.Name = "ComboBox3"
         Me.ComboBox3.Size = New System.Drawing.Size(120, 20)
         Me.ComboBox3.TabIndex = 0
+        Me.DGDetails.AllowUserToAddRows = False
         Me.DGDetails.Dock = System.Windows.Forms.DockStyle.Fill
         Me.DGDetails.Name = "DGDetails"
         Me.DGDetails.ReadOnly = True
