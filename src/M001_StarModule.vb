@@ -64,4 +64,16 @@ Module M001_StarModule
         If Value Is Nothing OrElse IsDBNull(Value) Then Return ""
         Return Value.ToString
     End Function
+
+    'F004_新增留言
+    ''' <summary>Fills the combo with the departments of the employees (EL17A.部門).</summary>
+    Public Sub 載入部門清單(ByVal Combox As ComboBox)
+        載入單一欄位清單(Combox, "EL17A", "部門")
+    End Sub
+
+    'F083_應收帳款查詢
+    ''' <summary>Fills the combo with the customers' short names (EL12.EL121), the names sales store in 客戶.</summary>
+    Public Sub LoadCustomNameToCombox(ByVal Combox As ComboBox)
+        載入單一欄位清單(Combox, "EL12", "EL121")
+    End Sub
 End Module
