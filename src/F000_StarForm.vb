@@ -50,7 +50,7 @@ Public Class F000_StarForm
             Case "107"
                 'F107_簡訊報表查詢.ShowDialog() 'staged: issue 11 brings this screen into the build
             Case "083"
-                'F083_應收帳款查詢.ShowDialog() 'staged: issue 11 brings this screen into the build
+                F083_應收帳款查詢.ShowDialog()
             Case Else
                 MsgBox("參數錯誤。")
         End Select

@@ -50,7 +50,11 @@ Public Module Ui
     ''' </summary>
     Public Sub ShowModal(f As Form, drive As Action(Of Form))
         Dim failure As Exception = Nothing
+        Dim started As Boolean
+        'Mono may raise Shown more than once; the step runs on the first.
         AddHandler f.Shown, Sub()
+                                If started Then Return
+                                started = True
                                 f.BeginInvoke(Sub()
                                                   Try
                                                       drive(f)

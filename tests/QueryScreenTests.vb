@@ -1,0 +1,83 @@
+Imports GarnoNor
+Imports CrystalDecisions.CrystalReports.Engine
+
+''' <summary>
+''' The receivables report (083), the SMS report (107) and the plate screen (300), shown as F000
+''' shows them (issue 11).
+''' </summary>
+Public Class QueryScreenTests
+    ''' <summary>Runs a step that opens the viewer; closes the viewer once shown and gives the report it held.</summary>
+    Private Shared Function Viewed(step1 As Action) As ReportDocument
+        Dim seen As ReportDocument = Nothing
+        Using t As New Timer With {.Interval = 50}
+            AddHandler t.Tick, Sub()
+                                   Dim v = Application.OpenForms.OfType(Of Frm_DeliveryReport2)().FirstOrDefault()
+                                   If v IsNot Nothing AndAlso v.Visible Then seen = v.CrystalReportViewer1.ReportSource : v.Close()
+                               End Sub
+            t.Start()
+            step1()
+        End Using
+        Return seen
+    End Function
+
+    Private Shared Function Text(report As ReportDocument, name As String) As String
+        Return CType(report.ReportDefinition.ReportObjects(name), TextObject).Text
+    End Function
+
+    Private Shared Function Column(report As ReportDocument, name As String) As Object()
+        Return report.DataSource.Rows.Cast(Of DataRow).Select(Function(r) r(name)).ToArray()
+    End Function
+
+    Private Shared Sub Receivables()
+        StandIn.Exec("DELETE FROM CompanyAccount; DELETE FROM EL12; DELETE FROM IsoNumber; DELETE FROM 銷貨管理主表; DELETE FROM 銷貨管理明細; DELETE FROM 銷貨退回主表; DELETE FROM 銷貨退回明細;" &
+                     "INSERT INTO CompanyAccount (CompanyNo, CompanyName, CompanySh) VALUES (N'C01', N'甲印刷股份有限公司', N'甲印刷'), (N'C02', N'乙印刷有限公司', N'乙印刷');" &
+                     "INSERT INTO EL12 (EL120, EL121, 客戶全銜) VALUES (N'K1', N'大同', N'大同股份有限公司'), (N'K2', N'小林', N'小林企業社');" &
+                     "INSERT INTO IsoNumber (ReportName, ReportIsoNumber) VALUES (N'應收帳款', N'ISO-083');" &
+                     "INSERT INTO 銷貨管理主表 (單據編號, 開單日期, 客戶, 結帳月份, 合計金額, 稅額, 應收金額) VALUES (N'S1', 20240505, N'大同', N'202405', 1000, 50, 1050), (N'S2', 20240610, N'小林', N'202406', 200, 10, 210), (N'S3', 20240710, N'大同', N'202407', 300, 15, 315);" &
+                     "INSERT INTO 銷貨管理明細 (單據編號, 品名, 請款數量, 單價, 小計) VALUES (N'S1', N'貼紙', 100, 10, 1000), (N'S2', N'標籤', 20, 10, 200), (N'S3', N'貼紙', 30, 10, 300);" &
+                     "INSERT INTO 銷貨退回主表 (單據編號, 開單日期, 客戶, 結帳月份, 合計金額, 稅額, 應退金額) VALUES (N'R1', 20240520, N'大同', N'202405', 100, 5, 105);" &
+                     "INSERT INTO 銷貨退回明細 (單據編號, 品名, 計價數量, 單價, 小計) VALUES (N'R1', N'貼紙', 10, 10, 100)")
+    End Sub
+
+    ''' <summary>Shows 083 as F000 does, fills it and presses OK; gives the report the viewer was handed.</summary>
+    Private Shared Function Receivable(company As String, customer As String, fromMonth As Date, toMonth As Date) As ReportDocument
+        Dim report As ReportDocument = Nothing
+        Dim shortName As String = ""
+        Ui.ShowModal(GarnoNor.My.MyProject.Forms.F083_應收帳款查詢, Sub(f)
+                                                             Dim q = CType(f, F083_應收帳款查詢)
+                                                             Assert.Equal({"大同", "小林"}, q.ComboBox2.Items.Cast(Of String).ToArray())
+                                                             If company <> "" Then q.CombCompanyNo.SelectedItem = company
+                                                             shortName = q.Label2.Text
+                                                             q.ComboBox2.Text = customer
+                                                             q.DateTimePicker1.Value = fromMonth
+                                                             q.DateTimePicker2.Value = toMonth
+                                                             report = Viewed(Sub() q.OK_Button.PerformClick())
+                                                         End Sub)
+        If company <> "" Then Assert.Equal("甲印刷", shortName)
+        Return report
+    End Function
+
+    <Fact>
+    Public Sub Receivables_of_one_customer_list_its_sales_and_returns_of_the_months()
+        Receivables()
+        StandIn.Login()
+        Dim report = Receivable("C01", "大同", #5/1/2024#, #6/30/2024#)
+        Assert.IsType(Of P014_應收帳款查詢)(report)
+        Assert.Equal({"測試公司", "2024/05 ~ 2024/06", "ISO-083"}, {Text(report, "CompanyText"), Text(report, "Text23"), Text(report, "txtIsoNumber")})
+        Assert.Equal({"S1", "R1"}, Column(report, "單據編號"))
+        Assert.Equal(New Object() {1000.0, -100.0}, Column(report, "小計1"))
+        Assert.Equal({"大同股份有限公司", "大同股份有限公司"}, Column(report, "客戶全銜"))
+        Assert.Empty(Ui.Texts)
+    End Sub
+
+    <Fact>
+    Public Sub Receivables_without_a_customer_take_all_and_a_reversed_month_range_gives_an_empty_report()
+        Receivables()
+        StandIn.Login()
+        Assert.Equal({"S1", "S2", "R1"}, Column(Receivable("", "", #5/1/2024#, #6/1/2024#), "單據編號"))
+        Dim report = Receivable("", "", #7/1/2024#, #5/1/2024#)
+        Assert.Equal(0, report.DataSource.Rows.Count)
+        Assert.Equal("2024/07 ~ 2024/05", Text(report, "Text23"))
+        Assert.Empty(Ui.Texts)
+    End Sub
+End Class
