@@ -64,4 +64,191 @@ Module M001_StarModule
         If Value Is Nothing OrElse IsDBNull(Value) Then Return ""
         Return Value.ToString
     End Function
+
+    ''' <summary>
+    ''' Fills table TableName of ds from SQL (ds is created when the caller passes Nothing) and
+    ''' returns that table. Rows are added to those already there: callers clear old rows
+    ''' themselves. An error goes up to the caller, whose Catch shows it.
+    ''' </summary>
+    Public Function GetDataTable(ByVal SQL As String, ByRef ds As DataSet, ByVal TableName As String) As DataTable
+        If ds Is Nothing Then ds = New DataSet
+        If SqlVerFlag = True Then
+            Using da As New SqlDataAdapter(SQL, PrivomexSourceString)
+                da.Fill(ds, TableName)
+            End Using
+        Else
+            Dim builder As New OleDb.OleDbConnectionStringBuilder
+            builder.Provider = "Microsoft.Jet.OLEDB.4.0"
+            builder.DataSource = PrivomexSourceString
+            Using da As New OleDbDataAdapter(SQL, builder.ConnectionString)
+                da.Fill(ds, TableName)
+            End Using
+        End If
+        Return ds.Tables(TableName)
+    End Function
+
+    ''' <summary>
+    ''' Runs one statement on a connection of its own, outside any transaction. False means it
+    ''' failed and the message has been shown.
+    ''' </summary>
+    Public Function SqlCommandFun(ByVal ST As String) As Boolean
+        Try
+            If SqlVerFlag = True Then
+                Using Conn As New SqlConnection(PrivomexSourceString)
+                    Conn.Open()
+                    Dim MyCommand As New SqlCommand(ST, Conn)
+                    MyCommand.ExecuteNonQuery()
+                End Using
+            Else
+                Dim builder As New OleDb.OleDbConnectionStringBuilder
+                builder.Provider = "Microsoft.Jet.OLEDB.4.0"
+                builder.DataSource = PrivomexSourceString
+                Using Conn As New OleDbConnection(builder.ConnectionString)
+                    Conn.Open()
+                    Dim MyCommand As New OleDbCommand(ST, Conn)
+                    MyCommand.ExecuteNonQuery()
+                End Using
+            End If
+            Return True
+        Catch ex As Exception
+            MsgBox(ex.Message)
+            Return False
+        End Try
+    End Function
+
+    ''' <summary>
+    ''' The placeholder of the I-th value of a query: SqlClient binds parameters by name, Jet
+    ''' OleDb by position to "?".
+    ''' </summary>
+    Private Function 參數(ByVal I As Integer) As String
+        Return If(SqlVerFlag = True, "@P" & I, "?")
+    End Function
+
+    ''' <summary>
+    ''' Runs SQL on a connection of its own, with Values bound in order to 參數(0), 參數(1)...,
+    ''' and returns the rows.
+    ''' </summary>
+    Private Function 參數查詢(ByVal SQL As String, ByVal ParamArray Values() As Object) As DataTable
+        Dim dt As New DataTable
+        If SqlVerFlag = True Then
+            Using da As New SqlDataAdapter(SQL, PrivomexSourceString)
+                For I As Integer = 0 To Values.Length - 1
+                    da.SelectCommand.Parameters.AddWithValue(參數(I), Values(I))
+                Next
+                da.Fill(dt)
+            End Using
+        Else
+            Dim builder As New OleDb.OleDbConnectionStringBuilder
+            builder.Provider = "Microsoft.Jet.OLEDB.4.0"
+            builder.DataSource = PrivomexSourceString
+            Using da As New OleDbDataAdapter(SQL, builder.ConnectionString)
+                For I As Integer = 0 To Values.Length - 1
+                    da.SelectCommand.Parameters.AddWithValue(參數(I), Values(I))
+                Next
+                da.Fill(dt)
+            End Using
+        End If
+        Return dt
+    End Function
+
+    ''' <summary>
+    ''' The next document number of TabName: FirstNo followed by an eight-digit running number,
+    ''' one more than the highest number with that prefix (RT00000001, RT00000002, ...), so a new
+    ''' number sorts as text after every earlier one. With no prefix there is no automatic
+    ''' numbering and it returns "". It reads on a connection of its own, because the callers
+    ''' hold a transaction open on the shared one; an error goes up to the caller, which rolls
+    ''' its transaction back.
+    ''' </summary>
+    Public Function 取得新編號(ByVal TabName As String, ByVal IDField As String, ByVal FirstNo As String) As String
+        If FirstNo = "" Then Return ""
+        Dim dt As DataTable = 參數查詢("SELECT MAX(" & IDField & ") FROM " & TabName & " WHERE " & IDField & " LIKE " & 參數(0), FirstNo & "%")
+        Dim LastNo As String = NoNull(dt.Rows(0).Item(0))
+        Return FirstNo & Format(Val(Mid(LastNo, Len(FirstNo) + 1)) + 1, "00000000")
+    End Function
+
+    ''' <summary>
+    ''' True when a row of TabName other than the one whose TsnField is Tsn already holds ID in
+    ''' Field. A record not yet saved has Tsn 0, so any row holding the number counts.
+    ''' </summary>
+    Public Function 編號是否重複(ByVal TabName As String, ByVal Field As String, ByVal TsnField As String, ByVal ID As String, ByVal Tsn As Long) As Boolean
+        Dim dt As DataTable = 參數查詢("SELECT COUNT(*) FROM " & TabName & " WHERE " & Field & " = " & 參數(0) & " AND " & TsnField & " <> " & 參數(1), ID, Tsn)
+        Return Val(NoNull(dt.Rows(0).Item(0))) > 0
+    End Function
+
+    ''' <summary>
+    ''' The same check in the order F041 calls it: the number, the field, the table, the row's Tsn.
+    ''' </summary>
+    Public Function 編號是否重複(ByVal ID As String, ByVal Field As String, ByVal TabName As String, ByVal Tsn As Long) As Boolean
+        Return 編號是否重複(TabName, Field, "Tsn", ID, Tsn)
+    End Function
+
+    ''' <summary>
+    ''' True when UserName holds right RightName in the program, found in UserRights under the
+    ''' program's name or its simplified-Chinese name. With ShowMessage the user is told when not.
+    ''' </summary>
+    Public Function GetUserAdmission(ByVal ProgramName As String, ByVal ProgramNameS As String, ByVal RightName As String, ByVal ShowMessage As Boolean) As Boolean
+        Try
+            Dim dt As DataTable = 參數查詢("SELECT COUNT(*) FROM UserRights WHERE UserName = " & 參數(0) & " AND (ProgramName = " & 參數(1) & " OR ProgramName = " & 參數(2) & ") AND RightName = " & 參數(3), UserName, ProgramName, ProgramNameS, RightName)
+            If Val(NoNull(dt.Rows(0).Item(0))) > 0 Then Return True
+            If ShowMessage Then MsgBox("您沒有「" & ProgramName & "」的「" & RightName & "」權限。")
+            Return False
+        Catch ex As Exception
+            MsgBox(ex.Message)
+            Return False
+        End Try
+    End Function
+
+    ''' <summary>
+    ''' Rounds Value to Digits places. Mode is the rule for a half, as Math.Round numbers it:
+    ''' 0 rounds a half to the even digit (2.5 gives 2, 3.5 gives 4); the line amounts and
+    ''' differences use it, so that over many lines the halves do not all go one way.
+    ''' 1 rounds a half away from zero (2.5 gives 3, -2.5 gives -3), the usual commercial
+    ''' rounding; the tax amounts and percentages use it.
+    ''' The value goes through Decimal, so a half stored as a binary fraction (1.005) is still
+    ''' rounded as a half.
+    ''' </summary>
+    Public Function RoundA(ByVal Value As Double, ByVal Digits As Integer, ByVal Mode As Integer) As Double
+        Return CDbl(Math.Round(CDec(Value), Digits, CType(Mode, MidpointRounding)))
+    End Function
+
+    ''' <summary>
+    ''' Fills List (a ListBox or ComboBox) with the names of the employees of Department, or of
+    ''' all employees when Department is "", clearing it first.
+    ''' </summary>
+    Public Sub 載入員工資料(ByVal List As Object, ByVal Department As String)
+        Try
+            List.Items.Clear()
+            Dim dt As DataTable
+            If Department = "" Then
+                dt = 參數查詢("SELECT EL17A2 FROM EL17A ORDER BY EL17A0")
+            Else
+                dt = 參數查詢("SELECT EL17A2 FROM EL17A WHERE 部門 = " & 參數(0) & " ORDER BY EL17A0", Department)
+            End If
+            For Each Row As DataRow In dt.Rows
+                List.Items.Add(NoNull(Row.Item("EL17A2")))
+            Next
+        Catch ex As Exception
+            MsgBox(ex.Message)
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' The stored number of an invoice kind, in the order F002 offers them; 0 for any other text.
+    ''' </summary>
+    Public Function 發票狀況ToInt(ByVal Str As String) As Integer
+        Select Case Str.Trim
+            Case "隨貨附發票"
+                Return 1
+            Case "月結開發票"
+                Return 2
+            Case "隨訂單開發票"
+                Return 3
+            Case "不開發票"
+                Return 4
+            Case "自訂發票"
+                Return 5
+            Case Else
+                Return 0
+        End Select
+    End Function
 End Module
