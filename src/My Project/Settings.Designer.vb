@@ -39,6 +39,66 @@ Namespace My
                 Me("AccessFolder") = value
             End Set
         End Property
+
+        'F127: the sort chosen for its list, kept when the screen closes.
+        <Global.System.Configuration.UserScopedSettingAttribute(), _
+         Global.System.Configuration.DefaultSettingValueAttribute("單據編號")> _
+        Public Property MT_ListSort() As String
+            Get
+                Return CType(Me("MT_ListSort"), String)
+            End Get
+            Set(ByVal value As String)
+                Me("MT_ListSort") = value
+            End Set
+        End Property
+
+        'F127: the width of its list panel, kept when the screen closes (the designer's 209).
+        <Global.System.Configuration.UserScopedSettingAttribute(), _
+         Global.System.Configuration.DefaultSettingValueAttribute("209")> _
+        Public Property PD_SplitterDistance() As Integer
+            Get
+                Return CType(Me("PD_SplitterDistance"), Integer)
+            End Get
+            Set(ByVal value As Integer)
+                Me("PD_SplitterDistance") = value
+            End Set
+        End Property
+
+        'F041: the sort of its invoice list.
+        <Global.System.Configuration.UserScopedSettingAttribute(), _
+         Global.System.Configuration.DefaultSettingValueAttribute("發票號碼")> _
+        Public Property Inv_ListSort() As String
+            Get
+                Return CType(Me("Inv_ListSort"), String)
+            End Get
+            Set(ByVal value As String)
+                Me("Inv_ListSort") = value
+            End Set
+        End Property
+
+        'F041: the width of its list panel.
+        <Global.System.Configuration.UserScopedSettingAttribute(), _
+         Global.System.Configuration.DefaultSettingValueAttribute("209")> _
+        Public Property Inv_SplitterDistance() As Integer
+            Get
+                Return CType(Me("Inv_SplitterDistance"), Integer)
+            End Get
+            Set(ByVal value As Integer)
+                Me("Inv_SplitterDistance") = value
+            End Set
+        End Property
+
+        'False: the screens give their tool tips the program's balloon style (工具提示樣式).
+        <Global.System.Configuration.UserScopedSettingAttribute(), _
+         Global.System.Configuration.DefaultSettingValueAttribute("False")> _
+        Public Property ToolTipStype() As Boolean
+            Get
+                Return CType(Me("ToolTipStype"), Boolean)
+            End Get
+            Set(ByVal value As Boolean)
+                Me("ToolTipStype") = value
+            End Set
+        End Property
     End Class
 End Namespace
 
