@@ -12,11 +12,11 @@ Public Class F000_StarForm
             Case "003"
                 F003_獎金規則設定.ShowDialog()
             Case "004"
-                'F004_新增留言.ShowDialog() 'staged: issue 11 brings this screen into the build
+                F004_新增留言.ShowDialog()
                 Me.Close()
                 Me.Dispose()
             Case "005"
-                'F025_歷史訊息.ShowDialog() 'staged: issue 11 brings this screen into the build
+                F025_歷史訊息.ShowDialog()
             Case "006"
                 F005_會計傳票.ShowDialog()
             Case "007"
@@ -44,11 +44,11 @@ Public Class F000_StarForm
             Case "137"
                 F137_公司基本資料設定.ShowDialog()
             Case "300"
-                'K001_製版管理系統.ShowDialog() 'staged: issue 11 brings this screen into the build
+                K001_製版管理系統.ShowDialog()
             Case "096"
                 F096_物料基資.ShowDialog()
             Case "107"
-                'F107_簡訊報表查詢.ShowDialog() 'staged: issue 11 brings this screen into the build
+                F107_簡訊報表查詢.ShowDialog()
             Case "083"
                 F083_應收帳款查詢.ShowDialog()
             Case Else

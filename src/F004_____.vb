@@ -86,6 +86,7 @@ Public Class F004_新增留言
             I = Me.lstSelected.Items.Add(Me.lstAll.Items.Item(int1))
         Next
         Me.lstAll.Items.Clear()
+        Me.Button5.Enabled = Me.lstSelected.Items.Count > 0
         Me.lstSelected.SelectedIndex = 0
     End Sub
 #End Region
@@ -94,7 +95,7 @@ Public Class F004_新增留言
     Private Sub Button3_Click(sender As System.Object, e As System.EventArgs) Handles Button3.Click
         On Error Resume Next
         Dim int1 As Integer
-        If lstSelected.SelectedIndex = 0 Then
+        If lstSelected.Items.Count = 0 Then
             Me.Button5.Enabled = False
         Else
             Me.Button5.Enabled = True
@@ -103,8 +104,8 @@ Public Class F004_新增留言
             lstSelected.Items.RemoveAt(int1)
             lstAll.SelectedIndex = i
 
-            If (Me.lstSelected.SelectedIndex > 0) Then
-                If (int1 > (Me.lstSelected.SelectedIndex - 1)) Then
+            If (Me.lstSelected.Items.Count > 0) Then
+                If (int1 > (Me.lstSelected.Items.Count - 1)) Then
                     Me.lstSelected.SelectedIndex = (int1 - 1)
                 Else
                     Me.lstSelected.SelectedIndex = int1
@@ -112,7 +113,7 @@ Public Class F004_新增留言
             End If
 
 
-            If Me.lstSelected.SelectedIndex > 0 Then
+            If Me.lstSelected.Items.Count > 0 Then
                 Me.Button5.Enabled = True
             Else
                 Me.Button5.Enabled = False
