@@ -88,13 +88,13 @@ Public Class F025_歷史訊息
     If RadioButton1.Checked Then
       SelD = Format(Now, "yyyy/MM/dd")
     ElseIf RadioButton2.Checked Then
-      SelD = DateAdd("d", -1, SD)
+      SelD = Format(DateAdd("d", -1, SD), "yyyy/MM/dd")
     ElseIf RadioButton3.Checked Then
-      SelD = DateAdd("d", -3, SD)
+      SelD = Format(DateAdd("d", -3, SD), "yyyy/MM/dd")
     ElseIf RadioButton4.Checked Then
-      SelD = DateAdd("d", -7, SD)
+      SelD = Format(DateAdd("d", -7, SD), "yyyy/MM/dd")
     Else
-      SelD = DateAdd("d", -365, SD)
+      SelD = Format(DateAdd("d", -365, SD), "yyyy/MM/dd")
     End If
     If SqlVerFlag Then
       ' SQL Server compares text: removing the slashes gives yyyyMMdd, the same form CONVERT style
