@@ -43,6 +43,7 @@ Public Class QueryScreenTests
     Private Shared Function Receivable(company As String, customer As String, fromMonth As Date, toMonth As Date) As ReportDocument
         Dim report As ReportDocument = Nothing
         Dim shortName As String = ""
+        GarnoNor.My.MyProject.Forms.F083_應收帳款查詢 = Nothing  'a fresh screen, as F000 shows it once
         Ui.ShowModal(GarnoNor.My.MyProject.Forms.F083_應收帳款查詢, Sub(f)
                                                              Dim q = CType(f, F083_應收帳款查詢)
                                                              Assert.Equal({"大同", "小林"}, q.ComboBox2.Items.Cast(Of String).ToArray())
@@ -78,6 +79,56 @@ Public Class QueryScreenTests
         Dim report = Receivable("", "", #7/1/2024#, #5/1/2024#)
         Assert.Equal(0, report.DataSource.Rows.Count)
         Assert.Equal("2024/07 ~ 2024/05", Text(report, "Text23"))
+        Assert.Empty(Ui.Texts)
+    End Sub
+
+    ''' <summary>Shows 107 as F000 does, fills it and presses OK; gives the report the viewer was handed.</summary>
+    Private Shared Function Sms(sender As String, fromDay As Date, toDay As Date) As ReportDocument
+        Dim report As ReportDocument = Nothing
+        GarnoNor.My.MyProject.Forms.F107_簡訊報表查詢 = Nothing  'a fresh screen, as F000 shows it once
+        Ui.ShowModal(GarnoNor.My.MyProject.Forms.F107_簡訊報表查詢, Sub(f)
+                                                             Dim q = CType(f, F107_簡訊報表查詢)
+                                                             q.ComboBox1.Text = sender
+                                                             q.DateTimePicker1.Value = fromDay
+                                                             q.DateTimePicker2.Value = toDay
+                                                             report = Viewed(Sub() q.OK_Button.PerformClick())
+                                                             Assert.False(q.Visible)
+                                                         End Sub)
+        Return report
+    End Function
+
+    <Fact>
+    Public Sub The_SMS_report_lists_the_messages_of_the_days_and_of_one_sender_when_given()
+        StandIn.Exec("DELETE FROM D138_NewBrief; INSERT INTO D138_NewBrief (SendUser, Subject, SendDate) VALUES " &
+                     "(N'王小明', N'a', '2024/05/01 09:00:00'), (N'李大華', N'b', '2024/05/31 23:30:00'), (N'王小明', N'c', '2024/04/30 23:59:00'), (N'王小明', N'd', '2024/06/01 00:00:00'), (N'王小明', N'e', '2024/05/10 08:00:00')")
+        StandIn.Login()
+        Dim report = Sms("王小明", #5/1/2024#, #5/31/2024#)
+        Assert.IsType(Of P048_簡訊報表)(report)
+        Assert.Equal({"a", "e"}, Column(report, "Subject"))
+        Assert.Equal({"測試公司", "發訊者: 王小明  日期: 2024/05/01 00:00:00 ~ 2024/05/31 23:59:59"}, {Text(report, "CompanyText"), Text(report, "Text8")})
+        Assert.Equal({"a", "e", "b"}, Column(Sms("", #5/1/2024#, #5/31/2024#), "Subject"))
+        Assert.Empty(Ui.Texts)
+    End Sub
+
+    <Fact>
+    Public Sub The_plate_screen_opens_on_the_last_bonus_document_or_on_none()
+        StandIn.Exec("DELETE FROM 獎金管理主表; INSERT INTO 獎金管理主表 (單據編號, 建檔者, 建檔日期, 修改者, 修改日期) VALUES " &
+                     "(N'PS00000002', N'陳美玲', 20240514, N'林志強', 20240515), (N'PS00000001', N'王小明', 20240401, N'李大華', 20240402)")
+        StandIn.Login()
+        GarnoNor.My.MyProject.Forms.K001_製版管理系統 = Nothing  'a fresh screen, as F000 shows it once
+        Ui.ShowModal(GarnoNor.My.MyProject.Forms.K001_製版管理系統, Sub(f)
+                                                            Dim k = CType(f, K001_製版管理系統)
+                                                            Assert.Equal({"PS00000002", "陳美玲", "20240514", "林志強", "20240515"},
+                                                                         {k.bnPosition.Text, k.TxtCreateUser.Text, k.txtCreateDate.Text, k.txtModiftUser.Text, k.txtModifyDate.Text})
+                                                        End Sub)
+        StandIn.Exec("DELETE FROM 獎金管理主表")
+        GarnoNor.My.MyProject.Forms.K001_製版管理系統 = Nothing  'a fresh screen, as F000 shows it once
+        Ui.ShowModal(GarnoNor.My.MyProject.Forms.K001_製版管理系統, Sub(f)
+                                                            Dim k = CType(f, K001_製版管理系統)
+                                                            Assert.True(k.Visible)
+                                                            Assert.Equal("0", k.bnPosition.Text)  'the designer's text: no document opened
+                                                            Assert.False(k.bnEdit.Enabled)
+                                                        End Sub)
         Assert.Empty(Ui.Texts)
     End Sub
 End Class
