@@ -6,7 +6,7 @@
 ''' </summary>
 Public Module Launcher
     Public Sub Main(args As String())
-        If Environment.GetEnvironmentVariable("GARNONOR_SQL") IsNot Nothing Then GarnoNor.My.Settings.SqlServerSource = Environment.GetEnvironmentVariable("GARNONOR_SQL")
+        If Environment.GetEnvironmentVariable("GARNONOR_SQL") IsNot Nothing Then GarnoNor.My.Settings.Item("SqlServerSource") = Environment.GetEnvironmentVariable("GARNONOR_SQL")
         Dim seen As New HashSet(Of Form)
         Dim watch As New Timer With {.Interval = 100}
         AddHandler watch.Tick, Sub()

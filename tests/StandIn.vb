@@ -54,7 +54,7 @@ Public Module StandIn
     Public Sub Login(Optional user As String = "tester", Optional company As String = "測試公司")
         Start()
         Ui.Reset()
-        GarnoNor.My.Settings.SqlServerSource = Source
+        GarnoNor.My.Settings.Item("SqlServerSource") = Source
         GarnoNor.SqlVerFlag = True
         GarnoNor.CompanyName1 = company
         GarnoNor.UserName = user

@@ -17,27 +17,21 @@ Namespace My
         End Property
 
         'SQL Server: a connection string without a catalog; F000 appends ";Initial catalog=…;".
-        <Global.System.Configuration.UserScopedSettingAttribute(), _
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(), _
          Global.System.Configuration.DefaultSettingValueAttribute("Data Source=127.0.0.1,14330;User ID=sa;Password=garnonor")> _
-        Public Property SqlServerSource() As String
+        Public ReadOnly Property SqlServerSource() As String
             Get
                 Return CType(Me("SqlServerSource"), String)
             End Get
-            Set(ByVal value As String)
-                Me("SqlServerSource") = value
-            End Set
         End Property
 
         'Access: the folder that holds PrintWorks.mdb and the other .mdb files.
-        <Global.System.Configuration.UserScopedSettingAttribute(), _
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(), _
          Global.System.Configuration.DefaultSettingValueAttribute(".\")> _
-        Public Property AccessFolder() As String
+        Public ReadOnly Property AccessFolder() As String
             Get
                 Return CType(Me("AccessFolder"), String)
             End Get
-            Set(ByVal value As String)
-                Me("AccessFolder") = value
-            End Set
         End Property
 
         'F127: the sort chosen for its list, kept when the screen closes.
