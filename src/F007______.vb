@@ -113,9 +113,10 @@ Public Class F007_分類帳報表
                     System.Windows.Forms.Application.DoEvents()
                     TotalBorrow = 0
                     TotalLender = 0
-                    ' Opening balance for this account. LendingType True means a debit-normal
-                    ' account ("借"), otherwise credit-normal ("貸").
+                    ' Opening balance for this account: its own side less the other side.
+                    ' LendingType True means a debit-normal account ("借"), otherwise credit-normal ("貸").
                     LLender = 取得科目合計(IIf(SqlMDRea.Item("LendingType") = True, "借", "貸"), NoNull(SqlMDRea.Item("AccountCode")), DateBelow, DateAbove, BeginYear - 1)
+                    LLender -= 取得科目合計(IIf(SqlMDRea.Item("LendingType") = True, "貸", "借"), NoNull(SqlMDRea.Item("AccountCode")), DateBelow, DateAbove, BeginYear - 1)
                     BorrowStr = " And (D004_Subpoena_Details.SubjectCode like  @SubjectCode ) "
                     ' Dates are inlined as yyyyMMdd numbers, e.g. 2024/03/01 becomes 20240301.
                     ' Sorting by SubjectCode first keeps each subject's entries together, which
@@ -204,9 +205,9 @@ Public Class F007_分類帳報表
                             System.Windows.Forms.Application.DoEvents()
                         Loop
                         ' An account with no entries in the range still shows an opening row, but
-                        ' only when its balance is above zero.
+                        ' only when its balance is not zero.
                         If Not AccCounter Then
-                            If LLender > 0 Then
+                            If LLender <> 0 Then
                                 SubjectCoden = NoNull(SqlMDRea.Item("AccountCode"))
                                 Dim rowx As DataRow = APJDT.NewRow
                                 Dim rowy As DataRow = APJDT.NewRow

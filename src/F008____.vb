@@ -389,7 +389,7 @@ Public Class F008_損益表
         NewItem("Title") = "04 營業外收入與費用"
         NewItem("Title2") = "營業外收入費用合計"
 
-        NewItem("TotalAmount3") = 營業外收入與費用
+        NewItem("TotalAmount2") = 營業外收入與費用
         ' Pre-tax profit is operating profit plus the non-operating net, e.g. 170 + 30 = 200; this
         ' is the value TotalAmount3 holds when the row is added.
         Dim 當期受益總計 As Decimal = Decimal.Add(Decimal.Subtract(Decimal.Subtract(營業收入淨額, 當期營業毛損), 當期營業費用), 營業外收入與費用)
@@ -471,7 +471,7 @@ Public Class F008_損益表
         NewItem("Amount1") = Borrow
         NewItem("Amount2") = Amount5
         NewItem("Title2") = "所得稅費用合計"
-        NewItem("TotalAmount3") = 所得稅費用
+        NewItem("TotalAmount2") = 所得稅費用
         If 營業收入淨額 <> 0 Then
             NewItem("Per_Cent") = RoundA(Convert.ToDouble(Decimal.Multiply(Decimal.Divide(所得稅費用, 營業收入淨額), 100)), 2, 1)
         End If
