@@ -22,9 +22,9 @@ Public Class F000_StarForm
             Case "007"
                 F005_閱讀留言.ShowDialog()
             Case "008"
-                'F006_日記帳報表.ShowDialog() 'staged: issue 6 brings this screen into the build
+                F006_日記帳報表.ShowDialog()
             Case "009"
-                'F007_分類帳報表.ShowDialog() 'staged: issue 6 brings this screen into the build
+                F007_分類帳報表.ShowDialog()
             Case "010"
                 'F010_產品盤點調整.ShowDialog() 'staged: issue 5 brings this screen into the build
             Case "011"

@@ -1,0 +1,158 @@
+Imports GarnoNor
+Imports CrystalDecisions.CrystalReports.Engine
+
+''' <summary>
+''' The query dialogs of issue 6 (A001_DialogFrmBase): the journal (008), the ledger (009), the
+''' income statement (011) and the bonus report (013), each shown as F000 shows it, filled, and OK
+''' pressed; then what the report viewer was given.
+''' </summary>
+Public Class AccountingReportTests
+    ''' <summary>
+    ''' Shows the dialog modally, sets the range (and the subject and account), presses OK, and gives
+    ''' the report that the viewer held when it opened (Nothing when it did not open).
+    ''' </summary>
+    Private Function Run(f As A001_DialogFrmBase, d1 As Date, d2 As Date, Optional subject As String = "", Optional account As String = "") As ReportDocument
+        Dim viewer = GarnoNor.My.MyProject.Forms.Frm_DeliveryReport2
+        viewer.CrystalReportViewer1.ReportSource = Nothing
+        Dim seen As ReportDocument = Nothing
+        Using t As New Timer With {.Interval = 50}
+            AddHandler t.Tick, Sub()
+                                   If viewer.Visible Then seen = viewer.CrystalReportViewer1.ReportSource : viewer.Close()
+                               End Sub
+            t.Start()
+            Ui.ShowModal(f, Sub(x)
+                                f.DateTimePicker1.Value = d1
+                                f.DateTimePicker2.Value = d2
+                                If subject <> "" Then f.ComboBox1.Text = subject
+                                If account <> "" Then f.ComboBox2.Text = account
+                                f.OK_Button.PerformClick()
+                            End Sub)
+        End Using
+        Assert.Equal(DialogResult.OK, f.DialogResult)
+        f.Dispose()
+        Return seen
+    End Function
+
+    Private Shared Function Text(report As ReportDocument, name As String) As String
+        Return CType(report.ReportDefinition.ReportObjects(name), TextObject).Text
+    End Function
+
+    Private Shared Function Column(report As ReportDocument, name As String) As Object()
+        Return report.DataSource.Rows.Cast(Of DataRow).Select(Function(r) If(IsDBNull(r(name)), Nothing, r(name))).ToArray()
+    End Function
+
+    ''' <summary>The lines of a report as "code explain amount1 amount2 balance".</summary>
+    Private Shared Function Lines(report As ReportDocument) As String()
+        Return report.DataSource.Rows.Cast(Of DataRow).Select(Function(r) String.Join(" ", {r("SubjectCode"), r("Explain1"), r("Amount1"), r("Amount2"), r("T餘額")}.Select(Function(v) If(IsDBNull(v), "", v.ToString)))).ToArray()
+    End Function
+
+    ''' <summary>
+    ''' A chart of accounts and vouchers: cash (1101, debit-normal) and payables (2101,
+    ''' credit-normal) move on both sides before and inside March 2024; the bank (1102) has no
+    ''' vouchers; then revenue, returns, cost, expense, non-operating and tax in March.
+    ''' </summary>
+    Private Shared Sub Books(Optional catalog As String = "Printworks")
+        If catalog = "Printworks" Then
+            StandIn.Exec("DELETE FROM D001_AccountingSubject;" &
+                "INSERT INTO D001_AccountingSubject (AccountCode, AccountTitle, LendingType, ControlSubject, SubjectType) VALUES " &
+                "(N'11', N'流動資產', -1, -1, 1), (N'1101', N'現金', -1, 0, 0), (N'1102', N'銀行存款', -1, 0, 0), (N'2101', N'應付帳款', 0, 0, 0)," &
+                "(N'4101', N'銷貨收入', 0, 0, 0), (N'4102', N'銷貨退回', -1, 0, 0), (N'5101', N'進貨', -1, 0, 0), (N'6101', N'薪資支出', -1, 0, 0)," &
+                "(N'7101', N'利息收入', 0, 0, 0), (N'7201', N'利息費用', -1, 0, 0), (N'8101', N'所得稅費用', -1, 0, 0)")
+        End If
+        StandIn.Exec("DELETE FROM D004_Subpoena_Main; DELETE FROM D004_Subpoena_Details;" &
+            "INSERT INTO D004_Subpoena_Main (SubpoenaNo, SubpoenaDate, SubpoenaType, AccNo, Explain) VALUES " &
+            "(N'V01', 20240115, N'轉帳', N'A1', N'賒帳'), (N'V02', 20240229, N'現金', N'A1', N'付款'), (N'V03', 20240301, N'現金', N'A1', N'銷貨')," &
+            "(N'V04', 20240310, N'現金', N'A2', N'進貨'), (N'V05', 20240331, N'轉帳', N'A1', N'月底'), (N'V06', 20240401, N'現金', N'A1', N'四月');" &
+            "INSERT INTO D004_Subpoena_Details (SubpoenaNo, ItemNo, SubjectCode, SubjectName, Borrow, Amount, Explain) VALUES " &
+            "(N'V01', 1, N'1101', N'現金', N'借', 1000, N'存入'), (N'V01', 2, N'2101', N'應付帳款', N'貸', 1000, N'賒帳')," &
+            "(N'V02', 1, N'2101', N'應付帳款', N'借', 300, N'付款'), (N'V02', 2, N'1101', N'現金', N'貸', 300, N'付款')," &
+            "(N'V03', 1, N'1101', N'現金', N'借', 1000, N'收現'), (N'V03', 2, N'4101', N'銷貨收入', N'貸', 1000, N'銷貨')," &
+            "(N'V03', 3, N'4102', N'銷貨退回', N'借', 50, N'退回'), (N'V03', 4, N'1101', N'現金', N'貸', 50, N'退款')," &
+            "(N'V04', 1, N'5101', N'進貨', N'借', 600, N'進貨'), (N'V04', 2, N'1101', N'現金', N'貸', 600, N'付現')," &
+            "(N'V05', 1, N'6101', N'薪資支出', N'借', 200, N'薪資'), (N'V05', 2, N'2101', N'應付帳款', N'貸', 200, N'未付')," &
+            "(N'V05', 3, N'1101', N'現金', N'借', 50, N'利息'), (N'V05', 4, N'7101', N'利息收入', N'貸', 50, N'利息')," &
+            "(N'V05', 5, N'7201', N'利息費用', N'借', 20, N'利息'), (N'V05', 6, N'8101', N'所得稅費用', N'借', 40, N'稅')," &
+            "(N'V05', 7, N'1101', N'現金', N'貸', 60, N'付現')," &
+            "(N'V06', 1, N'1101', N'現金', N'借', 999, N'四月'), (N'V06', 2, N'4101', N'銷貨收入', N'貸', 999, N'四月')", catalog)
+    End Sub
+
+    <Fact>
+    Public Sub The_ledger_shows_each_account_from_its_opening_balance_with_a_running_balance()
+        Books()
+        StandIn.Login()
+        Dim report = Run(New F007_分類帳報表, #3/1/2024#, #3/31/2024#, account:="A1")
+        Assert.IsType(Of P014_CrystalReport)(report)
+        Assert.Equal({"測試公司", CStr(#3/1/2024#) & " ~ " & CStr(#3/31/2024#), "A1"}, {Text(report, "CompanyText"), Text(report, "FindText"), Text(report, "AccNo1")})
+        Assert.Equal({"1101 期初   700", "1101 收現 1000  1700", "1101 退款  50 1650", "1101 付現  600 1050", "1101 利息 50  1100", "1101 付現  60 1040",
+                      "2101 期初   700", "2101 未付  200 900",
+                      "4101 期初   0", "4101 銷貨  1000 1000", "4102 期初   0", "4102 退回 50  50", "5101 期初   0", "5101 進貨 600  600",
+                      "6101 期初   0", "6101 薪資 200  200", "7101 期初   0", "7101 利息  50 50", "7201 期初   0", "7201 利息 20  20",
+                      "8101 期初   0", "8101 稅 40  40"}, Lines(report))
+        Assert.Equal({"V03", "20240301"}, {Column(report, "SubpoenaNo")(1), Column(report, "SubpoenaDate")(1)})
+        Assert.Empty(Ui.Texts)
+    End Sub
+
+    <Fact>
+    Public Sub The_opening_balance_runs_to_the_day_before_the_range_and_an_account_without_entries_shows_it_alone()
+        Books()
+        StandIn.Login()
+        'V02 (2024/02/29) is the day before: in the opening balance; V03 (2024/03/01) is the first day: listed.
+        Dim report = Run(New F007_分類帳報表, #3/1/2024#, #3/1/2024#, "1101-現金")
+        Assert.Equal({"1101 期初   700", "1101 收現 1000  1700", "1101 退款  50 1650"}, Lines(report))
+        'A range with no entries: each account with a balance shows its opening row only; those at zero (1102) none.
+        report = Run(New F007_分類帳報表, #5/1/2024#, #5/31/2024#)
+        Assert.Equal({"1101 期初   2039", "2101 期初   900", "4101 期初   1999", "4102 期初   50", "5101 期初   600",
+                      "6101 期初   200", "7101 期初   50", "7201 期初   20", "8101 期初   40"}, Lines(report))
+        'A balance against the account's side (the bank overdrawn) is not zero: it shows too.
+        StandIn.Exec("INSERT INTO D004_Subpoena_Details (SubpoenaNo, ItemNo, SubjectCode, SubjectName, Borrow, Amount) VALUES (N'V01', 3, N'1102', N'銀行存款', N'貸', 80)")
+        report = Run(New F007_分類帳報表, #5/1/2024#, #5/31/2024#, "11")
+        Assert.Equal({"1101 期初   2039", "1102 期初   -80"}, Lines(report))
+        'No posting account under the subject: the dialog says so and opens no report.
+        Assert.Null(Run(New F007_分類帳報表, #5/1/2024#, #5/31/2024#, "9"))
+        Assert.Equal({"查無資料。"}, Ui.Texts)
+    End Sub
+
+    <Fact>
+    Public Sub The_journal_lists_the_vouchers_of_the_range_narrowed_by_subject_and_account()
+        Books("LabPrint")
+        StandIn.Login()
+        Dim report = Run(New F006_日記帳報表, #3/31/2024#, #3/31/2024#)
+        Assert.IsType(Of P015_CrystalReport)(report)
+        Assert.Equal("測試公司", Text(report, "CompanyText"))
+        Assert.Equal({"6101", "2101", "1101", "7101", "7201", "8101", "1101"}, Column(report, "SubjectCode"))
+        report = Run(New F006_日記帳報表, #3/1/2024#, #3/31/2024#, "1101", "A1")
+        Assert.Equal({"V03", "V05", "V03", "V05"}, Column(report, "SubpoenaNo"))
+        Assert.Equal(New Object() {1000.0, 50.0, Nothing, Nothing}, Column(report, "Amount1"))
+        Assert.Equal(New Object() {Nothing, Nothing, 50.0, 60.0}, Column(report, "Amount2"))
+    End Sub
+
+    <Fact>
+    Public Sub Each_code_opens_its_dialog_from_the_start_and_closing_it_ends_the_program()
+        StandIn.Start()
+        For Each c In {"008 F006_日記帳報表", "009 F007_分類帳報表"}
+            Dim info As New ProcessStartInfo("mono", String.Format("""{0}"" ""1,測試公司,tester,{1},app,zh-TW,rpt,""", Reflection.Assembly.GetExecutingAssembly().Location, c.Split(" "c)(0))) With {
+                .UseShellExecute = False, .RedirectStandardOutput = True}
+            info.EnvironmentVariables("GARNONOR_SQL") = StandIn.Source
+            Using p = Process.Start(info)
+                Dim out = p.StandardOutput.ReadToEnd()
+                Assert.True(p.WaitForExit(60000), "the program did not end")
+                Assert.Equal("FORM " & c.Split(" "c)(1), out.Split({vbLf}, StringSplitOptions.RemoveEmptyEntries).First())
+            End Using
+        Next
+    End Sub
+
+    <Fact>
+    Public Sub Cancel_closes_each_dialog_without_a_report()
+        StandIn.Login()
+        GarnoNor.My.MyProject.Forms.Frm_DeliveryReport2.CrystalReportViewer1.ReportSource = Nothing
+        For Each f As A001_DialogFrmBase In {New F006_日記帳報表, New F007_分類帳報表}
+            Ui.ShowModal(f, Sub(x)
+                                f.Cancel_Button.PerformClick()
+                                Ui.Pump()
+                            End Sub)
+            Assert.Equal(DialogResult.Cancel, f.DialogResult)
+            f.Dispose()
+        Next
+        Assert.Null(GarnoNor.My.MyProject.Forms.Frm_DeliveryReport2.CrystalReportViewer1.ReportSource)
+    End Sub
+End Class
