@@ -28,11 +28,11 @@ Public Class F000_StarForm
             Case "010"
                 'F010_產品盤點調整.ShowDialog() 'staged: issue 5 brings this screen into the build
             Case "011"
-                'F008_損益表.ShowDialog() 'staged: issue 6 brings this screen into the build
+                F008_損益表.ShowDialog()
             Case "012"
                 'F011A_獎金管理.ShowDialog() 'staged: issue 8 brings this screen into the build
             Case "013"
-                'F012_獎金查詢.ShowDialog() 'staged: issue 6 brings this screen into the build
+                F012_獎金查詢.ShowDialog()
             Case "014"
                 F074_公司帳戶設定1.ShowDialog()
             Case "015"

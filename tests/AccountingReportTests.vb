@@ -113,6 +113,21 @@ Public Class AccountingReportTests
     End Sub
 
     <Fact>
+    Public Sub The_income_statement_nets_each_class_on_its_own_side_with_the_profits_and_percentages()
+        Books()
+        StandIn.Login()
+        Dim report = Run(New F008_損益表, #1/1/2024#, #3/31/2024#)
+        Assert.IsType(Of P016_CrystalReport)(report)
+        Assert.Equal({"測試公司", CStr(#1/1/2024#) & " ~ " & CStr(#3/31/2024#)}, {Text(report, "CompanyText"), Text(report, "FindText")})
+        Dim rows = report.DataSource.Rows.Cast(Of DataRow).Select(Function(r) String.Join(" ", {r("Title"), r("AccountNo"), r("Title2"), r("Title3"), r("Amount1"), r("Amount2"), r("TotalAmount2"), r("TotalAmount3"), r("Per_Cent")}.Select(Function(v) If(IsDBNull(v), "", v.ToString)).Where(Function(v) v <> ""))).ToArray()
+        Assert.Equal({"01 營業收入 4101 1000 105.26", "01 營業收入 4102 50 5.26", "01 營業收入 收益淨額 50 1000 950 100",
+                      "02 營業成本 5101 600", "02 營業成本 營業毛利 350 36.84",
+                      "03 營業費用 6101 200 21.05", "03 營業費用 營業費用合計 營業純益 200 0 200 150 15.79",
+                      "04 營業外收入與費用 7101 50", "04 營業外收入與費用 7201 20", "04 營業外收入與費用 營業外收入費用合計 稅前純益 30 180 18.95",
+                      "05 所得稅費用 8101 40", "05 所得稅費用 所得稅費用合計 本期純益 40 0 40 140 14.74"}, rows)
+    End Sub
+
+    <Fact>
     Public Sub The_journal_lists_the_vouchers_of_the_range_narrowed_by_subject_and_account()
         Books("LabPrint")
         StandIn.Login()
@@ -127,9 +142,28 @@ Public Class AccountingReportTests
     End Sub
 
     <Fact>
+    Public Sub The_bonus_report_lists_the_months_of_the_range_for_the_employee_chosen()
+        StandIn.Exec("DELETE FROM EL17A; DELETE FROM 獎金管理主表; DELETE FROM 獎金管理明細;" &
+            "INSERT INTO EL17A (EL17A0, EL17A2) VALUES (N'E1', N'王小明'), (N'E2', N'李大華');" &
+            "INSERT INTO 獎金管理主表 (單據編號, 月份) VALUES (N'PS01', N'202401'), (N'PS02', N'202402'), (N'PS03', N'202404');" &
+            "INSERT INTO 獎金管理明細 (單據編號, 項次, 員工姓名, 業績, 業績獎金) VALUES (N'PS01', 1, N'王小明', 1000, 10), (N'PS01', 2, N'李大華', 2000, 20)," &
+            "(N'PS02', 1, N'王小明', 3000, 30), (N'PS03', 1, N'王小明', 4000, 40)")
+        StandIn.Login()
+        Dim f As New F012_獎金查詢
+        Dim report = Run(f, #1/1/2024#, #3/31/2024#, account:="王小明")
+        Assert.Equal({"王小明", "李大華"}, f.ComboBox2.Items.Cast(Of String))
+        Assert.True(f.ProgressBar1.Visible = False AndAlso Not f.Timer1.Enabled)
+        Assert.IsType(Of P017_CrystalReport1)(report)
+        Assert.Equal({"測試公司", "姓名: 王小明 月份: 2024/01 ~ 2024/03"}, {Text(report, "CompanyText"), Text(report, "Text10")})
+        Assert.Equal(New Object() {10.0, 30.0}, Column(report, "業績獎金"))
+        report = Run(New F012_獎金查詢, #1/1/2024#, #1/31/2024#)
+        Assert.Equal({"李大華", "王小明"}, Column(report, "員工姓名"))
+    End Sub
+
+    <Fact>
     Public Sub Each_code_opens_its_dialog_from_the_start_and_closing_it_ends_the_program()
         StandIn.Start()
-        For Each c In {"008 F006_日記帳報表", "009 F007_分類帳報表"}
+        For Each c In {"008 F006_日記帳報表", "009 F007_分類帳報表", "011 F008_損益表", "013 F012_獎金查詢"}
             Dim info As New ProcessStartInfo("mono", String.Format("""{0}"" ""1,測試公司,tester,{1},app,zh-TW,rpt,""", Reflection.Assembly.GetExecutingAssembly().Location, c.Split(" "c)(0))) With {
                 .UseShellExecute = False, .RedirectStandardOutput = True}
             info.EnvironmentVariables("GARNONOR_SQL") = StandIn.Source
@@ -145,7 +179,7 @@ Public Class AccountingReportTests
     Public Sub Cancel_closes_each_dialog_without_a_report()
         StandIn.Login()
         GarnoNor.My.MyProject.Forms.Frm_DeliveryReport2.CrystalReportViewer1.ReportSource = Nothing
-        For Each f As A001_DialogFrmBase In {New F006_日記帳報表, New F007_分類帳報表}
+        For Each f As A001_DialogFrmBase In {New F006_日記帳報表, New F007_分類帳報表, New F008_損益表, New F012_獎金查詢}
             Ui.ShowModal(f, Sub(x)
                                 f.Cancel_Button.PerformClick()
                                 Ui.Pump()
