@@ -22,17 +22,17 @@ Public Class F000_StarForm
             Case "007"
                 F005_閱讀留言.ShowDialog()
             Case "008"
-                'F006_日記帳報表.ShowDialog() 'staged: issue 6 brings this screen into the build
+                F006_日記帳報表.ShowDialog()
             Case "009"
-                'F007_分類帳報表.ShowDialog() 'staged: issue 6 brings this screen into the build
+                F007_分類帳報表.ShowDialog()
             Case "010"
                 'F010_產品盤點調整.ShowDialog() 'staged: issue 5 brings this screen into the build
             Case "011"
-                'F008_損益表.ShowDialog() 'staged: issue 6 brings this screen into the build
+                F008_損益表.ShowDialog()
             Case "012"
                 'F011A_獎金管理.ShowDialog() 'staged: issue 8 brings this screen into the build
             Case "013"
-                'F012_獎金查詢.ShowDialog() 'staged: issue 6 brings this screen into the build
+                F012_獎金查詢.ShowDialog()
             Case "014"
                 F074_公司帳戶設定1.ShowDialog()
             Case "015"
