@@ -16,7 +16,7 @@ Public Module StandIn
     Public Source As String
 
     Public Function RepoRoot() As String
-        Dim d = New DirectoryInfo(AppDomain.CurrentDomain.BaseDirectory)
+        Dim d = New DirectoryInfo(Path.GetDirectoryName(GetType(StandIn).Assembly.Location))
         Do Until File.Exists(Path.Combine(d.FullName, "src", "GarnoNor.vbproj"))
             d = d.Parent
         Loop
@@ -54,7 +54,7 @@ Public Module StandIn
     Public Sub Login(Optional user As String = "tester", Optional company As String = "測試公司")
         Start()
         Ui.Reset()
-        GarnoNor.My.Settings.SqlServerSource = Source
+        GarnoNor.My.Settings.Item("SqlServerSource") = Source
         GarnoNor.SqlVerFlag = True
         GarnoNor.CompanyName1 = company
         GarnoNor.UserName = user
