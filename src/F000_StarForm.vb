@@ -8,7 +8,7 @@ Public Class F000_StarForm
             Case "001"
                 F001_應付對帳系統.Show()
             Case "002"
-                'F002_銷貨退回管理.ShowDialog() 'staged: issue 7 brings this screen into the build
+                F002_銷貨退回管理.ShowDialog()
             Case "003"
                 F003_獎金規則設定.ShowDialog()
             Case "004"
