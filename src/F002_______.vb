@@ -50,6 +50,7 @@ Partial Public Class F002_銷貨退回管理
         txtID.ReadOnly = True
 
         DGDetails.ReadOnly = Not Ft
+        DGDetails.AllowUserToAddRows = Ft
         txtInvoiceTypeStr.ReadOnly = Not Ft
 
         dgListGrid.Enabled = Not Ft
@@ -601,7 +602,6 @@ Partial Public Class F002_銷貨退回管理
             S001_Load載入清單()
             StartFlage = False
             bnMoveLast_Click(Nothing, New System.EventArgs)
-            DGDetails.AllowUserToAddRows = True
         Catch ex As Exception
             MsgBox(ex.Message)
         End Try
@@ -623,6 +623,15 @@ Partial Public Class F002_銷貨退回管理
             MainAdapter.Fill(Ds, "Edit")
             DtEdit = Ds.Tables("Edit")
             LinkText()
+            ' Under Mono every write of a bound box refreshes all of them from the row: the number that
+            ' ToSave2 puts in txtID goes to the row at once, and a box's own handlers are joined again to
+            ' run after its binding has written it.
+            txtID.DataBindings(0).DataSourceUpdateMode = DataSourceUpdateMode.OnPropertyChanged
+            txtCustomerName = txtCustomerName
+            txtDeliveryNo = txtDeliveryNo
+            txtTaxType = txtTaxType
+            txtTaxRatio = txtTaxRatio
+            txtInvoiceAmount = txtInvoiceAmount
         End If
         MyId = ID
         bnPosition.Text = MyId
@@ -709,6 +718,8 @@ Partial Public Class F002_銷貨退回管理
         Dim LineAdapter As New SqlClient.SqlDataAdapter("SELECT * FROM 銷貨管理明細 WHERE 單據編號=@No ORDER BY 項次", TelverelConn)
         LineAdapter.SelectCommand.Parameters.AddWithValue("@No", DeliveryNo)
         LineAdapter.Fill(Lines)
+        ' Mono's grid misses rows added while its new-row placeholder is open: it is closed meanwhile.
+        DGDetails.AllowUserToAddRows = False
         With Ds.Tables("Details")
             For I As Integer = .Rows.Count - 1 To 0 Step -1
                 .Rows(I).Delete()
@@ -726,6 +737,7 @@ Partial Public Class F002_銷貨退回管理
                 .Rows.Add(NewRow)
             Next
         End With
+        DGDetails.AllowUserToAddRows = True
         計算(0)
     End Sub
 
