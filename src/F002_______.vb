@@ -50,6 +50,7 @@ Partial Public Class F002_銷貨退回管理
         txtID.ReadOnly = True
 
         DGDetails.ReadOnly = Not Ft
+        ' The new-row placeholder only while editing (Mono shows it on a read-only grid too).
         DGDetails.AllowUserToAddRows = Ft
         txtInvoiceTypeStr.ReadOnly = Not Ft
 
@@ -596,7 +597,7 @@ Partial Public Class F002_銷貨退回管理
             CustomizeListGridView()
             CustomizeMyDataGridView()
             ' Under Mono the grid takes its source before ReadDetil names the member (setting the source
-            ' clears the member), and its new-row placeholder once the columns are in and bound.
+            ' clears the member).
             DGDetails.DataSource = Ds
             ContrlButtonStyls(False)
             S001_Load載入清單()
@@ -641,7 +642,10 @@ Partial Public Class F002_銷貨退回管理
         For Each Kind As String In New String() {"隨貨附發票", "月結開發票", "隨訂單開發票", "不開發票", "自訂發票"}
             If DtEdit.Rows.Count > 0 AndAlso NoNull(DtEdit.Rows(0).Item("InvoiceType")) = CStr(發票狀況ToInt(Kind)) Then txtInvoiceTypeStr.Text = Kind
         Next
+        ' Mono's grid misses the lines read while its new-row placeholder is open: it is closed meanwhile.
+        DGDetails.AllowUserToAddRows = False
         ReadDetil(MyId)
+        DGDetails.AllowUserToAddRows = beAddnew Or beEdit
     End Sub
 
     ''' <summary>Fills the list with the returns created in the date range of Panel4, in the order ComboBox1 names.</summary>

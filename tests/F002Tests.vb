@@ -107,4 +107,144 @@ Public Class F002Tests
         Dim saved = StandIn.Rows("SELECT ItemNo, ProductName, ValuationQuantity, SubTotal FROM D023_DeliveryReturn_Details WHERE DeliveryReturnNo = 'RT00000004' ORDER BY ItemNo")
         Assert.Equal({"1 名片 100 200", "2 貼紙 20 60"}, saved.Rows.Cast(Of DataRow)().Select(Function(r) String.Join(" ", r.ItemArray.Select(Function(o) If(IsNumeric(o), Val(o.ToString).ToString, o.ToString)))))
     End Sub
+
+    Private Sub Open(f As F002_銷貨退回管理, no As String)
+        f.bnPosition.Text = no
+        Raise(f.bnPosition.TextBox, "OnKeyPress", New KeyPressEventArgs(ChrW(13)))
+        Assert.Equal(no, f.txtID.Text)
+    End Sub
+
+    Private Sub SetLine(f As F002_銷貨退回管理, row As Integer, column As String, value As Decimal)
+        f.DGDetails.CurrentCell = f.DGDetails.Rows(row).Cells(column)
+        f.DGDetails.CurrentCell.Value = value
+        Ui.Pump()
+    End Sub
+
+    <Fact>
+    Public Sub Editing_a_line_saves_it_and_cancelling_an_edit_brings_the_old_values_back()
+        PutData()
+        Show(Sub(f)
+                 Open(f, "RT00000002")
+                 Click(f, "bnEdit")
+                 Assert.True(f.bnSave.Visible)
+                 SetLine(f, 1, "UnitPrice", 4D)
+                 Click(f, "bnSave")
+                 Assert.False(f.bnSave.Visible)
+                 Click(f, "bnEdit")
+                 f.txtExplain.Text = "改過"
+                 SetLine(f, 0, "UnitPrice", 9D)
+                 Ui.Answer(DialogResult.No)
+                 Click(f, "bnCancel")
+                 Assert.True(f.bnSave.Visible)
+                 Ui.Answer(DialogResult.Yes)
+                 Click(f, "bnCancel")
+                 Assert.Equal({"確定放棄編輯? ", "確定放棄編輯? "}, Ui.Texts)
+                 Assert.False(f.bnSave.Visible)
+                 Assert.Equal("", f.txtExplain.Text)
+                 Assert.Equal({"2", "4"}, Lines(f, "UnitPrice").Select(Function(v) Val(v).ToString))
+             End Sub)
+        Assert.Equal("140 tester", String.Join(" ", StandIn.Rows("SELECT SumTotal, ModifyUser FROM D023_DeliveryReturn_Main WHERE DeliveryReturnNo = 'RT00000002'").Rows(0).ItemArray.Select(Function(o) If(IsNumeric(o), Val(o.ToString).ToString, o.ToString))))
+        Assert.Equal({"100", "40"}, StandIn.Rows("SELECT SubTotal FROM D023_DeliveryReturn_Details WHERE DeliveryReturnNo = 'RT00000002' ORDER BY ItemNo").Rows.Cast(Of DataRow).Select(Function(r) Val(r(0).ToString).ToString))
+    End Sub
+
+    <Fact>
+    Public Sub Deleting_a_return_removes_header_and_lines_and_shows_the_next()
+        PutData()
+        Show(Sub(f)
+                 Open(f, "RT00000002")
+                 Click(f, "bnDelete")
+                 Assert.Equal({"確定要刪除嗎?"}, Ui.Texts)
+                 Assert.Equal("RT00000003", f.txtID.Text)
+                 Assert.DoesNotContain("RT00000002", f.dgListGrid.Rows.Cast(Of DataGridViewRow)().Select(Function(r) CStr(r.Cells(0).Value)))
+             End Sub)
+        Assert.Equal(0, StandIn.Rows("SELECT DeliveryReturnNo FROM D023_DeliveryReturn_Main WHERE DeliveryReturnNo = 'RT00000002'").Rows.Count)
+        Assert.Equal(0, StandIn.Rows("SELECT Tsn FROM D023_DeliveryReturn_Details WHERE DeliveryReturnNo = 'RT00000002'").Rows.Count)
+    End Sub
+
+    <Fact>
+    Public Sub Double_clicks_fill_the_pay_month_the_invoice_date_and_the_invoice_amount()
+        PutData()
+        Show(Sub(f)
+                 Open(f, "RT00000001")
+                 Raise(f.txtPayMonth, "OnDoubleClick", EventArgs.Empty)
+                 Assert.Equal("", f.txtPayMonth.Text)
+                 Click(f, "bnEdit")
+                 Raise(f.txtPayMonth, "OnDoubleClick", EventArgs.Empty)
+                 Assert.Equal(Format(Now, "yyyyMM"), f.txtPayMonth.Text)
+                 f.txtPayMonth.Text = "202001"
+                 Ui.Answer(DialogResult.No)
+                 Raise(f.txtPayMonth, "OnDoubleClick", EventArgs.Empty)
+                 Assert.Equal("202001", f.txtPayMonth.Text)
+                 Raise(f.txtInvoiceDate, "OnDoubleClick", EventArgs.Empty)
+                 Assert.Equal(Today, f.txtInvoiceDate.Text)
+                 f.txtInvoiceTypeStr.Text = "自訂發票"
+                 f.txtInvoiceAmount.Text = "1"
+                 Raise(f.txtInvoiceAmount, "OnDoubleClick", EventArgs.Empty)
+                 Assert.Equal(100, Val(f.txtInvoiceAmount.Text))
+                 Assert.Equal(1, Ui.Texts.Count)
+             End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub The_list_pane_hides_and_shows_and_closing_while_editing_asks()
+        PutData()
+        Show(Sub(f)
+                 Click(f, "bnList")
+                 Assert.True(f.SplitContainer1.Panel1Collapsed)
+                 Click(f, "bnList")
+                 Assert.False(f.SplitContainer1.Panel1Collapsed)
+                 Click(f, "bnEdit")
+                 Ui.Answer(DialogResult.No)
+                 f.Close()
+                 Ui.Pump()
+                 Assert.True(f.Visible)
+                 Ui.Answer(DialogResult.Yes)
+                 f.Close()
+                 Ui.Pump()
+                 Assert.False(f.Visible)
+                 Assert.Equal({"資料尚未儲存, 仍要離開本作業嗎?", "資料尚未儲存, 仍要離開本作業嗎?"}, Ui.Texts)
+             End Sub)
+    End Sub
+
+    ''' <summary>計算 on the delivery note's lines (350): each tax type, an empty ratio (a new return's), zero-rated with and without an invoice.</summary>
+    <Fact>
+    Public Sub The_totals_follow_the_tax_type_the_invoice_kind_and_the_ratio()
+        PutData()
+        Show(Sub(f)
+                 Click(f, "bnAddNew")
+                 Pick(f, f.txtDeliveryNo, "SA001")
+                 f.txtInvoiceTypeStr.Text = "月結開發票"
+                 Dim Totals = Function(taxType As String)
+                                  f.txtTaxType.Text = taxType
+                                  Ui.Pump()
+                                  Return String.Join(" ", {f.LabSumTotal, f.txtInvoiceAmount, f.txtTaxAmount, f.txtInvoiceTotalSum, f.LabReturnSum}.Select(Function(c) Val(c.Text).ToString))
+                              End Function
+                 Assert.Equal("", f.txtTaxRatio.Text)
+                 Assert.Equal("350 350 0 350 350", Totals("稅外加"))
+                 f.txtTaxRatio.Text = "5"
+                 Assert.Equal("350 350 18 368 368", Totals("稅外加"))
+                 Assert.Equal("350 333 17 350 350", Totals("稅內含"))
+                 Assert.Equal("350 350 0 350 350", Totals("零稅率"))
+                 f.txtInvoiceTypeStr.Text = "不開發票"
+                 Assert.Equal("350 0 0 0 350", Totals("零稅率"))
+                 Assert.Empty(Ui.Texts)
+             End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub A_line_that_fails_to_save_rolls_the_whole_return_back()
+        PutData()
+        Show(Sub(f)
+                 Click(f, "bnAddNew")
+                 Pick(f, f.txtCustomerName, "甲公司")
+                 Pick(f, f.txtDeliveryNo, "SA001")
+                 ' Too large for decimal(18,2): the second line cannot be written.
+                 SetLine(f, 1, "ReturnsQuantity", 1.0E+17D)
+                 Click(f, "bnSave")
+                 Assert.Single(Ui.Texts)
+                 Assert.True(f.bnSave.Visible)
+             End Sub)
+        Assert.Equal(4, StandIn.Rows("SELECT DeliveryReturnNo FROM D023_DeliveryReturn_Main").Rows.Count)
+        Assert.Equal(5, StandIn.Rows("SELECT Tsn FROM D023_DeliveryReturn_Details").Rows.Count)
+    End Sub
 End Class
