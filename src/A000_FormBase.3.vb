@@ -37,7 +37,7 @@ Partial Public Class A000_FormBase
 
     End Sub
 
-    Private Sub frmBase_Load(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub frmBase_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         ' Status must be "0" before SetButtons below, or the buttons would start in an edit
         ' layout.
@@ -594,7 +594,7 @@ Partial Public Class A000_FormBase
     Private Sub bnAddNew_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles bnAddNew.Click
 
         ToAddNew()
-        AfterAddNew()
+        If beAddNew Then AfterAddNew()
     End Sub
     ''' <summary>
     ''' Edit starts only if BeforeEdit returns True.
@@ -780,6 +780,344 @@ Partial Public Class A000_FormBase
         ' Runs whether the save committed or failed. After a failure the status is unchanged, so
         ' Save and Cancel stay enabled for another try.
         SetButtons()
+    End Sub
+
+    Public Overridable Sub SetTextBox()
+
+    End Sub
+    Public Overridable Sub SetGridList()
+
+    End Sub
+    Public Overridable Sub SetGrid3()
+
+    End Sub
+    Public Overridable Sub SetListGridItem()
+
+    End Sub
+    Public Overridable Sub 計算(Optional ByVal CountIndex As Integer = 0)
+
+    End Sub
+    Public Overridable Sub to填入明細()
+
+    End Sub
+    Public Overridable Sub 載入查詢條件()
+
+    End Sub
+    Public Overridable Sub DGDetails_EditingControlShowing(ByVal sender As Object, ByVal e As DataGridViewEditingControlShowingEventArgs)
+
+    End Sub
+
+    Public Property FristNoTxt() As String
+        Get
+            Return fFristNoTxt
+        End Get
+        Set(ByVal value As String)
+            fFristNoTxt = value
+        End Set
+    End Property
+    Public Property MainDa() As SqlDataAdapter
+        Get
+            Return FMainDa
+        End Get
+        Set(ByVal value As SqlDataAdapter)
+            FMainDa = value
+        End Set
+    End Property
+    Public Property DetilAd() As SqlDataAdapter
+        Get
+            Return FDetilAd
+        End Get
+        Set(ByVal value As SqlDataAdapter)
+            FDetilAd = value
+        End Set
+    End Property
+    Public Property MainOledbDa() As OleDbDataAdapter
+        Get
+            Return FMainoledbDa
+        End Get
+        Set(ByVal value As OleDbDataAdapter)
+            FMainoledbDa = value
+        End Set
+    End Property
+    Public Property DetilOledbAd() As OleDbDataAdapter
+        Get
+            Return FDetilOledbAd
+        End Get
+        Set(ByVal value As OleDbDataAdapter)
+            FDetilOledbAd = value
+        End Set
+    End Property
+
+    ''' <summary>
+    ''' The header adapter selects the whole table, so that the command builders of ToSave2 and
+    ''' DeleteData can derive its commands. The "Edit" table (DtEdit) starts empty and is bound once.
+    ''' </summary>
+    Public Sub CreateMainAdapter()
+        If Ds Is Nothing Then Ds = New DataSet
+        If SqlVerFlag Then
+            MainDa = New SqlDataAdapter("SELECT " & MyTableName & ".* FROM " & MyTableName, TelverelConn)
+        Else
+            MainOledbDa = New OleDbDataAdapter("SELECT " & MyTableName & ".* FROM " & MyTableName, OledbConn)
+        End If
+        讀入資料表(MyTableName, MyIDFieldName, "", "Edit")
+        DtEdit = Ds.Tables("Edit")
+        LinkText()
+    End Sub
+
+    ''' <summary>
+    ''' The same for the lines: the "Details" table, shown in DGDetails.
+    ''' </summary>
+    Public Sub CreateDetailsAdapter()
+        If SqlVerFlag Then
+            DetilAd = New SqlDataAdapter("SELECT " & DetialTableName & ".* FROM " & DetialTableName, TelverelConn)
+        Else
+            DetilOledbAd = New OleDbDataAdapter("SELECT " & DetialTableName & ".* FROM " & DetialTableName, OledbConn)
+        End If
+        讀入資料表(DetialTableName, DetialIDFieldName, "", "Details")
+        DGDetails.DataSource = Ds
+        DGDetails.DataMember = "Details"
+    End Sub
+
+    ''' <summary>
+    ''' Replaces the rows of Ds.Tables(DsTableName) with the rows of TableName whose FieldName is ID.
+    ''' </summary>
+    Private Sub 讀入資料表(ByVal TableName As String, ByVal FieldName As String, ByVal ID As String, ByVal DsTableName As String)
+        Dim SQL As String = "SELECT " & TableName & ".* FROM " & TableName & " WHERE " & FieldName & " = @ID"
+        If Not Ds.Tables(DsTableName) Is Nothing Then
+            Ds.Tables(DsTableName).Rows.Clear()
+            Ds.Tables(DsTableName).AcceptChanges()
+        End If
+        If SqlVerFlag Then
+            Dim da As New SqlDataAdapter(SQL, TelverelConn)
+            da.SelectCommand.Parameters.AddWithValue("@ID", ID & "")
+            da.Fill(Ds, DsTableName)
+        Else
+            Dim da As New OleDbDataAdapter(Replace(SQL, "@ID", "?"), OledbConn)
+            da.SelectCommand.Parameters.AddWithValue("@ID", ID & "")
+            da.Fill(Ds, DsTableName)
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Shows record ID: its header in DtEdit and its lines in DGDetails. "" shows an empty record.
+    ''' </summary>
+    Public Sub OpenMdb(ByVal ID As String)
+        Try
+            讀入資料表(MyTableName, MyIDFieldName, ID, "Edit")
+            讀入資料表(DetialTableName, DetialIDFieldName, ID, "Details")
+            MyID = ID
+            bnPosition.Text = MyID
+            AfterOpenMdb()
+        Catch ex As Exception
+            MsgBox(ex.Message)
+        End Try
+        SetButtons()
+    End Sub
+
+    ''' <summary>
+    ''' Lists the rows of ST in dgListGrid.
+    ''' </summary>
+    Public Sub S001_Load載入清單(ByVal ST As String)
+        If Not dtBrowse Is Nothing Then dtBrowse.Clear()
+        Try
+            dtBrowse = GetDataTable(ST, Ds, "Browsers")
+            dgListGrid.DataSource = dtBrowse.DefaultView
+        Catch ex As Exception
+            MsgBox(ex.Message)
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' True: editing; only Save and Cancel are shown and the lines take input. False: browsing.
+    ''' With VisibButton set, Apply and Approve stay hidden in both.
+    ''' </summary>
+    Public Sub ControlsStatus(ByVal InEditFlag As Boolean)
+        bnAddNew.Visible = Not InEditFlag
+        bnEdit.Visible = Not InEditFlag
+        bnDelete.Visible = Not InEditFlag
+        bnPrint.Visible = Not InEditFlag
+        bnExit.Visible = Not InEditFlag
+        bnSave.Visible = InEditFlag
+        bnCancel.Visible = InEditFlag
+        bnApplyfor.Visible = Not InEditFlag And Not VisibButton
+        bnApprov.Visible = Not InEditFlag And Not VisibButton
+        DGDetails.ReadOnly = Not InEditFlag
+        Set_Controls(InEditFlag)
+    End Sub
+
+    ''' <summary>
+    ''' Starts a new record when BeforeAddNew allows it: an empty header row and no lines. The
+    ''' record shown before is kept in OldID for Cancel.
+    ''' </summary>
+    Public Sub ToAddNew()
+        If Not BeforeAddNew() Then Exit Sub
+        OldID = MyID
+        OpenMdb("")
+        DtEdit.Rows.Add(DtEdit.NewRow)
+        beAddNew = True
+        MyTableStatus = "1"
+        ControlsStatus(True)
+        AddNew()
+        SetDefaultValue()
+        IsChangeFlag = False
+        SetButtons()
+    End Sub
+
+    Public Sub ToEdit()
+        OldID = MyID
+        beEdit = True
+        MyTableStatus = "2"
+        ControlsStatus(True)
+        AfterEdit()
+        IsChangeFlag = False
+        SetButtons()
+    End Sub
+
+    ''' <summary>
+    ''' Cancel: once BeforeCancelEdit allows it, the record shown before the edit is read again,
+    ''' so nothing entered since is kept.
+    ''' </summary>
+    Private Sub bnCancel_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles bnCancel.Click
+        If BeforeCancelEdit() Then
+            beAddNew = False
+            beEdit = False
+            IsChangeFlag = False
+            MyTableStatus = "0"
+            ControlsStatus(False)
+            OpenMdb(OldID)
+            AfterCancelEdit()
+            AfterCancel()
+        End If
+    End Sub
+
+    Private Sub bnDelete_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles bnDelete.Click
+        If BeforeDelete() Then
+            If MsgBox("確定刪除這筆資料嗎", MsgBoxStyle.YesNo) = MsgBoxResult.Yes Then
+                If DeleteData() Then
+                    重新整理()
+                    最後一筆()
+                End If
+            End If
+        End If
+    End Sub
+
+    Private Sub bnPrint_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles bnPrint.Click
+        If BeforePrint() Then
+            DoPrint()
+        End If
+    End Sub
+
+    Private Sub bnApplyfor_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles bnApplyfor.Click
+        申請()
+    End Sub
+
+    Private Sub bnExit_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles bnExit.Click
+        If MsgBox("離開嗎", MsgBoxStyle.YesNo, "詢問") = MsgBoxResult.Yes Then
+            Me.Close()
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Shows or hides the list pane.
+    ''' </summary>
+    Private Sub bnList_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles bnList.Click
+        TabControl1.Visible = Not TabControl1.Visible
+        SplitContainer1.Panel1Collapsed = Not TabControl1.Visible
+    End Sub
+
+    ''' <summary>
+    ''' The first value that SQL returns, "" when there is none; @ID takes ID.
+    ''' </summary>
+    Private Function 取得編號(ByVal SQL As String, Optional ByVal ID As String = "") As String
+        Try
+            If SqlVerFlag Then
+                Dim cmd As New SqlCommand(SQL, TelverelConn)
+                If InStr(SQL, "@ID") > 0 Then cmd.Parameters.AddWithValue("@ID", ID & "")
+                Return NoNull(cmd.ExecuteScalar)
+            Else
+                Dim cmd As New OleDbCommand(Replace(SQL, "@ID", "?"), OledbConn)
+                If InStr(SQL, "@ID") > 0 Then cmd.Parameters.AddWithValue("@ID", ID & "")
+                Return NoNull(cmd.ExecuteScalar)
+            End If
+        Catch ex As Exception
+            MsgBox(ex.Message)
+            Return ""
+        End Try
+    End Function
+
+    ''' <summary>
+    ''' Opens record ID; "" (no such record) leaves the current one shown.
+    ''' </summary>
+    Private Sub 移至(ByVal ID As String)
+        If ID <> "" Then
+            OpenMdb(ID)
+            AfterScroll()
+        End If
+    End Sub
+
+    Public Sub 最後一筆()
+        移至(取得編號("SELECT MAX(" & MyIDFieldName & ") FROM " & MyTableName))
+    End Sub
+
+    Private Sub bnMoveFirst_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles bnMoveFirst.Click
+        If BeforeScroll() Then 移至(取得編號("SELECT MIN(" & MyIDFieldName & ") FROM " & MyTableName))
+    End Sub
+
+    Private Sub bnMovePrevious_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles bnMovePrevious.Click
+        If BeforeScroll() Then 移至(取得編號("SELECT MAX(" & MyIDFieldName & ") FROM " & MyTableName & " WHERE " & MyIDFieldName & " < @ID", MyID))
+    End Sub
+
+    Private Sub bnMoveNext_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles bnMoveNext.Click
+        If BeforeScroll() Then 移至(取得編號("SELECT MIN(" & MyIDFieldName & ") FROM " & MyTableName & " WHERE " & MyIDFieldName & " > @ID", MyID))
+    End Sub
+
+    Private Sub bnMoveLast_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles bnMoveLast.Click
+        If BeforeScroll() Then 最後一筆()
+    End Sub
+
+    ''' <summary>
+    ''' Enter in the position box opens the record whose number was typed there.
+    ''' </summary>
+    Private Sub bnPosition_KeyPress(ByVal sender As Object, ByVal e As KeyPressEventArgs) Handles bnPosition.KeyPress
+        If e.KeyChar = ChrW(13) Then
+            移至(取得編號("SELECT MAX(" & MyIDFieldName & ") FROM " & MyTableName & " WHERE " & MyIDFieldName & " = @ID", bnPosition.Text.Trim))
+            bnPosition.Text = MyID
+        End If
+    End Sub
+
+    Private Sub dgListGrid_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles dgListGrid.DoubleClick
+        If MyTableStatus = "0" And Not dgListGrid.CurrentRow Is Nothing Then
+            If BeforeScroll() Then 移至(dgListGrid.CurrentRow.Cells(MyIDFieldName).Value.ToString)
+        End If
+    End Sub
+
+    Private Sub 清單條件_Changed(ByVal sender As Object, ByVal e As System.EventArgs) Handles Button1.Click, ComboBox1.SelectedIndexChanged, ComboBox5.SelectedIndexChanged, DateTimePicker1.ValueChanged
+        重新整理()
+    End Sub
+
+    Private Sub ComboBox4_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles ComboBox4.SelectedIndexChanged
+        載入查詢條件()
+        重新整理()
+    End Sub
+
+    Private Sub dgDeliveryList_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles dgDeliveryList.DoubleClick
+        If MyTableStatus <> "0" And Not dgDeliveryList.CurrentRow Is Nothing Then
+            to填入明細()
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' A value entered in a line while editing marks the record changed and computes the line. The
+    ''' computed columns are read-only, so what 計算 writes does not compute again.
+    ''' </summary>
+    Private Sub DGDetails_CellValueChanged(ByVal sender As Object, ByVal e As DataGridViewCellEventArgs) Handles DGDetails.CellValueChanged
+        If MyTableStatus = "0" Or e.RowIndex < 0 Then Exit Sub
+        IsChangeFlag = True
+        If Not DGDetails.Columns(e.ColumnIndex).ReadOnly Then 計算(e.RowIndex)
+    End Sub
+
+    Private Sub txtBOX_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtBOX1.TextChanged, txtBOX2.TextChanged, txtBOX3.TextChanged, txtBOX4.TextChanged, txtBOX6.TextChanged, txtBOX7.TextChanged
+        If MyTableStatus <> "0" Then IsChangeFlag = True
     End Sub
 
 End Class

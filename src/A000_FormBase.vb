@@ -103,8 +103,8 @@ Partial Public Class A000_FormBase
     ''' ones.
     ''' </summary>
     Private FConnection As SqlConnection
-    Private FAllowAddNew As Boolean
-    Private FAllowEdit As Boolean
+    Private FAllowAddNew As Boolean = True
+    Private FAllowEdit As Boolean = True
     Private FAllowPrint As Boolean
     Private fIsShowFindId As Boolean
 

@@ -286,11 +286,11 @@ Public Class F010_產品盤點調整
             Case "盤點單號", ""
                 Order = " ORDER BY ProductAdjuctmentNo"
             Case Else
-                Order = " ORDER BY ProductAdjuctmentNo"
+                Order = " ORDER BY Explain"
         End Select
         ListSqlSTR = "select D025_ProductInventoryingAdjustment_Main.* from D025_ProductInventoryingAdjustment_Main" & _
                      " WHERE  (CreateDate>=" & toDate & _
-                     " AND CreateDate <=" & theToDate & ") " & filter
+                     " AND CreateDate <=" & theToDate & ") " & filter & Order
 
         S001_Load載入清單(ListSqlSTR)
         Return True
@@ -325,12 +325,12 @@ Public Class F010_產品盤點調整
     Public Sub 讀入產品清單()
         Dim Order As String = ""
         Select Case Me.ComboBox3.Text
-            Case "盤點單號"
-                Order = " ORDER BY ProductAdjuctmentNo "
-            Case "說明"
-                Order = " ORDER BY Explain"
+            Case "產品代號"
+                Order = " ORDER BY ProductNo "
+            Case "產品名稱"
+                Order = " ORDER BY ProductName"
             Case Else
-                Order = " ORDER BY ProductAdjuctmentNo "
+                Order = " ORDER BY ProductNo "
         End Select
         Dim mySQL = "SELECT ProductNo,ProductName,Specifications" & _
                     " FROM D005_ProductManager " & Order
@@ -524,7 +524,7 @@ Public Class F010_產品盤點調整
                             .Rows(i).Item(Me.DetialIDFieldName) = MyID
                             .Rows(i).EndEdit()
                             TempStr = "Update D005_ProductManager Set StockSurplusQuantity=" & ToSqlNumber(.Rows(i).Item("AfterAdjustmentReserve")) & " Where ProductNo='" & Replace(.Rows(i).Item("ProductNo").ToString, "'", "''") & "'"
-                            If SqlCommandFun(TempStr) = False Then
+                            If SqlCommandFun交易(TempStr, TelverelConn, MyTrans) = False Then
                                 MyTrans.Rollback()
                                 Exit Sub
                             End If
@@ -587,7 +587,7 @@ Public Class F010_產品盤點調整
                             .Rows(i).Item(Me.DetialIDFieldName) = MyID
                             .Rows(i).EndEdit()
                             TempStr = "Update D005_ProductManager Set StockSurplusQuantity=" & ToSqlNumber(.Rows(i).Item("AfterAdjustmentReserve")) & " Where ProductNo='" & Replace(.Rows(i).Item("ProductNo").ToString, "'", "''") & "'"
-                            If SqlCommandFun(TempStr) = False Then
+                            If SqlCommandFun交易(TempStr, OledbConn, MyTrans) = False Then
                                 MyTrans.Rollback()
                                 Exit Sub
                             End If

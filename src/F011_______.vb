@@ -453,7 +453,7 @@ Public Class F011_獎金管理系統
         Return True
     End Function
 
-    Public Overrides Sub 計算(ByVal CountIndex As Integer)
+    Public Overrides Sub 計算(Optional ByVal CountIndex As Integer = 0)
         If Me.DGDetails.Rows(CountIndex).Cells("員工姓名").Value Is Nothing Then
             Exit Sub
         End If

@@ -64,4 +64,35 @@ Module M001_StarModule
         If Value Is Nothing OrElse IsDBNull(Value) Then Return ""
         Return Value.ToString
     End Function
+
+    'F010_產品盤點調整
+    ''' <summary>
+    ''' The product's stock (D005_ProductManager.StockSurplusQuantity); 0 when it has none.
+    ''' </summary>
+    Public Function Get產品庫存餘額(ByVal ProductNo As String) As Double
+        Return Val(取得單一值("D005_ProductManager", "ProductNo", "StockSurplusQuantity", ProductNo, "'"))
+    End Function
+
+    'F011_獎金管理系統
+    ''' <summary>
+    ''' The names (EL17A2) of the employees of a department.
+    ''' </summary>
+    Public Function 載入員工名單Table(ByVal Department As String) As DataTable
+        Dim Dt As New DataTable
+        If SqlVerFlag Then
+            Using da As New SqlDataAdapter("SELECT EL17A2 FROM EL17A WHERE 部門 = @Department", PrivomexSourceString)
+                da.SelectCommand.Parameters.AddWithValue("@Department", Department)
+                da.Fill(Dt)
+            End Using
+        Else
+            Dim builder As New OleDb.OleDbConnectionStringBuilder
+            builder.Provider = "Microsoft.Jet.OLEDB.4.0"
+            builder.DataSource = PrivomexSourceString
+            Using da As New OleDbDataAdapter("SELECT EL17A2 FROM EL17A WHERE 部門 = ?", builder.ConnectionString)
+                da.SelectCommand.Parameters.AddWithValue("@Department", Department)
+                da.Fill(Dt)
+            End Using
+        End If
+        Return Dt
+    End Function
 End Module
