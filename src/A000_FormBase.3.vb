@@ -46,6 +46,9 @@ Partial Public Class A000_FormBase
         TabControl1.Visible = False
         SplitContainer1.Panel1Collapsed = True
         SetButtons()
+        ' The lines get their new-row placeholder only while editing (ControlsStatus). Mono's grid
+        ' fails to add an auto-sized column, and misplaces rows added to its table, while it is shown.
+        DGDetails.AllowUserToAddRows = False
         SetGridList()
         SetGridDetail()
         SetGrid3()
@@ -902,8 +905,10 @@ Partial Public Class A000_FormBase
     ''' Shows record ID: its header in DtEdit and its lines in DGDetails. "" shows an empty record.
     ''' </summary>
     Public Sub OpenMdb(ByVal ID As String)
+        Dim AddRows As Boolean = DGDetails.AllowUserToAddRows
         Try
             讀入資料表(MyTableName, MyIDFieldName, ID, "Edit")
+            DGDetails.AllowUserToAddRows = False
             讀入資料表(DetialTableName, DetialIDFieldName, ID, "Details")
             MyID = ID
             bnPosition.Text = MyID
@@ -911,6 +916,7 @@ Partial Public Class A000_FormBase
         Catch ex As Exception
             MsgBox(ex.Message)
         End Try
+        DGDetails.AllowUserToAddRows = AddRows
         SetButtons()
     End Sub
 
@@ -942,6 +948,7 @@ Partial Public Class A000_FormBase
         bnApplyfor.Visible = Not InEditFlag And Not VisibButton
         bnApprov.Visible = Not InEditFlag And Not VisibButton
         DGDetails.ReadOnly = Not InEditFlag
+        DGDetails.AllowUserToAddRows = InEditFlag
         Set_Controls(InEditFlag)
     End Sub
 
@@ -1021,8 +1028,8 @@ Partial Public Class A000_FormBase
     ''' Shows or hides the list pane.
     ''' </summary>
     Private Sub bnList_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles bnList.Click
-        TabControl1.Visible = Not TabControl1.Visible
-        SplitContainer1.Panel1Collapsed = Not TabControl1.Visible
+        SplitContainer1.Panel1Collapsed = Not SplitContainer1.Panel1Collapsed
+        TabControl1.Visible = Not SplitContainer1.Panel1Collapsed
     End Sub
 
     ''' <summary>
@@ -1102,7 +1109,9 @@ Partial Public Class A000_FormBase
 
     Private Sub dgDeliveryList_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles dgDeliveryList.DoubleClick
         If MyTableStatus <> "0" And Not dgDeliveryList.CurrentRow Is Nothing Then
+            DGDetails.AllowUserToAddRows = False
             to填入明細()
+            DGDetails.AllowUserToAddRows = True
         End If
     End Sub
 
