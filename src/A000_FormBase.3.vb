@@ -46,8 +46,8 @@ Partial Public Class A000_FormBase
         TabControl1.Visible = False
         SplitContainer1.Panel1Collapsed = True
         SetButtons()
-        ' The lines get their new-row placeholder only while editing (ControlsStatus). Mono's grid
-        ' fails to add an auto-sized column, and misplaces rows added to its table, while it is shown.
+        ' No new-row placeholder in the lines: with it, Mono's grid fails to add an auto-sized
+        ' column, misplaces the rows added to its table and keeps a blank row entered by Enter.
         DGDetails.AllowUserToAddRows = False
         SetGridList()
         SetGridDetail()
@@ -905,10 +905,8 @@ Partial Public Class A000_FormBase
     ''' Shows record ID: its header in DtEdit and its lines in DGDetails. "" shows an empty record.
     ''' </summary>
     Public Sub OpenMdb(ByVal ID As String)
-        Dim AddRows As Boolean = DGDetails.AllowUserToAddRows
         Try
             讀入資料表(MyTableName, MyIDFieldName, ID, "Edit")
-            DGDetails.AllowUserToAddRows = False
             讀入資料表(DetialTableName, DetialIDFieldName, ID, "Details")
             MyID = ID
             bnPosition.Text = MyID
@@ -916,7 +914,6 @@ Partial Public Class A000_FormBase
         Catch ex As Exception
             MsgBox(ex.Message)
         End Try
-        DGDetails.AllowUserToAddRows = AddRows
         SetButtons()
     End Sub
 
@@ -948,7 +945,6 @@ Partial Public Class A000_FormBase
         bnApplyfor.Visible = Not InEditFlag And Not VisibButton
         bnApprov.Visible = Not InEditFlag And Not VisibButton
         DGDetails.ReadOnly = Not InEditFlag
-        DGDetails.AllowUserToAddRows = InEditFlag
         Set_Controls(InEditFlag)
     End Sub
 
@@ -1109,9 +1105,7 @@ Partial Public Class A000_FormBase
 
     Private Sub dgDeliveryList_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles dgDeliveryList.DoubleClick
         If MyTableStatus <> "0" And Not dgDeliveryList.CurrentRow Is Nothing Then
-            DGDetails.AllowUserToAddRows = False
             to填入明細()
-            DGDetails.AllowUserToAddRows = True
         End If
     End Sub
 
