@@ -26,7 +26,7 @@ Public Class F000_StarForm
             Case "009"
                 F007_分類帳報表.ShowDialog()
             Case "010"
-                'F010_產品盤點調整.ShowDialog() 'staged: issue 5 brings this screen into the build
+                F010_產品盤點調整.ShowDialog()
             Case "011"
                 F008_損益表.ShowDialog()
             Case "012"
