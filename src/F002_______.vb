@@ -705,6 +705,10 @@ Partial Public Class F002_銷貨退回管理
         End If
     End Sub
 
+    Private Sub bnExit_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles bnExit.Click
+        Me.Close()
+    End Sub
+
     Private Sub F002_銷貨退回管理_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         ' Asks only while adding or editing; the default button is No.
         If beAddnew Or beEdit Then

@@ -206,6 +206,16 @@ Public Class F002Tests
              End Sub)
     End Sub
 
+    <Fact>
+    Public Sub Exit_closes_the_window_while_browsing_without_asking()
+        PutData()
+        Show(Sub(f)
+                 Click(f, "bnExit")
+                 Assert.False(f.Visible)
+                 Assert.Empty(Ui.Texts)
+             End Sub)
+    End Sub
+
     ''' <summary>計算 on the delivery note's lines (350): each tax type, an empty ratio (a new return's), zero-rated with and without an invoice.</summary>
     <Fact>
     Public Sub The_totals_follow_the_tax_type_the_invoice_kind_and_the_ratio()
