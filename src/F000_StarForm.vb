@@ -12,27 +12,27 @@ Public Class F000_StarForm
             Case "003"
                 F003_獎金規則設定.ShowDialog()
             Case "004"
-                'F004_新增留言.ShowDialog() 'staged: issue 11 brings this screen into the build
+                F004_新增留言.ShowDialog()
                 Me.Close()
                 Me.Dispose()
             Case "005"
-                'F025_歷史訊息.ShowDialog() 'staged: issue 11 brings this screen into the build
+                F025_歷史訊息.ShowDialog()
             Case "006"
                 F005_會計傳票.ShowDialog()
             Case "007"
                 F005_閱讀留言.ShowDialog()
             Case "008"
-                'F006_日記帳報表.ShowDialog() 'staged: issue 6 brings this screen into the build
+                F006_日記帳報表.ShowDialog()
             Case "009"
-                'F007_分類帳報表.ShowDialog() 'staged: issue 6 brings this screen into the build
+                F007_分類帳報表.ShowDialog()
             Case "010"
-                'F010_產品盤點調整.ShowDialog() 'staged: issue 5 brings this screen into the build
+                F010_產品盤點調整.ShowDialog()
             Case "011"
-                'F008_損益表.ShowDialog() 'staged: issue 6 brings this screen into the build
+                F008_損益表.ShowDialog()
             Case "012"
                 'F011A_獎金管理.ShowDialog() 'staged: issue 8 brings this screen into the build
             Case "013"
-                'F012_獎金查詢.ShowDialog() 'staged: issue 6 brings this screen into the build
+                F012_獎金查詢.ShowDialog()
             Case "014"
                 F074_公司帳戶設定1.ShowDialog()
             Case "015"
@@ -44,13 +44,13 @@ Public Class F000_StarForm
             Case "137"
                 F137_公司基本資料設定.ShowDialog()
             Case "300"
-                'K001_製版管理系統.ShowDialog() 'staged: issue 11 brings this screen into the build
+                K001_製版管理系統.ShowDialog()
             Case "096"
                 F096_物料基資.ShowDialog()
             Case "107"
-                'F107_簡訊報表查詢.ShowDialog() 'staged: issue 11 brings this screen into the build
+                F107_簡訊報表查詢.ShowDialog()
             Case "083"
-                'F083_應收帳款查詢.ShowDialog() 'staged: issue 11 brings this screen into the build
+                F083_應收帳款查詢.ShowDialog()
             Case Else
                 MsgBox("參數錯誤。")
         End Select
