@@ -30,7 +30,7 @@ Public Class F000_StarForm
             Case "011"
                 F008_損益表.ShowDialog()
             Case "012"
-                'F011A_獎金管理.ShowDialog() 'staged: issue 8 brings this screen into the build
+                F011A_獎金管理.ShowDialog()
             Case "013"
                 F012_獎金查詢.ShowDialog()
             Case "014"

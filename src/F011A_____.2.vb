@@ -208,7 +208,7 @@ Partial Public Class F011A_獎金管理
         sender.backcolor = Color.White
     End Sub
 
-    Private Sub DGDetails_DefaultValuesNeeded(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewRowEventArgs)
+    Private Sub DGDetails_DefaultValuesNeeded(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewRowEventArgs) Handles DGDetails.DefaultValuesNeeded
         If (beEdit = False And beAddnew = False) Then
             Exit Sub
         End If
@@ -223,7 +223,7 @@ Partial Public Class F011A_獎金管理
     End Sub
 
 
-    Private Sub DGDetails_DataError(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewDataErrorEventArgs)
+    Private Sub DGDetails_DataError(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewDataErrorEventArgs) Handles DGDetails.DataError
         Dim errorMSG As String = "明細的欄位所輸入的資料不合法或錯誤: " & vbCrLf & vbCrLf & _
             "第" & e.ColumnIndex.ToString() & "個欄位" & vbCrLf & _
             "第" & (e.RowIndex + 1).ToString() & "筆記錄" & vbCrLf & vbCrLf & _
@@ -254,14 +254,9 @@ Partial Public Class F011A_獎金管理
     End Sub
 
 
-    Private Sub DGDetails_CellEnter(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs)
+    Private Sub DGDetails_CellEnter(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DGDetails.CellEnter
         If (beAddnew = False And beEdit = False) Then
             Exit Sub
-        End If
-        If DGDetails.Rows(DGDetails.CurrentRow.Index).IsNewRow = True Then
-            ' AcceptChanges marks every row in Ds as unchanged, so earlier edits no longer show as
-            ' pending row state.
-            Ds.AcceptChanges()
         End If
 
 
@@ -274,13 +269,13 @@ Partial Public Class F011A_獎金管理
                 With ComboBox5
                     ' The display rectangle is relative to the grid, so the grid's own Top and
                     ' Left are added to lay the combo over the cell.
-                    Cell_X = DGDetails.GetCellDisplayRectangle(DGDetails.CurrentCell.ColumnIndex, DGDetails.CurrentRow.Index, False).X
-                    Cell_y = DGDetails.GetCellDisplayRectangle(DGDetails.CurrentCell.ColumnIndex, DGDetails.CurrentCell.RowIndex, False).Y
+                    Cell_X = DGDetails.GetCellDisplayRectangle(e.ColumnIndex, e.RowIndex, False).X
+                    Cell_y = DGDetails.GetCellDisplayRectangle(e.ColumnIndex, e.RowIndex, False).Y
                     .Top = DGDetails.Top + Cell_y
                     .Left = DGDetails.Left + Cell_X
                     .Width = DGDetails.Columns(e.ColumnIndex).Width + 20
-                    If NoNull(DGDetails.Rows(DGDetails.CurrentRow.Index).Cells(e.ColumnIndex).Value) <> "" Then
-                        .Text = NoNull(DGDetails.Rows(DGDetails.CurrentRow.Index).Cells(e.ColumnIndex).Value)
+                    If NoNull(DGDetails.Rows(e.RowIndex).Cells(e.ColumnIndex).Value) <> "" Then
+                        .Text = NoNull(DGDetails.Rows(e.RowIndex).Cells(e.ColumnIndex).Value)
                     End If
                     .Visible = True
                     Try
@@ -294,7 +289,7 @@ Partial Public Class F011A_獎金管理
 
     End Sub
 
-    Private Sub DGDetails_RowsRemoved(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewRowsRemovedEventArgs)
+    Private Sub DGDetails_RowsRemoved(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewRowsRemovedEventArgs) Handles DGDetails.RowsRemoved
 
     End Sub
 
@@ -334,15 +329,26 @@ Partial Public Class F011A_獎金管理
     End Sub
 
 
-    Private Sub DGDetails_CellValidated(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs)
+    Private Sub DGDetails_CellValidated(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DGDetails.CellValidated
 
+    End Sub
+
+    Private Sub DGDetails_CellValueChanged(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DGDetails.CellValueChanged
+        ' A changed employee or sales figure gets the line's bonus from the rules, and the totals
+        ' follow.
+        If (beEdit = False And beAddnew = False) Or e.RowIndex < 0 Then Exit Sub
+        Select Case DGDetails.Columns(e.ColumnIndex).Name
+            Case "員工姓名", "業績"
+                計算(e.RowIndex)
+                計算合計()
+        End Select
     End Sub
 
     Private Sub txtCustomerName_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles txtExplain.MouseMove, txtPayMonth.MouseMove, txtID.MouseMove
         Application.DoEvents()
     End Sub
 
-    Private Sub Button2_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub Button2_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Button2.Click
         S001_Load載入清單()
     End Sub
 
@@ -461,7 +467,7 @@ Partial Public Class F011A_獎金管理
         End Try
     End Sub
 
-    Private Sub TextBox1_GotFocus1(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub TextBox1_GotFocus1(ByVal sender As Object, ByVal e As System.EventArgs) Handles TextBox1.GotFocus
         ComboBox3.Items.Clear()
         載入員工資料(ComboBox3, "")
         With ComboBox3
@@ -476,23 +482,48 @@ Partial Public Class F011A_獎金管理
             .Focus()
         End With
     End Sub
-    Private Sub TextBox1_TextChanged_1(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub TextBox1_TextChanged_1(ByVal sender As Object, ByVal e As System.EventArgs) Handles TextBox1.TextChanged
     End Sub
 
-    Private Sub ComboBox3_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub ComboBox3_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles ComboBox3.LostFocus
         sender.VISIBLE = False
     End Sub
 
-    Private Sub ComboBox3_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub ComboBox3_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles ComboBox3.SelectedIndexChanged
         TextBox1.Text() = sender.TEXT
     End Sub
 
-    Private Sub ComboBox3_TabIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub ComboBox3_TabIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles ComboBox3.TabIndexChanged
         TextBox1.Text() = sender.TEXT
     End Sub
 
 
-    Private Sub DGDetails_CellContentClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs)
+    Private Sub DGDetails_CellContentClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DGDetails.CellContentClick
 
+    End Sub
+
+    Private Sub ComboBox1_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles ComboBox1.SelectedIndexChanged
+        ' While StartFlage is set, selection changes do not reload the list.
+        If Not StartFlage Then S001_Load載入清單()
+    End Sub
+
+    Private Sub txtID_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtExplain.GotFocus, txtPayMonth.GotFocus, txtID.GotFocus
+        ' Enter moves on from 單據編號 to 月份, to 備註, then to the lines.
+        If sender Is txtID Then
+            NexttBox = txtPayMonth
+        ElseIf sender Is txtPayMonth Then
+            NexttBox = txtExplain
+        Else
+            NexttBox = DGDetails
+        End If
+        sender.backcolor = Color.FromArgb(255, 255, 192)
+    End Sub
+
+    Private Sub txtPayMonth_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtPayMonth.DoubleClick
+        If beEdit = False And beAddnew = False Then Exit Sub
+        If txtPayMonth.Text.Trim <> "" Then
+            If MsgBox("您確定要將新的月份" + Format(Now, "yyyyMM") + " 取代目前 " + txtPayMonth.Text.ToString + "?", MsgBoxStyle.YesNo) = MsgBoxResult.No Then Exit Sub
+        End If
+        txtPayMonth.Text = Format(Now, "yyyyMM")
     End Sub
 End Class

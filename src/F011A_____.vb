@@ -11,7 +11,7 @@ Partial Public Class F011A_獎金管理
 
         If Not GetUserAdmission("出貨", "出货", "iDelete", True) Then Exit Function
 
-        If MessageBox.Show("刪除資料會還原本單據明細的工單未交訂單數量與產品入庫數量，這將影響未交訂單數與庫存數。" & vbCrLf & vbCrLf & "您確定要刪除嗎?", "確認刪除", MessageBoxButtons.YesNo) = DialogResult.No Then Exit Function
+        If MessageBox.Show("您確定要刪除嗎?", "確認刪除", MessageBoxButtons.YesNo) = DialogResult.No Then Exit Function
 
         ' Validate pushes any pending edit in the focused control into the bound data before the
         ' rows are read.
@@ -59,43 +59,6 @@ Partial Public Class F011A_獎金管理
             Dim SqlStr As String
             For I = 0 To Ds.Tables("Details").Rows.Count - 1
                 With Ds.Tables("Details")
-                    ' Adds the delivered quantity back onto the open order quantity. A null column
-                    ' counts as 0, and an empty quantity gives Val 0, so the update adds nothing.
-                    SqlStr = " UPDATE D002_LabelWorkMain" &
-                                " SET NotDeliveredQuantity = (isnull(NotDeliveredQuantity,0) + " & Val(NoNull(.Rows(I).Item("DeliveryQuantity"))) & ") " &
-                                " WHERE  LabNo= '" & Replace(NoNull(.Rows(I).Item("LabNo").ToString), "'", "''") & "'"
-                    If SqlVerFlag Then
-                        ' Any failed update rolls back the whole delete and jumps past the list
-                        ' reload.
-                        If Not SqlCommandFun交易(SqlStr, TelverelConn, Tr) Then
-                            Tr.Rollback()
-                            GoTo EndSub
-                        End If
-                    Else
-                        If Not SqlCommandFun交易(SqlStr, OledbConn, Tr) Then
-                            Tr.Rollback()
-                            GoTo EndSub
-                        End If
-                    End If
-
-                    ' Same restore as above, this time for the product stock quantity.
-                    SqlStr = " UPDATE D005_ProductManager" &
-                               " SET StockSurplusQuantity = (isnull(StockSurplusQuantity ,0) + " & Val(NoNull(.Rows(I).Item("DeliveryQuantity"))) & ") " &
-                               " WHERE  ProductNo= '" & Replace(NoNull(.Rows(I).Item("ProductNo")), "'", "''") & "'"
-                    If SqlVerFlag Then
-                        If Not SqlCommandFun交易(SqlStr, TelverelConn, Tr) Then
-                            Tr.Rollback()
-                            GoTo EndSub
-                        End If
-                    Else
-                        If Not SqlCommandFun交易(SqlStr, OledbConn, Tr) Then
-                            Tr.Rollback()
-                            GoTo EndSub
-                        End If
-                    End If
-
-                    ' The delete must come after both updates, since a row marked Deleted can no
-                    ' longer return its current values.
                     .Rows(I).Delete()
                 End With
             Next
@@ -284,6 +247,195 @@ EndSub:
     End Function
     Private Sub bnSave_Click(sender As System.Object, e As System.EventArgs) Handles bnSave.Click
         ToSave2()
+    End Sub
+
+    Private Sub F011A_獎金管理_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        ' While StartFlage is set, choosing the order does not reload the list.
+        StartFlage = True
+        Ds = New DataSet
+        FristNoTxt = "PS"              '新增單號的第一碼
+        MyIDFieldName = "單據編號"
+        MyTableName = "獎金管理主表"
+        DetialTableName = "獎金管理明細"
+        DetialIDFieldName = "單據編號"
+        ComboBox1.Items.AddRange(New Object() {"單據編號", "月份", "備註"})
+        ComboBox1.SelectedIndex = 0
+        CreateMainAdapter()
+        CreateDetailsAdapter()
+        ContrlButtonStyls(False)
+        S001_Load載入清單()
+        StartFlage = False
+        bnMoveLast_Click(Nothing, New System.EventArgs)
+    End Sub
+
+    ''' <summary>
+    ''' The adapters ToSave2 and ToDelete build their commands from: the whole header and line
+    ''' tables, with their keys.
+    ''' </summary>
+    Sub CreateMainAdapter()
+        MainDateAdapter = New SqlClient.SqlDataAdapter("SELECT " & MyTableName & ".* FROM " & MyTableName, TelverelConn)
+        MainDateAdapter.MissingSchemaAction = MissingSchemaAction.AddWithKey
+    End Sub
+
+    Sub CreateDetailsAdapter()
+        DetilAdapter = New SqlClient.SqlDataAdapter("SELECT " & DetialTableName & ".* FROM " & DetialTableName, TelverelConn)
+        DetilAdapter.MissingSchemaAction = MissingSchemaAction.AddWithKey
+    End Sub
+
+    ''' <summary>Fills the list with the documents, in the order ComboBox1 names.</summary>
+    Sub S001_Load載入清單()
+        If Not dtBrowse Is Nothing Then dtBrowse.Clear()
+        dtBrowse = GetDataTable("SELECT 單據編號, 月份, 備註 FROM " & MyTableName & " ORDER BY " & ComboBox1.Text & ", 單據編號", Ds, "Browsers")
+        dgListGrid.DataSource = dtBrowse
+    End Sub
+
+    ''' <summary>
+    ''' Opens the document with that number: its header into table Edit of Ds (the boxes are bound
+    ''' to it on the first open), its lines into table Details of the grid, and the totals.
+    ''' </summary>
+    Sub OpenMdb(ByVal ID As String)
+        If Not DtEdit Is Nothing Then
+            DtEdit.Rows.Clear()
+            DtEdit.AcceptChanges()
+            Ds.Tables("Details").Rows.Clear()
+            Ds.Tables("Details").AcceptChanges()
+        End If
+        Dim EditAdapter As New SqlClient.SqlDataAdapter(MainDateAdapter.SelectCommand.CommandText & " WHERE " & MyIDFieldName & " = @ID", TelverelConn)
+        EditAdapter.MissingSchemaAction = MissingSchemaAction.AddWithKey
+        EditAdapter.SelectCommand.Parameters.AddWithValue("@ID", If(ID, ""))
+        EditAdapter.Fill(Ds, "Edit")
+        Dim LineAdapter As New SqlClient.SqlDataAdapter(DetilAdapter.SelectCommand.CommandText & " WHERE " & DetialIDFieldName & " = @ID ORDER BY 項次", TelverelConn)
+        LineAdapter.MissingSchemaAction = MissingSchemaAction.AddWithKey
+        LineAdapter.SelectCommand.Parameters.AddWithValue("@ID", If(ID, ""))
+        LineAdapter.Fill(Ds, "Details")
+        If DtEdit Is Nothing Then
+            DtEdit = Ds.Tables("Edit")
+            LinkText()
+        End If
+        ' The grid is bound again to the refilled lines: Mono's grid does not follow a cleared and
+        ' refilled table.
+        DGDetails.DataSource = Nothing
+        DGDetails.DataSource = Ds.Tables("Details")
+        MyId = ID
+        bnPosition.Text = MyId
+        計算合計()
+    End Sub
+
+    Sub LinkText()
+        txtID.DataBindings.Add(New Binding("Text", Ds, "Edit.單據編號"))
+        txtPayMonth.DataBindings.Add(New Binding("Text", Ds, "Edit.月份", True, DataSourceUpdateMode.OnPropertyChanged))
+        txtExplain.DataBindings.Add(New Binding("Text", Ds, "Edit.備註", True, DataSourceUpdateMode.OnPropertyChanged))
+        TxtCreateUser.DataBindings.Add(New Binding("Text", Ds, "Edit.建檔者", True, DataSourceUpdateMode.OnPropertyChanged))
+        txtCreateDate.DataBindings.Add(New Binding("Text", Ds, "Edit.建檔日期", True, DataSourceUpdateMode.OnPropertyChanged))
+        txtModiftUser.DataBindings.Add(New Binding("Text", Ds, "Edit.修改者", True, DataSourceUpdateMode.OnPropertyChanged))
+        txtModifyDate.DataBindings.Add(New Binding("Text", Ds, "Edit.修改日期", True, DataSourceUpdateMode.OnPropertyChanged))
+    End Sub
+
+    Sub ContrlButtonStyls(ByVal Ft As Boolean)
+        ' Ft True 編輯
+        ' Ft False 檢視
+        bnSave.Visible = Ft
+        bnCancel.Visible = Ft
+        For Each Item As ToolStripItem In New ToolStripItem() {bnList, bnAddNew, bnEdit, bnDelete, bnPrint, bnMoveFirst, bnMovePrevious, bnMoveNext, bnMoveLast, bnPosition, bnExit, ToolStripLabel1, bnSeparator1, bnSeparator2, bnSeparator3, bnSeparator4}
+            Item.Visible = Not Ft
+        Next
+        txtPayMonth.ReadOnly = Not Ft
+        txtExplain.ReadOnly = Not Ft
+        DGDetails.ReadOnly = Not Ft
+        dgListGrid.Enabled = Not Ft
+        Panel4.Enabled = Not Ft
+        If Ft Then
+            Panel1.BackColor = Color.FromArgb(224, 224, 224)
+        Else
+            Panel1.BackColor = Color.FromArgb(239, 239, 239)
+        End If
+    End Sub
+
+    Private Sub bnAddNew_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles bnAddNew.Click
+        OldID = MyId
+        DtEdit.Rows.Clear()
+        DtEdit.AcceptChanges()
+        ' The number is taken at save time; until then the row's key is empty.
+        Ds.EnforceConstraints = False
+        DtEdit.Rows.Add(DtEdit.NewRow)
+        Ds.Tables("Details").Rows.Clear()
+        Ds.Tables("Details").AcceptChanges()
+        計算合計()
+        beAddnew = True
+        ContrlButtonStyls(True)
+    End Sub
+
+    Private Sub bnEdit_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles bnEdit.Click
+        If DtEdit.Rows.Count = 0 Then Exit Sub
+        OldID = MyId
+        beEdit = True
+        ContrlButtonStyls(True)
+    End Sub
+
+    Sub ToCancel()
+        beEdit = False
+        beAddnew = False
+        DtEdit.Rows.RemoveAt(0)
+        DtEdit.AcceptChanges()
+        OpenMdb(OldID)
+        ContrlButtonStyls(False)
+        TabControl1.SelectedIndex = 0
+    End Sub
+
+    Private Sub bnCancel_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles bnCancel.Click
+        If MsgBox("確定放棄編輯? ", MsgBoxStyle.YesNo) = MsgBoxResult.No Then Exit Sub
+        ToCancel()
+    End Sub
+
+    Private Sub bnDelete_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles bnDelete.Click
+        If DtEdit.Rows.Count = 0 Then Exit Sub
+        ToDelete()
+    End Sub
+
+    Private Sub bnExit_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles bnExit.Click
+        If MsgBox("離開嗎? ", MsgBoxStyle.YesNo, "詢問") = MsgBoxResult.Yes Then Me.Close()
+    End Sub
+
+    Private Sub bnList_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles bnList.Click
+        SplitContainer1.Panel1Collapsed = Not SplitContainer1.Panel1Collapsed
+        TabControl1.Visible = Not SplitContainer1.Panel1Collapsed
+    End Sub
+
+#Region "取Main的資料樣行做畫面中的最前面，排前面，中間，後面，最後面"
+    ''' <summary>
+    ''' Opens the number the query returns (its @ID is the open document's number), or shows the
+    ''' message when it returns none.
+    ''' </summary>
+    Sub 移到(ByVal ST As String, ByVal NoneMessage As String)
+        Dim IDCmd As New SqlClient.SqlCommand(ST, TelverelConn)
+        IDCmd.Parameters.AddWithValue("@ID", If(MyId, ""))
+        Dim ID As String = NoNull(IDCmd.ExecuteScalar())
+        If Not ID = "" Then
+            OpenMdb(ID)
+        Else
+            MsgBox(NoneMessage)
+        End If
+    End Sub
+
+    Private Sub bnMoveFirst_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles bnMoveFirst.Click
+        移到("SELECT MIN(" & MyIDFieldName & ") FROM " & MyTableName, "無資料")
+    End Sub
+
+    Private Sub bnMovePrevious_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles bnMovePrevious.Click
+        移到("SELECT TOP 1 " & MyIDFieldName & " FROM " & MyTableName & " WHERE " & MyIDFieldName & " < @ID ORDER BY " & MyIDFieldName & " DESC", "已經是最前面一筆了。")
+    End Sub
+
+    Private Sub bnMoveNext_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles bnMoveNext.Click
+        移到("SELECT TOP 1 " & MyIDFieldName & " FROM " & MyTableName & " WHERE " & MyIDFieldName & " > @ID ORDER BY " & MyIDFieldName, "已經是最後一筆了。")
+    End Sub
+
+    Private Sub bnMoveLast_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles bnMoveLast.Click
+        移到("SELECT MAX(" & MyIDFieldName & ") FROM " & MyTableName, "無資料。")
+    End Sub
+#End Region
+
+    Private Sub bnPosition_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles bnPosition.KeyPress
+        If Asc(e.KeyChar) = 13 AndAlso Not bnPosition.Text.Trim = "" Then OpenMdb(bnPosition.Text.Trim)
     End Sub
 
 End Class
