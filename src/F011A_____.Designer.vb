@@ -186,10 +186,8 @@ Partial Class F011A_獎金管理
         Next
         Me.DGDetails.Columns("單據編號").Visible = False
         Me.DGDetails.Columns("總序").Visible = False
-        Me.DGDetails.ContextMenuStrip = Me.ContextMenuStrip1
         Me.DGDetails.Dock = System.Windows.Forms.DockStyle.Fill
         Me.DGDetails.Name = "DGDetails"
-        Me.ContextMenuStrip1.Items.Add("刪除這一行", Nothing, AddressOf Me.ApproachMenu1)
         Me.ContextMenuStrip1.Name = "ContextMenuStrip1"
         Me.ComboBox5.Name = "ComboBox5"
         Me.ComboBox5.Visible = False
