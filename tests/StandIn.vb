@@ -44,6 +44,17 @@ Public Module StandIn
         Dim line = Server.StandardOutput.ReadLine()
         If line Is Nothing OrElse Not line.StartsWith("listening") Then Throw New Exception("The stand-in did not start: " & line)
         AddHandler AppDomain.CurrentDomain.ProcessExit, Sub() If Not Server.HasExited Then Server.Kill()
+        'The screens still held at exit are not finalized: Mono would lay them out after GDI+ has shut down.
+        AddHandler AppDomain.CurrentDomain.ProcessExit, Sub()
+                                                            Dim forms = GarnoNor.My.MyProject.Forms
+                                                            For Each field In forms.GetType().GetFields(Reflection.BindingFlags.Instance Or Reflection.BindingFlags.Public Or Reflection.BindingFlags.NonPublic)
+                                                                Dim f = TryCast(field.GetValue(forms), Form)
+                                                                If f IsNot Nothing Then GC.SuppressFinalize(f)
+                                                            Next
+                                                            For Each f As Form In Application.OpenForms
+                                                                GC.SuppressFinalize(f)
+                                                            Next
+                                                        End Sub
         Source = "Data Source=127.0.0.1," & Port & ";User ID=sa;Password=garnonor;Connect Timeout=5"
     End Sub
 

@@ -46,7 +46,7 @@ Public Module Ui
 
     ''' <summary>
     ''' Shows the form with ShowDialog, runs the step once it is shown, then closes it (when the
-    ''' step has not). An exception of the step is thrown again after the dialog has closed.
+    ''' step has not) and disposes it. An exception of the step is thrown again after the dialog has closed.
     ''' </summary>
     Public Sub ShowModal(f As Form, drive As Action(Of Form))
         Dim failure As Exception = Nothing
@@ -65,6 +65,7 @@ Public Module Ui
                                               End Sub)
                             End Sub
         f.ShowDialog()
+        f.Dispose()  'now, while GDI+ is up: Mono's finalizer would lay the screen out after it shut down
         If failure IsNot Nothing Then Throw New Exception("The step failed: " & failure.Message, failure)
     End Sub
 
