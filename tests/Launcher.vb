@@ -6,7 +6,7 @@
 ''' </summary>
 Public Module Launcher
     Public Sub Main(args As String())
-        If Environment.GetEnvironmentVariable("GARNONOR_SQL") IsNot Nothing Then GarnoNor.My.Settings.SqlServerSource = Environment.GetEnvironmentVariable("GARNONOR_SQL")
+        If Environment.GetEnvironmentVariable("GARNONOR_SQL") IsNot Nothing Then GarnoNor.My.Settings.Item("SqlServerSource") = Environment.GetEnvironmentVariable("GARNONOR_SQL")
         Dim seen As New HashSet(Of Form)
         Dim watch As New Timer With {.Interval = 100}
         AddHandler watch.Tick, Sub()
@@ -16,7 +16,7 @@ Public Module Launcher
                                            Console.WriteLine("BOX " & CStr(f.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(f)))
                                            f.DialogResult = DialogResult.OK
                                        ElseIf Not TypeOf f Is GarnoNor.F000_StarForm AndAlso f.Visible AndAlso seen.Add(f) Then
-                                           Console.WriteLine("FORM " & f.GetType().Name & If(open.Any(Function(o) TypeOf o Is GarnoNor.F000_StarForm), "", " after F000 closed"))
+                                           Console.WriteLine("FORM " & f.GetType().Name & If(open.Any(Function(o) TypeOf o Is GarnoNor.F000_StarForm AndAlso Not o.IsDisposed), "", " after F000 closed"))
                                            f.Close()
                                        End If
                                    Next

@@ -17,26 +17,80 @@ Namespace My
         End Property
 
         'SQL Server: a connection string without a catalog; F000 appends ";Initial catalog=…;".
-        <Global.System.Configuration.UserScopedSettingAttribute(), _
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(), _
          Global.System.Configuration.DefaultSettingValueAttribute("Data Source=127.0.0.1,14330;User ID=sa;Password=garnonor")> _
-        Public Property SqlServerSource() As String
+        Public ReadOnly Property SqlServerSource() As String
             Get
                 Return CType(Me("SqlServerSource"), String)
             End Get
-            Set(ByVal value As String)
-                Me("SqlServerSource") = value
-            End Set
         End Property
 
         'Access: the folder that holds PrintWorks.mdb and the other .mdb files.
-        <Global.System.Configuration.UserScopedSettingAttribute(), _
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(), _
          Global.System.Configuration.DefaultSettingValueAttribute(".\")> _
-        Public Property AccessFolder() As String
+        Public ReadOnly Property AccessFolder() As String
             Get
                 Return CType(Me("AccessFolder"), String)
             End Get
+        End Property
+
+        'F127: the sort chosen for its list, kept when the screen closes.
+        <Global.System.Configuration.UserScopedSettingAttribute(), _
+         Global.System.Configuration.DefaultSettingValueAttribute("單據編號")> _
+        Public Property MT_ListSort() As String
+            Get
+                Return CType(Me("MT_ListSort"), String)
+            End Get
             Set(ByVal value As String)
-                Me("AccessFolder") = value
+                Me("MT_ListSort") = value
+            End Set
+        End Property
+
+        'F127: the width of its list panel, kept when the screen closes (the designer's 209).
+        <Global.System.Configuration.UserScopedSettingAttribute(), _
+         Global.System.Configuration.DefaultSettingValueAttribute("209")> _
+        Public Property PD_SplitterDistance() As Integer
+            Get
+                Return CType(Me("PD_SplitterDistance"), Integer)
+            End Get
+            Set(ByVal value As Integer)
+                Me("PD_SplitterDistance") = value
+            End Set
+        End Property
+
+        'F041: the sort of its invoice list.
+        <Global.System.Configuration.UserScopedSettingAttribute(), _
+         Global.System.Configuration.DefaultSettingValueAttribute("發票號碼")> _
+        Public Property Inv_ListSort() As String
+            Get
+                Return CType(Me("Inv_ListSort"), String)
+            End Get
+            Set(ByVal value As String)
+                Me("Inv_ListSort") = value
+            End Set
+        End Property
+
+        'F041: the width of its list panel.
+        <Global.System.Configuration.UserScopedSettingAttribute(), _
+         Global.System.Configuration.DefaultSettingValueAttribute("209")> _
+        Public Property Inv_SplitterDistance() As Integer
+            Get
+                Return CType(Me("Inv_SplitterDistance"), Integer)
+            End Get
+            Set(ByVal value As Integer)
+                Me("Inv_SplitterDistance") = value
+            End Set
+        End Property
+
+        'False: the screens give their tool tips the program's balloon style (工具提示樣式).
+        <Global.System.Configuration.UserScopedSettingAttribute(), _
+         Global.System.Configuration.DefaultSettingValueAttribute("False")> _
+        Public Property ToolTipStype() As Boolean
+            Get
+                Return CType(Me("ToolTipStype"), Boolean)
+            End Get
+            Set(ByVal value As Boolean)
+                Me("ToolTipStype") = value
             End Set
         End Property
     End Class
