@@ -38,7 +38,7 @@ Public Class F000_StarForm
             Case "015"
                 F080_發票簿管理.ShowDialog()
             Case "016"
-                'F041_銷項發票管理.ShowDialog() 'staged: issue 10 brings this screen into the build
+                F041_銷項發票管理.ShowDialog()
             Case "019"
                 F139_客戶業績排名.ShowDialog()
             Case "137"

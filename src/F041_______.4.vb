@@ -20,7 +20,8 @@ Partial Public Class F041_銷項發票管理
         End If
         If MsgBox("確定刪除這一行嗎? ", MsgBoxStyle.YesNo) = MsgBoxResult.Yes Then
             Try
-                DGDetails.Rows.RemoveAt(DGDetails.CurrentCell.RowIndex)
+                ' The line is deleted through its bound row: Mono's grid does not delete a bound line with Rows.RemoveAt.
+                DGDetails.Rows(DGDetails.CurrentCell.RowIndex).DataBoundItem.Delete()
             Catch ex As Exception
                 MsgBox(ex.Message)
             Finally

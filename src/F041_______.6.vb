@@ -347,7 +347,8 @@ Partial Public Class F041_銷項發票管理
         ISdeliveryCall = True
         Call ToAddNew()
     End Sub
-    Private Sub DGDetails_CellValidated(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DGDetails.CellValidated
+    ' Also on CellEndEdit: Mono's grid raises CellValidated before the typed value reaches the cell.
+    Private Sub DGDetails_CellValidated(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DGDetails.CellValidated, DGDetails.CellEndEdit
         If Not beEdit And Not beAddnew Then Exit Sub
 
         If IsDBNull(DGDetails.Rows(DGDetails.CurrentRow.Index)) Then Exit Sub

@@ -446,14 +446,6 @@ Module M001_StarModule
 
     ''' <summary>Fills the combo with the units the delivery-note lines use (銷貨管理明細.單位).</summary>
     Public Sub ReadUnit(ByVal Combo As ComboBox)
-        Combo.Items.Clear()
-        Dim Conn As Object = Nothing
-        Dim Reader As Object = SA000_設定連線("SELECT DISTINCT 單位 FROM 銷貨管理明細 WHERE 單位 IS NOT NULL ORDER BY 單位", Conn)
-        If Reader Is Nothing Then Exit Sub
-        Do While Reader.Read
-            Combo.Items.Add(NoNull(Reader("單位")))
-        Loop
-        Reader.Close()
-        Conn.Close()
+        載入單一欄位清單(Combo, "銷貨管理明細", "單位")
     End Sub
 End Module
