@@ -304,7 +304,7 @@ Partial Public Class F041_銷項發票管理
             .Rows(0).Item("CustomerName") = TxtCustomerName.Text
             .Rows(0).Item("TaxType") = TxtTaxType.Text
             .Rows(0).Item("DesignateInvoice") = TxtDesignateInvoice.Text
-            .Rows(0).Item("Iinvalid") = Val(TxtIinvalid.Text)
+            .Rows(0).Item("Iinvalid") = TxtIinvalid.Text
             .Rows(0).Item("PrintDate") = TxtPrintDate.Text
             .Rows(0).Item("SubTotal") = Val(TxtSubTotal.Text)
             .Rows(0).Item("TaxAmount") = Val(TxtTaxAmount.Text)

@@ -54,6 +54,13 @@ Public Class F041Tests
         Ui.Pump()
     End Sub
 
+    ''' <summary>Leaves the new invoice the screen starts with (its cancel asks), as the browsing buttons are hidden while adding.</summary>
+    Private Sub Browse(f As F041_銷項發票管理)
+        Ui.Answer(DialogResult.Yes)
+        Click(f, "bnCancel")
+        Ui.Texts.Clear()
+    End Sub
+
     Private Sub Open(f As F041_銷項發票管理, no As String)
         f.bnPosition.Text = no
         Raise(f.bnPosition.TextBox, "OnKeyPress", New KeyPressEventArgs(ChrW(13)))
@@ -127,8 +134,9 @@ Public Class F041Tests
     <Fact>
     Public Sub Job2_the_button_beside_the_number_takes_the_next_number_of_the_book()
         PutData()
+        StandIn.Exec("INSERT INTO D030_InvoiceBook (InvoiceBookMonth, StartNo, EndNo, NowNo) VALUES ('B4', 'GH00000001', 'GH00009999', 'GH00000999')")
         Show(Sub(f)
-                 For Each c In {"B1|AB00000011|", "B2|CD00000001|第一次使用本月發票，使用起始號碼。", "B3||目前發票簿發票號碼已經用盡，請選擇其他發票簿。", "B9||發票月份不存在，請確認發票月份是否正確。"}
+                 For Each c In {"B4|GH00001000|", "B1|AB00000011|", "B2|CD00000001|第一次使用本月發票，使用起始號碼。", "B3||目前發票簿發票號碼已經用盡，請選擇其他發票簿。", "B9||發票月份不存在，請確認發票月份是否正確。"}
                      Dim v = c.Split("|"c)
                      Ui.Texts.Clear()
                      f.txtInvoiceAccount.Text = v(0)
@@ -168,6 +176,19 @@ Public Class F041Tests
                  Click(f.ContextMenuStrip1.Items(0))
                  Assert.Equal({"確定刪除這一行嗎? "}, Ui.Texts)
                  Assert.Equal({"標籤B"}, Lines(f, "ProductName"))
+             End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub The_tax_follows_the_rate_setting_rounded_and_none_for_zero_rated_or_exempt()
+        PutData("SA0001")
+        StandIn.Exec("UPDATE 系統選項設定 SET 值 = '7' WHERE 名稱 = N'發票稅率'")
+        Show(Sub(f)
+                 For Each c In {"應稅|53", "免稅|0", "零税率|0", "|53", "免税|0"}
+                     Dim v = c.Split("|"c)
+                     f.TxtTaxType.Text = v(0)
+                     Assert.Equal({"750", v(1), CStr(750 + Val(v(1)))}, Nums({f.TxtSubTotal.Text, f.TxtTaxAmount.Text, f.TxtSumTotal.Text}))
+                 Next
              End Sub)
     End Sub
 
@@ -224,6 +245,7 @@ Public Class F041Tests
     Public Sub Job5_prints_by_the_kind_of_book_asks_before_printing_again_and_stamps_the_date()
         PutData()
         Show(Sub(f)
+                 Browse(f)
                  Open(f, "AB00000009")
                  Dim report = Printed(f)
                  Assert.IsType(Of P037_油單式發票)(report)
@@ -255,6 +277,7 @@ Public Class F041Tests
     Public Sub Job6_voiding_asks_twice_zeroes_the_invoice_and_refuses_a_void_invoice()
         PutData()
         Show(Sub(f)
+                 Browse(f)
                  Open(f, "AB00000009")
                  Ui.Answer(DialogResult.Yes, DialogResult.No)
                  Click(f, "ToolStripButton1")
@@ -268,8 +291,12 @@ Public Class F041Tests
                  Ui.Texts.Clear()
                  Click(f, "ToolStripButton1")
                  Assert.Equal({Res("本張發票本來就已經作廢不需要重新作廢")}, Ui.Texts)
+                 Ui.Texts.Clear()
+                 Click(f, "bnEdit")
+                 Click(f, "bnSave")
+                 Assert.Equal({"請重新整理銷貨單。"}, Ui.Texts)
              End Sub)
-        Assert.Equal({"Y 0 0 作廢"}, Db("SELECT Iinvalid, SumTotal, TaxAmount, Explain FROM D014_SalesInvoice_Main WHERE InvoiceNo = 'AB00000009'"))
+        Assert.Equal({"Y 0 0 作廢 tester"}, Db("SELECT Iinvalid, SumTotal, TaxAmount, Explain, ModifyUser FROM D014_SalesInvoice_Main WHERE InvoiceNo = 'AB00000009'"))
         Assert.Equal({"0 0", "0 0"}, Db("SELECT UnitPrice, Amount FROM D014_SalesInvoice_Details WHERE InvoiceNo = 'AB00000009'"))
     End Sub
 
@@ -277,6 +304,7 @@ Public Class F041Tests
     Public Sub Job7_edit_cancel_delete_move_open_list_and_exit()
         PutData()
         Show(Sub(f)
+                 Browse(f)
                  Click(f, "bnMoveFirst")
                  Assert.Equal("AB00000009", f.txtID.Text)
                  Click(f, "bnMovePrevious")
