@@ -12,33 +12,15 @@ Public Class AccountingReportTests
     ''' the report that the viewer held when it opened (Nothing when it did not open).
     ''' </summary>
     Private Function Run(f As A001_DialogFrmBase, d1 As Date, d2 As Date, Optional subject As String = "", Optional account As String = "") As ReportDocument
-        Dim viewer = GarnoNor.My.MyProject.Forms.Frm_DeliveryReport2
-        viewer.CrystalReportViewer1.ReportSource = Nothing
-        Dim seen As ReportDocument = Nothing
-        Using t As New Timer With {.Interval = 50}
-            AddHandler t.Tick, Sub()
-                                   If viewer.Visible Then seen = viewer.CrystalReportViewer1.ReportSource : viewer.Close()
-                               End Sub
-            t.Start()
-            Ui.ShowModal(f, Sub(x)
-                                f.DateTimePicker1.Value = d1
-                                f.DateTimePicker2.Value = d2
-                                If subject <> "" Then f.ComboBox1.Text = subject
-                                If account <> "" Then f.ComboBox2.Text = account
-                                f.OK_Button.PerformClick()
-                            End Sub)
-        End Using
+        Dim seen = Viewer.Capture(Sub() Ui.ShowModal(f, Sub(x)
+                                                             f.DateTimePicker1.Value = d1
+                                                             f.DateTimePicker2.Value = d2
+                                                             If subject <> "" Then f.ComboBox1.Text = subject
+                                                             If account <> "" Then f.ComboBox2.Text = account
+                                                             f.OK_Button.PerformClick()
+                                                         End Sub))
         Assert.Equal(DialogResult.OK, f.DialogResult)
-        f.Dispose()
         Return seen
-    End Function
-
-    Private Shared Function Text(report As ReportDocument, name As String) As String
-        Return CType(report.ReportDefinition.ReportObjects(name), TextObject).Text
-    End Function
-
-    Private Shared Function Column(report As ReportDocument, name As String) As Object()
-        Return report.DataSource.Rows.Cast(Of DataRow).Select(Function(r) If(IsDBNull(r(name)), Nothing, r(name))).ToArray()
     End Function
 
     ''' <summary>The lines of a report as "code explain amount1 amount2 balance".</summary>

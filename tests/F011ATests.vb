@@ -195,18 +195,9 @@ Public Class F011ATests
     Public Sub Printing_gives_the_viewer_the_document_lines_with_the_company_name()
         Seed()
         Dim report As ReportDocument = Nothing
-        Show(Sub(f)
-                 Dim v = GarnoNor.My.MyProject.Forms.Frm_DeliveryReport2
-                 Using t As New Timer With {.Interval = 50}
-                     AddHandler t.Tick, Sub()
-                                            If v.Visible Then report = v.CrystalReportViewer1.ReportSource : v.Close()
-                                        End Sub
-                     t.Start()
-                     f.bnPrint.PerformClick()
-                 End Using
-             End Sub)
+        Show(Sub(f) report = Viewer.Capture(Sub() f.bnPrint.PerformClick()))
         Assert.IsType(Of P011_CrystalReport1)(report)
-        Assert.Equal("測試公司", CType(report.ReportDefinition.ReportObjects("CompanyText"), TextObject).Text)
+        Assert.Equal("測試公司", Viewer.Text(report, "CompanyText"))
         Assert.Equal({"王小明", "李大華"}, report.DataSource.Rows.Cast(Of DataRow).Select(Function(r) r("員工姓名")))
     End Sub
 

@@ -6,28 +6,6 @@ Imports CrystalDecisions.CrystalReports.Engine
 ''' shows them (issue 11).
 ''' </summary>
 Public Class QueryScreenTests
-    ''' <summary>Runs a step that opens the viewer; closes the viewer once shown and gives the report it held.</summary>
-    Private Shared Function Viewed(step1 As Action) As ReportDocument
-        Dim seen As ReportDocument = Nothing
-        Using t As New Timer With {.Interval = 50}
-            AddHandler t.Tick, Sub()
-                                   Dim v = Application.OpenForms.OfType(Of Frm_DeliveryReport2)().FirstOrDefault()
-                                   If v IsNot Nothing AndAlso v.Visible Then seen = v.CrystalReportViewer1.ReportSource : v.Close()
-                               End Sub
-            t.Start()
-            step1()
-        End Using
-        Return seen
-    End Function
-
-    Private Shared Function Text(report As ReportDocument, name As String) As String
-        Return CType(report.ReportDefinition.ReportObjects(name), TextObject).Text
-    End Function
-
-    Private Shared Function Column(report As ReportDocument, name As String) As Object()
-        Return report.DataSource.Rows.Cast(Of DataRow).Select(Function(r) r(name)).ToArray()
-    End Function
-
     Private Shared Sub Receivables()
         StandIn.Exec("DELETE FROM CompanyAccount; DELETE FROM EL12; DELETE FROM IsoNumber; DELETE FROM 銷貨管理主表; DELETE FROM 銷貨管理明細; DELETE FROM 銷貨退回主表; DELETE FROM 銷貨退回明細;" &
                      "INSERT INTO CompanyAccount (CompanyNo, CompanyName, CompanySh) VALUES (N'C01', N'甲印刷股份有限公司', N'甲印刷'), (N'C02', N'乙印刷有限公司', N'乙印刷');" &
@@ -52,7 +30,7 @@ Public Class QueryScreenTests
                                                              q.ComboBox2.Text = customer
                                                              q.DateTimePicker1.Value = fromMonth
                                                              q.DateTimePicker2.Value = toMonth
-                                                             report = Viewed(Sub() q.OK_Button.PerformClick())
+                                                             report = Viewer.Capture(Sub() q.OK_Button.PerformClick())
                                                          End Sub)
         If company <> "" Then Assert.Equal("甲印刷", shortName)
         Return report
@@ -91,7 +69,7 @@ Public Class QueryScreenTests
                                                              q.ComboBox1.Text = sender
                                                              q.DateTimePicker1.Value = fromDay
                                                              q.DateTimePicker2.Value = toDay
-                                                             report = Viewed(Sub() q.OK_Button.PerformClick())
+                                                             report = Viewer.Capture(Sub() q.OK_Button.PerformClick())
                                                              Assert.False(q.Visible)
                                                          End Sub)
         Return report

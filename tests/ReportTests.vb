@@ -6,27 +6,9 @@ Imports CrystalDecisions.CrystalReports.Engine
 ''' calls them: what the viewer was given when it opened.
 ''' </summary>
 Public Class ReportTests
-    ''' <summary>Runs a print; closes the viewer once it is shown and gives the report it then held.</summary>
+    ''' <summary>Runs a print on the viewer's default instance, as the program calls it.</summary>
     Private Function Shown(print As Action(Of Frm_DeliveryReport2)) As ReportDocument
-        Dim f = GarnoNor.My.MyProject.Forms.Frm_DeliveryReport2
-        f.CrystalReportViewer1.ReportSource = Nothing
-        Dim seen As ReportDocument = Nothing
-        Using t As New Timer With {.Interval = 50}
-            AddHandler t.Tick, Sub()
-                                   If f.Visible Then seen = f.CrystalReportViewer1.ReportSource : f.Close()
-                               End Sub
-            t.Start()
-            print(f)
-        End Using
-        Return seen
-    End Function
-
-    Private Shared Function Text(report As ReportDocument, name As String) As String
-        Return CType(report.ReportDefinition.ReportObjects(name), TextObject).Text
-    End Function
-
-    Private Shared Function Column(report As ReportDocument, name As String) As Object()
-        Return report.DataSource.Rows.Cast(Of DataRow).Select(Function(r) If(IsDBNull(r(name)), Nothing, r(name))).ToArray()
+        Return Viewer.Capture(Sub() print(GarnoNor.My.MyProject.Forms.Frm_DeliveryReport2))
     End Function
 
     Private Shared Sub Vouchers()
