@@ -146,14 +146,7 @@ Public Class AccountingReportTests
     Public Sub Each_code_opens_its_dialog_from_the_start_and_closing_it_ends_the_program()
         StandIn.Start()
         For Each c In {"008 F006_日記帳報表", "009 F007_分類帳報表", "011 F008_損益表", "013 F012_獎金查詢"}
-            Dim info As New ProcessStartInfo("mono", String.Format("""{0}"" ""1,測試公司,tester,{1},app,zh-TW,rpt,""", Reflection.Assembly.GetExecutingAssembly().Location, c.Split(" "c)(0))) With {
-                .UseShellExecute = False, .RedirectStandardOutput = True}
-            info.EnvironmentVariables("GARNONOR_SQL") = StandIn.Source
-            Using p = Process.Start(info)
-                Dim out = p.StandardOutput.ReadToEnd()
-                Assert.True(p.WaitForExit(60000), "the program did not end")
-                Assert.Equal("FORM " & c.Split(" "c)(1), out.Split({vbLf}, StringSplitOptions.RemoveEmptyEntries).First())
-            End Using
+            Assert.Equal("FORM " & c.Split(" "c)(1), Launcher.Run("1,測試公司,tester," & c.Split(" "c)(0) & ",app,zh-TW,rpt,").First())
         Next
     End Sub
 

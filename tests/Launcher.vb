@@ -25,4 +25,16 @@ Public Module Launcher
         GarnoNor.My.MyApplication.Main(args)
         Console.WriteLine("ENDED")
     End Sub
+
+    ''' <summary>Starts the program this way in another process and gives the lines it wrote.</summary>
+    Public Function Run(argument As String, Optional sql As String = Nothing) As String()
+        Dim info As New ProcessStartInfo("mono", String.Format("""{0}"" ""{1}""", Reflection.Assembly.GetExecutingAssembly().Location, argument)) With {
+            .UseShellExecute = False, .RedirectStandardOutput = True}
+        info.EnvironmentVariables("GARNONOR_SQL") = If(sql, StandIn.Source)
+        Using p = Process.Start(info)
+            Dim out = p.StandardOutput.ReadToEnd()
+            Assert.True(p.WaitForExit(60000), "the program did not end")
+            Return out.Split({vbLf}, StringSplitOptions.RemoveEmptyEntries)
+        End Using
+    End Function
 End Module

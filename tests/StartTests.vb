@@ -1,41 +1,28 @@
-Imports System.IO
-
 ''' <summary>The program's start (issue 2): the argument, the connection and the dispatch.</summary>
 Public Class StartTests
-    Private Function Run(argument As String, Optional sql As String = Nothing) As String()
-        Dim info As New ProcessStartInfo("mono", String.Format("""{0}"" ""{1}""", Reflection.Assembly.GetExecutingAssembly().Location, argument)) With {
-            .UseShellExecute = False, .RedirectStandardOutput = True}
-        info.EnvironmentVariables("GARNONOR_SQL") = If(sql, StandIn.Source)
-        Using p = Process.Start(info)
-            Dim out = p.StandardOutput.ReadToEnd()
-            Assert.True(p.WaitForExit(60000), "the program did not end")
-            Return out.Split({vbLf}, StringSplitOptions.RemoveEmptyEntries)
-        End Using
-    End Function
-
     <Fact>
     Public Sub A_code_opens_its_screen_and_closing_it_ends_the_program()
         StandIn.Start()
-        Dim lines = Run("1,測試公司,tester,003,app,zh-TW,rpt,")
+        Dim lines = Launcher.Run("1,測試公司,tester,003,app,zh-TW,rpt,")
         Assert.Equal({"FORM F003_獎金規則設定", "ENDED"}, lines)
     End Sub
 
     <Fact>
     Public Sub The_modeless_001_screen_stays_open_after_F000_closes()
         StandIn.Start()
-        Assert.Contains("FORM F001_應付對帳系統 after F000 closed", Run("1,測試公司,tester,001,app,zh-TW,rpt,"))
+        Assert.Contains("FORM F001_應付對帳系統 after F000 closed", Launcher.Run("1,測試公司,tester,001,app,zh-TW,rpt,"))
     End Sub
 
     <Fact>
     Public Sub An_argument_without_a_comma_or_an_unknown_code_is_refused()
         StandIn.Start()
-        Assert.Equal("BOX 參數錯誤。", Run("003").First())
-        Assert.Equal("BOX 參數錯誤。", Run("1,測試公司,tester,999,app,zh-TW,rpt,").First())
+        Assert.Equal("BOX 參數錯誤。", Launcher.Run("003").First())
+        Assert.Equal("BOX 參數錯誤。", Launcher.Run("1,測試公司,tester,999,app,zh-TW,rpt,").First())
     End Sub
 
     <Fact>
     Public Sub Without_the_database_the_program_says_so_and_ends()
-        Dim lines = Run("1,測試公司,tester,003,app,zh-TW,rpt,", "Data Source=127.0.0.1," & StandIn.FreePort() & ";User ID=sa;Password=x;Connect Timeout=2")
+        Dim lines = Launcher.Run("1,測試公司,tester,003,app,zh-TW,rpt,", "Data Source=127.0.0.1," & StandIn.FreePort() & ";User ID=sa;Password=x;Connect Timeout=2")
         Assert.Equal({"BOX 無法連線到資料庫"}, lines)
     End Sub
 End Class
