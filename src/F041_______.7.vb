@@ -147,7 +147,7 @@ Partial Public Class F041_銷項發票管理
     End Sub
 
     Private Sub 發票列印設定ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 發票列印設定ToolStripMenuItem.Click
-        'F127_電子發票列印設定.ShowDialog() 'staged: issue 9 brings this screen into the build
+        F127_電子發票列印設定.ShowDialog()
     End Sub
 
     Private Sub DGDetails_CellContentClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DGDetails.CellContentClick

@@ -96,9 +96,7 @@ Public Class F041Tests
     End Function
 
     Private Function Printed(f As F041_銷項發票管理) As ReportDocument
-        Dim report As ReportDocument = Nothing
-        WhenShown(Of Frm_DeliveryReport2)(Sub() Click(f, "bnPrint"), Sub(v) report = v.CrystalReportViewer1.ReportSource)
-        Return report
+        Return Viewer.Capture(Sub() Click(f, "bnPrint"))
     End Function
 
     <Fact>
@@ -129,6 +127,7 @@ Public Class F041Tests
                  Assert.Equal({"750", "38", "788"}, Nums({f.TxtSubTotal.Text, f.TxtTaxAmount.Text, f.TxtSumTotal.Text}))
                  Assert.Empty(Ui.Texts)
              End Sub)
+        Assert.Equal({"FORM F041_銷項發票管理", "ENDED"}, Launcher.Run("1,測試公司,tester,016,app,zh-TW,rpt,SA0001"))
     End Sub
 
     <Fact>
@@ -341,7 +340,7 @@ Public Class F041Tests
     End Sub
 
     <Fact>
-    Public Sub Job8_the_offset_dialog_shows_the_stored_offsets_ok_stores_and_cancel_does_not()
+    Public Sub Job8_the_offset_dialog_shows_the_stored_offsets_ok_stores_and_cancel_does_not_and_the_print_set_screen_opens()
         PutData()
         Show(Sub(f)
                  Dim shown As String() = Nothing
@@ -360,6 +359,7 @@ Public Class F041Tests
                                                           d.Cancel_Button.PerformClick()
                                                       End Sub)
                  Assert.Equal({"7", "0", "4"}, shown)
+                 Assert.NotNull(WhenShown(Of F127_電子發票列印設定)(Sub() f.發票列印設定ToolStripMenuItem.PerformClick(), Sub(d) d.Close()))
              End Sub)
         Assert.Equal({"InvoicePrtBom 4", "InvoicePrtLeft 0", "InvoicePrtTop 7"}, Db("SELECT 名稱, 值 FROM 系統選項設定 WHERE 名稱 LIKE 'InvoicePrt%' ORDER BY 名稱"))
     End Sub
