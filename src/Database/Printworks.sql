@@ -264,7 +264,7 @@ CREATE TABLE D023_DeliveryReturn_Details (
 
 -- D014_SalesInvoice_Main / _Details: output (sales) invoices (F041).
 -- InvoiceAccount holds the invoice book (D030_InvoiceBook.InvoiceBookMonth).
--- Iinvalid is nvarchar: SaveMain writes Val(...) and 發票作廢 writes 'Y'.
+-- Iinvalid is nvarchar: 發票作廢 writes 'Y', SaveMain writes the box as it stands.
 -- PrintDate is nvarchar: SaveMain writes the text box as typed (may be empty), the print stamp writes yyyyMMdd.
 CREATE TABLE D014_SalesInvoice_Main (
     InvoiceNo nvarchar(20) NOT NULL,
