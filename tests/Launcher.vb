@@ -11,14 +11,15 @@ Public Module Launcher
         Dim watch As New Timer With {.Interval = 100}
         AddHandler watch.Tick, Sub()
                                    Dim open = Application.OpenForms.Cast(Of Form)().ToArray()
-                                   For Each f In open
-                                       If f.GetType().Name = "MessageBoxForm" AndAlso seen.Add(f) Then
-                                           Console.WriteLine("BOX " & CStr(f.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(f)))
-                                           f.DialogResult = DialogResult.OK
-                                       ElseIf Not TypeOf f Is GarnoNor.F000_StarForm AndAlso f.Visible AndAlso seen.Add(f) Then
-                                           Console.WriteLine("FORM " & f.GetType().Name & If(open.Any(Function(o) TypeOf o Is GarnoNor.F000_StarForm AndAlso Not o.IsDisposed), "", " after F000 closed"))
-                                           f.Close()
-                                       End If
+                                   Dim boxes = open.Where(Function(f) f.GetType().Name = "MessageBoxForm").ToArray()
+                                   For Each f In boxes.Where(Function(b) seen.Add(b))
+                                       Console.WriteLine("BOX " & CStr(f.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(f)))
+                                       f.DialogResult = DialogResult.OK
+                                   Next
+                                   If boxes.Length > 0 Then Return  'a screen is closed only once its Load has run
+                                   For Each f In open.Where(Function(o) Not TypeOf o Is GarnoNor.F000_StarForm AndAlso o.Visible AndAlso seen.Add(o))
+                                       Console.WriteLine("FORM " & f.GetType().Name & If(open.Any(Function(o) TypeOf o Is GarnoNor.F000_StarForm AndAlso Not o.IsDisposed), "", " after F000 closed"))
+                                       f.Close()
                                    Next
                                End Sub
         watch.Start()
