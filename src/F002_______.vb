@@ -352,6 +352,8 @@ Partial Public Class F002_銷貨退回管理
             '------------------- Details-------------------'
             For I = 0 To Ds.Tables("Details").Rows.Count - 1
                 With Ds.Tables("Details")
+                    ' A line removed from the grid is marked Deleted and its items can't be read.
+                    If .Rows(I).RowState = DataRowState.Deleted Then Continue For
                     .Rows(I).BeginEdit()
                     ' Lines are renumbered 1..n in their current table order on every save. For
                     ' example, lines kept in positions 0, 1 and 2 are saved as items 1, 2 and 3.
@@ -682,6 +684,7 @@ Partial Public Class F002_銷貨退回管理
     End Sub
 
     Sub ToEdit()
+        If DtEdit Is Nothing OrElse DtEdit.Rows.Count = 0 Then Exit Sub
         OldID = MyId
         beEdit = True
         ContrlButtonStyls(True)

@@ -266,6 +266,8 @@ EndSub:
         S001_Load載入清單()
         StartFlage = False
         bnMoveLast_Click(Nothing, New System.EventArgs)
+        ' With no document yet, opening none makes the tables and bindings that add works on.
+        If DtEdit Is Nothing Then OpenMdb("")
     End Sub
 
     ''' <summary>
@@ -285,7 +287,7 @@ EndSub:
     ''' <summary>Fills the list with the documents, in the order ComboBox1 names.</summary>
     Sub S001_Load載入清單()
         If Not dtBrowse Is Nothing Then dtBrowse.Clear()
-        dtBrowse = GetDataTable("SELECT 單據編號, 月份, 備註 FROM " & MyTableName & " ORDER BY " & ComboBox1.Text & ", 單據編號", Ds, "Browsers")
+        dtBrowse = GetDataTable("SELECT 單據編號, 月份, 備註 FROM " & MyTableName & " ORDER BY " & ComboBox1.Text & If(ComboBox1.Text = "單據編號", "", ", 單據編號"), Ds, "Browsers")
         dgListGrid.DataSource = dtBrowse
     End Sub
 

@@ -100,6 +100,8 @@ Public Class F002Tests
                  Click(f, "bnSave")
                  Assert.Empty(Ui.Texts)
                  Assert.Equal("RT00000004", f.txtID.Text)
+                 Assert.Equal({"200", "60"}, Lines(f, "SubTotal").Select(Function(s) Val(s).ToString))
+                 Assert.Equal(273, Val(f.txtInvoiceTotalSum.Text))
                  Assert.Contains("RT00000004", f.dgListGrid.Rows.Cast(Of DataGridViewRow)().Select(Function(r) CStr(r.Cells(0).Value)))
              End Sub)
         Dim head = StandIn.Rows("SELECT CustomerName, SelaseName, DeliveryNo, InvoiceType, TaxType, SumTotal, TaxAmount, InvoiceTotalSum, CreateUser, CreateDate FROM D023_DeliveryReturn_Main WHERE DeliveryReturnNo = 'RT00000004'").Rows(0)
@@ -145,6 +147,19 @@ Public Class F002Tests
              End Sub)
         Assert.Equal("140 tester", String.Join(" ", StandIn.Rows("SELECT SumTotal, ModifyUser FROM D023_DeliveryReturn_Main WHERE DeliveryReturnNo = 'RT00000002'").Rows(0).ItemArray.Select(Function(o) If(IsNumeric(o), Val(o.ToString).ToString, o.ToString))))
         Assert.Equal({"100", "40"}, StandIn.Rows("SELECT SubTotal FROM D023_DeliveryReturn_Details WHERE DeliveryReturnNo = 'RT00000002' ORDER BY ItemNo").Rows.Cast(Of DataRow).Select(Function(r) Val(r(0).ToString).ToString))
+    End Sub
+
+    <Fact>
+    Public Sub A_line_removed_in_an_edit_is_gone_after_the_save()
+        PutData()
+        Show(Sub(f)
+                 Open(f, "RT00000002")
+                 Click(f, "bnEdit")
+                 CType(f.DGDetails.Rows(0).DataBoundItem, DataRowView).Delete()
+                 Click(f, "bnSave")
+                 Assert.Empty(Ui.Texts)
+             End Sub)
+        Assert.Equal({"2 30"}, StandIn.Rows("SELECT ItemNo, SubTotal FROM D023_DeliveryReturn_Details WHERE DeliveryReturnNo = 'RT00000002'").Rows.Cast(Of DataRow).Select(Function(r) Val(r(0).ToString) & " " & Val(r(1).ToString)))
     End Sub
 
     <Fact>

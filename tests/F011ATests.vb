@@ -117,6 +117,22 @@ Public Class F011ATests
         Assert.Equal({"王小明 40000.00 2000 1200 800", "李大華 20000.00 2000 2000 0"}, Lines.Rows.Cast(Of DataRow).Select(Function(r) String.Join(" ", r.ItemArray)))
         Assert.Empty(Ui.Texts)
     End Sub
+
+    <Fact>
+    Public Sub The_first_document_is_added_to_an_empty_table()
+        Seed()
+        StandIn.Exec("DELETE FROM 獎金管理主表; DELETE FROM 獎金管理明細")
+        Show(Sub(f)
+                 CType(C(f, "bnAddNew"), ToolStripItem).PerformClick()
+                 f.txtPayMonth.Text = "202406"
+                 EnterLine(f, 0, "李大華", 20000)
+                 f.bnSave.PerformClick()
+                 Assert.Equal("PS00000001", f.txtID.Text)
+             End Sub)
+        Assert.Equal({"無資料。"}, Ui.Texts)
+        Assert.Equal({"李大華 20000.00"}, StandIn.Rows("SELECT 員工姓名, 業績 FROM 獎金管理明細 WHERE 單據編號 = 'PS00000001'").Rows.Cast(Of DataRow).Select(Function(r) String.Join(" ", r.ItemArray)))
+    End Sub
+
     ''' <summary>Runs the save and gives the save-check window's text, Save's state and the first character's colour, then cancels.</summary>
     Private Shared Function SaveCheck(f As F011A_獎金管理) As String
         Dim seen As String = Nothing
