@@ -96,6 +96,8 @@ EndSub:
         If Not CheckSavedataOK() Then Exit Function
 
         Me.Validate()
+        ' Mono's grid adds a second, blank line when its new-row placeholder is entered: new lines left blank are dropped.
+        For Each Blank As DataRow In Ds.Tables("Details").Select("員工姓名 IS NULL AND 業績 IS NULL", "", DataViewRowState.Added) : Blank.Delete() : Next
 
         If SqlVerFlag Then
             MainBuilder = New SqlClient.SqlCommandBuilder(MainDateAdapter)
