@@ -46,9 +46,6 @@ Partial Public Class A000_FormBase
         TabControl1.Visible = False
         SplitContainer1.Panel1Collapsed = True
         SetButtons()
-        ' No new-row placeholder in the lines: with it, Mono's grid fails to add an auto-sized
-        ' column, misplaces the rows added to its table and keeps a blank row entered by Enter.
-        DGDetails.AllowUserToAddRows = False
         SetGridList()
         SetGridDetail()
         SetGrid3()
@@ -1109,14 +1106,22 @@ Partial Public Class A000_FormBase
         End If
     End Sub
 
+    Private 計算中 As Boolean
+
     ''' <summary>
-    ''' A value entered in a line while editing marks the record changed and computes the line. The
-    ''' computed columns are read-only, so what 計算 writes does not compute again.
+    ''' A value entered in a line while editing marks the record changed and computes the line;
+    ''' what 計算 itself writes does not compute again.
     ''' </summary>
     Private Sub DGDetails_CellValueChanged(ByVal sender As Object, ByVal e As DataGridViewCellEventArgs) Handles DGDetails.CellValueChanged
-        If MyTableStatus = "0" Or e.RowIndex < 0 Then Exit Sub
+        If MyTableStatus = "0" Or e.RowIndex < 0 Or 計算中 Then Exit Sub
         IsChangeFlag = True
-        If Not DGDetails.Columns(e.ColumnIndex).ReadOnly Then 計算(e.RowIndex)
+        If DGDetails.Columns(e.ColumnIndex).ReadOnly Then Exit Sub
+        計算中 = True
+        Try
+            計算(e.RowIndex)
+        Finally
+            計算中 = False
+        End Try
     End Sub
 
     Private Sub txtBOX_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtBOX1.TextChanged, txtBOX2.TextChanged, txtBOX3.TextChanged, txtBOX4.TextChanged, txtBOX6.TextChanged, txtBOX7.TextChanged

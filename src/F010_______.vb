@@ -165,6 +165,9 @@ Public Class F010_產品盤點調整
 
     Public Overrides Sub SetGridDetail()
         With DGDetails
+            ' No new-row placeholder (lines come from the product list): with it, Mono's grid fails to
+            ' add an auto-sized column, misplaces the rows added to its table and keeps a blank row.
+            .AllowUserToAddRows = False
             .AutoGenerateColumns = False
             .AllowUserToDeleteRows = True
             .MultiSelect = True

@@ -448,7 +448,11 @@ Partial Public Class F127_電子發票列印設定
         End If
     End Sub
 
-    Private Sub TextAmountFontName_TextChanged(sender As Object, e As EventArgs) Handles TextAmountFontSize.TextChanged, TextAmountFontName.TextChanged, TextAmountFontBold.TextChanged
+    ''' <summary>
+    ''' Besides the amount font name, size and style, a change to TextCapitalizationFontBold or to
+    ''' LabAmount's own text also redraws the amount label.
+    ''' </summary>
+    Private Sub TextAmountFontName_TextChanged(sender As Object, e As EventArgs) Handles TextAmountFontName.TextChanged, TextCapitalizationFontBold.TextChanged, LabAmount.TextChanged, TextAmountFontSize.TextChanged, TextAmountFontBold.TextChanged
         設定讀取字型("LabAmount")
 
     End Sub

@@ -265,22 +265,7 @@ Module M001_StarModule
     ''' The names (EL17A2) of the employees of a department.
     ''' </summary>
     Public Function 載入員工名單Table(ByVal Department As String) As DataTable
-        Dim Dt As New DataTable
-        If SqlVerFlag Then
-            Using da As New SqlDataAdapter("SELECT EL17A2 FROM EL17A WHERE 部門 = @Department", PrivomexSourceString)
-                da.SelectCommand.Parameters.AddWithValue("@Department", Department)
-                da.Fill(Dt)
-            End Using
-        Else
-            Dim builder As New OleDb.OleDbConnectionStringBuilder
-            builder.Provider = "Microsoft.Jet.OLEDB.4.0"
-            builder.DataSource = PrivomexSourceString
-            Using da As New OleDbDataAdapter("SELECT EL17A2 FROM EL17A WHERE 部門 = ?", builder.ConnectionString)
-                da.SelectCommand.Parameters.AddWithValue("@Department", Department)
-                da.Fill(Dt)
-            End Using
-        End If
-        Return Dt
+        Return 參數查詢("SELECT EL17A2 FROM EL17A WHERE 部門 = " & 參數(0), Department)
     End Function
 
     'F006_日記帳報表, F007_分類帳報表, F008_損益表 (issue 6)
@@ -289,15 +274,7 @@ Module M001_StarModule
     ''' 0 when there is none (F007 then sums the opening balances from 1999/01/01).
     ''' </summary>
     Public Function 取得查詢起始年度(ByVal Year As Integer) As Integer
-        If SqlVerFlag Then
-            Using Cn As New SqlConnection(PrivomexSourceString)
-                Cn.Open()
-                Dim Com As New SqlCommand("Select Min(SubpoenaDate) From D004_Subpoena_Main Where (SubpoenaDate <= @D2)", Cn)
-                Com.Parameters.AddWithValue("@D2", Year * 10000 + 1231)
-                Return Val(NoNull(Com.ExecuteScalar)) \ 10000
-            End Using
-        End If
-        Return 0
+        Return Val(NoNull(參數查詢("Select Min(SubpoenaDate) From D004_Subpoena_Main Where (SubpoenaDate <= " & 參數(0) & ")", Year * 10000 + 1231).Rows(0).Item(0))) \ 10000
     End Function
 
     Public Function 取得前一天(ByVal D As Date) As Date
@@ -310,18 +287,8 @@ Module M001_StarModule
     ''' are kept, so the sum starts at D1.
     ''' </summary>
     Public Function 取得科目合計(ByVal Borrow As String, ByVal SubjectCode As String, ByVal D1 As Date, ByVal D2 As Date, ByVal Year As Integer) As Decimal
-        If SqlVerFlag Then
-            Using Cn As New SqlConnection(PrivomexSourceString)
-                Cn.Open()
-                Dim Com As New SqlCommand("Select Sum(Amount) From D004_Subpoena_Main, D004_Subpoena_Details Where (D004_Subpoena_Main.SubpoenaNo = D004_Subpoena_Details.SubpoenaNo) And (SubpoenaDate >= @D1) And (SubpoenaDate <= @D2) And (Borrow = @Borrow) And (SubjectCode Like @SubjectCode)", Cn)
-                Com.Parameters.AddWithValue("@D1", Val(Format(D1, "yyyyMMdd")))
-                Com.Parameters.AddWithValue("@D2", Val(Format(D2, "yyyyMMdd")))
-                Com.Parameters.AddWithValue("@Borrow", Borrow)
-                Com.Parameters.AddWithValue("@SubjectCode", SubjectCode & "%")
-                Return Val(NoNull(Com.ExecuteScalar))
-            End Using
-        End If
-        Return 0
+        Return Val(NoNull(參數查詢("Select Sum(Amount) From D004_Subpoena_Main, D004_Subpoena_Details Where (D004_Subpoena_Main.SubpoenaNo = D004_Subpoena_Details.SubpoenaNo) And (SubpoenaDate >= " & 參數(0) & ") And (SubpoenaDate <= " & 參數(1) & ") And (Borrow = " & 參數(2) & ") And (SubjectCode Like " & 參數(3) & ")",
+                                   Val(Format(D1, "yyyyMMdd")), Val(Format(D2, "yyyyMMdd")), Borrow, SubjectCode & "%").Rows(0).Item(0)))
     End Function
 
     ''' <summary>
@@ -329,18 +296,8 @@ Module M001_StarModule
     ''' (yyyyMMdd numbers).
     ''' </summary>
     Public Function 取得科目借貸加總(ByVal Borrow As String, ByVal AccountCode As String, ByVal D1 As Long, ByVal D2 As Long) As Decimal
-        If SqlVerFlag Then
-            Using Cn As New SqlConnection(PrivomexSourceString)
-                Cn.Open()
-                Dim Com As New SqlCommand("Select Sum(Amount) From D004_Subpoena_Main, D004_Subpoena_Details Where (D004_Subpoena_Main.SubpoenaNo = D004_Subpoena_Details.SubpoenaNo) And (SubpoenaDate >= @D1) And (SubpoenaDate <= @D2) And (Borrow = @Borrow) And (SubjectCode = @SubjectCode)", Cn)
-                Com.Parameters.AddWithValue("@D1", D1)
-                Com.Parameters.AddWithValue("@D2", D2)
-                Com.Parameters.AddWithValue("@Borrow", Borrow)
-                Com.Parameters.AddWithValue("@SubjectCode", AccountCode)
-                Return Val(NoNull(Com.ExecuteScalar))
-            End Using
-        End If
-        Return 0
+        Return Val(NoNull(參數查詢("Select Sum(Amount) From D004_Subpoena_Main, D004_Subpoena_Details Where (D004_Subpoena_Main.SubpoenaNo = D004_Subpoena_Details.SubpoenaNo) And (SubpoenaDate >= " & 參數(0) & ") And (SubpoenaDate <= " & 參數(1) & ") And (Borrow = " & 參數(2) & ") And (SubjectCode = " & 參數(3) & ")",
+                                   D1, D2, Borrow, AccountCode).Rows(0).Item(0)))
     End Function
 
     'F004_新增留言
