@@ -35,7 +35,6 @@ Partial Public Class F127_電子發票列印設定
         ' Status "0" is view mode; it must be set before SetButtons, which reads it.
         MyTableStatus = "0"
         TabControl1.Visible = False
-        SplitContainer1.Panel1Collapsed = True
         SetGrid_List()
         SetButtons()
         bnPrint.Visible = False
@@ -53,6 +52,8 @@ Partial Public Class F127_電子發票列印設定
         ' blank.
         Me.CombSort.Text = "銀行名稱"
         讀取預設程式設定()
+        ' Collapsed after the kept width is set: Mono's list reopens at the width it had before it collapsed.
+        SplitContainer1.Panel1Collapsed = True
 
 
         IdType = 0

@@ -21,6 +21,14 @@ Public Class StartTests
     End Sub
 
     <Fact>
+    Public Sub F127s_sort_and_list_width_are_kept_for_the_next_start()
+        StandIn.Start()
+        Dim home = IO.Path.Combine(IO.Path.GetTempPath(), IO.Path.GetRandomFileName())
+        Assert.Contains("F127 單據編號 209", Launcher.Run("1,測試公司,tester,016,app,zh-TW,rpt,", f127:="銀行名稱,300", home:=home))
+        Assert.Contains("F127 銀行名稱 300", Launcher.Run("1,測試公司,tester,016,app,zh-TW,rpt,", f127:="", home:=home))
+    End Sub
+
+    <Fact>
     Public Sub Without_the_database_the_program_says_so_and_ends()
         Dim lines = Launcher.Run("1,測試公司,tester,003,app,zh-TW,rpt,", "Data Source=127.0.0.1," & StandIn.FreePort() & ";User ID=sa;Password=x;Connect Timeout=2")
         Assert.Equal({"BOX 無法連線到資料庫"}, lines)
