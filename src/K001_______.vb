@@ -278,8 +278,9 @@ Public Class K001_製版管理系統
             DetilAdapter.Fill(DS, "Details")
 
 
-            DGDetails.DataMember = "Details"
+            ' Mono-only: Mono's grid clears DataMember when DataSource is set, so DataSource goes first.
             DGDetails.DataSource = DS
+            DGDetails.DataMember = "Details"
             DGDetails.Refresh()
             ' Restores the general select command after the adapter was replaced by the filtered
             ' one.
