@@ -84,6 +84,8 @@ Public Class F010_產品盤點調整
         '將 Main 的資料連結到 Controls
         Me.txtID.DataBindings.Add( _
            New System.Windows.Forms.Binding("Text", Ds, "Edit.ProductAdjuctmentNo"))
+        Me.txtBOX5.DataBindings.Add( _
+           New System.Windows.Forms.Binding("Text", Ds, "Edit.Explain", True, System.Windows.Forms.DataSourceUpdateMode.OnPropertyChanged))
         Me.TxtCreateUser.DataBindings.Add( _
            New System.Windows.Forms.Binding("Text", Ds, "Edit.CreateUser", True, System.Windows.Forms.DataSourceUpdateMode.OnPropertyChanged))
 

@@ -72,6 +72,18 @@ Public Class F010Tests
     End Sub
 
     <Fact>
+    Public Sub Job1_each_sheet_shows_its_explanation_and_a_new_sheet_starts_empty()
+        Data()
+        Screen(Sub(f)
+                   Assert.Equal("A", f.txtBOX5.Text)
+                   f.bnMovePrevious.PerformClick()
+                   Assert.Equal("B", f.txtBOX5.Text)
+                   f.BindingNavigator1.Items("bnAddNew").PerformClick()
+                   Assert.Equal("", f.txtBOX5.Text)
+               End Sub)
+    End Sub
+
+    <Fact>
     Public Sub Job2_the_list_follows_the_dates_the_sort_the_filter_and_the_query_button()
         Data()
         Screen(Sub(f)
