@@ -327,6 +327,11 @@ Public Class F010_產品盤點調整
         Me.TabControl1.SelectedIndex = 2
     End Sub
 
+    Private Sub ComboBox3_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles ComboBox3.SelectedIndexChanged
+        If StartFlage Then Exit Sub
+        讀入產品清單()
+    End Sub
+
     Public Sub 讀入產品清單()
         Dim Order As String = ""
         Select Case Me.ComboBox3.Text

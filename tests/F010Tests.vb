@@ -150,6 +150,16 @@ Public Class F010Tests
     End Sub
 
     <Fact>
+    Public Sub Job4_choosing_the_name_order_reloads_the_product_list_in_it()
+        Data()
+        Screen(Sub(f)
+                   f.BindingNavigator1.Items("bnAddNew").PerformClick()
+                   f.ComboBox3.SelectedIndex = 1
+                   Assert.Equal({"B002", "A001"}, f.dgDeliveryList.Rows.Cast(Of DataGridViewRow)().Select(Function(r) CStr(r.Cells("ProductNo").Value)).ToArray())
+               End Sub)
+    End Sub
+
+    <Fact>
     Public Sub Job4_cancelling_an_add_asks_when_lines_were_entered_and_leaves_everything_as_it_was()
         Data()
         Screen(Sub(f)
