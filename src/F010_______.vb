@@ -84,6 +84,8 @@ Public Class F010_產品盤點調整
         '將 Main 的資料連結到 Controls
         Me.txtID.DataBindings.Add( _
            New System.Windows.Forms.Binding("Text", Ds, "Edit.ProductAdjuctmentNo"))
+        Me.txtBOX5.DataBindings.Add( _
+           New System.Windows.Forms.Binding("Text", Ds, "Edit.Explain", True, System.Windows.Forms.DataSourceUpdateMode.OnPropertyChanged))
         Me.TxtCreateUser.DataBindings.Add( _
            New System.Windows.Forms.Binding("Text", Ds, "Edit.CreateUser", True, System.Windows.Forms.DataSourceUpdateMode.OnPropertyChanged))
 
@@ -323,6 +325,11 @@ Public Class F010_產品盤點調整
             SplitContainer1.Panel1Collapsed = False
         End If
         Me.TabControl1.SelectedIndex = 2
+    End Sub
+
+    Private Sub ComboBox3_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles ComboBox3.SelectedIndexChanged
+        If StartFlage Then Exit Sub
+        讀入產品清單()
     End Sub
 
     Public Sub 讀入產品清單()

@@ -72,6 +72,18 @@ Public Class F010Tests
     End Sub
 
     <Fact>
+    Public Sub Job1_each_sheet_shows_its_explanation_and_a_new_sheet_starts_empty()
+        Data()
+        Screen(Sub(f)
+                   Assert.Equal("A", f.txtBOX5.Text)
+                   f.bnMovePrevious.PerformClick()
+                   Assert.Equal("B", f.txtBOX5.Text)
+                   f.BindingNavigator1.Items("bnAddNew").PerformClick()
+                   Assert.Equal("", f.txtBOX5.Text)
+               End Sub)
+    End Sub
+
+    <Fact>
     Public Sub Job2_the_list_follows_the_dates_the_sort_the_filter_and_the_query_button()
         Data()
         Screen(Sub(f)
@@ -135,6 +147,16 @@ Public Class F010Tests
         Dim lines = StandIn.Rows("SELECT ItemNo, ProductNo, Difference FROM D025_ProductlInventoryingAdjustment_Details WHERE ProductAdjuctmentNo = '" & CStr(head.Rows(0)(0)) & "' ORDER BY ItemNo")
         Assert.Equal({"1 A001 -3", "2 B002 1.5"}, lines.Rows.Cast(Of DataRow)().Select(Function(r) r(0) & " " & r(1) & " " & CDec(r(2)).ToString("0.##")).ToArray())
         Assert.Equal("7,22", Stock())
+    End Sub
+
+    <Fact>
+    Public Sub Job4_choosing_the_name_order_reloads_the_product_list_in_it()
+        Data()
+        Screen(Sub(f)
+                   f.BindingNavigator1.Items("bnAddNew").PerformClick()
+                   f.ComboBox3.SelectedIndex = 1
+                   Assert.Equal({"B002", "A001"}, f.dgDeliveryList.Rows.Cast(Of DataGridViewRow)().Select(Function(r) CStr(r.Cells("ProductNo").Value)).ToArray())
+               End Sub)
     End Sub
 
     <Fact>
