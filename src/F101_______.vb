@@ -14,6 +14,11 @@ Public Class F101_存檔專家視窗
         Me.Close()
     End Sub
 
+    ' Mono-only: ShowDialog disables every open form, this one too when TListProductID has shown it first.
+    Private Sub F101_存檔專家視窗_VisibleChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.VisibleChanged
+        If Visible AndAlso Modal Then Enabled = True
+    End Sub
+
     ''' <summary>
     ''' Brings the dialog to the front with focus; the form is also TopMost.
     ''' </summary>

@@ -133,15 +133,19 @@ Public Class F011ATests
         Assert.Equal({"李大華 20000.00"}, StandIn.Rows("SELECT 員工姓名, 業績 FROM 獎金管理明細 WHERE 單據編號 = 'PS00000001'").Rows.Cast(Of DataRow).Select(Function(r) String.Join(" ", r.ItemArray)))
     End Sub
 
-    ''' <summary>Runs the save and gives the save-check window's text, Save's state and the first character's colour, then cancels.</summary>
+    ''' <summary>
+    ''' Runs the save and gives the save-check window's text, Save's state, the first character's colour and whether
+    ''' the window and its 取消 take a click, then presses 取消 (a window that cannot take it is closed on the next tick).
+    ''' </summary>
     Private Shared Function SaveCheck(f As F011A_獎金管理) As String
         Dim seen As String = Nothing
         Using t As New Timer With {.Interval = 50}
             AddHandler t.Tick, Sub()
                                    For Each w In Application.OpenForms.OfType(Of F101_存檔專家視窗)().Where(Function(x) x.Visible AndAlso x.Modal).ToArray()
-                                       w.DialogResult = DialogResult.Cancel
+                                       If seen IsNot Nothing Then w.DialogResult = DialogResult.Cancel : Continue For
                                        w.RichTextBox1.Select(0, 1)
-                                       seen = w.RichTextBox1.Text & "|" & w.OK_Button.Enabled & "|" & (w.RichTextBox1.SelectionColor.ToArgb = Color.Red.ToArgb)
+                                       seen = w.RichTextBox1.Text & "|" & w.OK_Button.Enabled & "|" & (w.RichTextBox1.SelectionColor.ToArgb = Color.Red.ToArgb) & "|" & (w.Enabled AndAlso w.Cancel_Button.Enabled)
+                                       w.Cancel_Button.PerformClick()
                                    Next
                                End Sub
             t.Start()
@@ -155,11 +159,11 @@ Public Class F011ATests
         Seed()
         Show(Sub(f)
                  CType(C(f, "bnAddNew"), ToolStripItem).PerformClick()
-                 Assert.Equal({"專家視窗發現以下重要問題。", "", "1.結帳月份必須輸入。", "2結帳月份錯誤請輸入格式yyyyMM", "3明細資料未輸入", "請排除上述紅色字體問題後，再試一次。|False|True"},
+                 Assert.Equal({"專家視窗發現以下重要問題。", "", "1.結帳月份必須輸入。", "2結帳月份錯誤請輸入格式yyyyMM", "3明細資料未輸入", "請排除上述紅色字體問題後，再試一次。|False|True|True"},
                               SaveCheck(f).Split({vbCrLf, vbLf}, StringSplitOptions.None))
                  f.txtPayMonth.Text = "202413"
                  EnterLine(f, 0, "王小明", 1000)
-                 Assert.Equal({"專家視窗發現以下重要問題。", "", "1結帳月份錯誤請輸入格式yyyyMM", "請排除上述紅色字體問題後，再試一次。|False|True"},
+                 Assert.Equal({"專家視窗發現以下重要問題。", "", "1結帳月份錯誤請輸入格式yyyyMM", "請排除上述紅色字體問題後，再試一次。|False|True|True"},
                               SaveCheck(f).Split({vbCrLf, vbLf}, StringSplitOptions.None))
                  f.txtPayMonth.Text = "199612"
                  Assert.Contains("1結帳月份錯誤", SaveCheck(f))
