@@ -79,8 +79,8 @@ Partial Public Class F011A_獎金管理
                 Msg1 &= vbCrLf & iError & "結帳月份錯誤請輸入格式yyyyMM"
                 iDetailErr = 1
             End If
-            ' Count minus one leaves out the new-row slot, so a grid holding only that slot counts
-            ' as having no details.
+            ' Count minus one leaves out the blank line typed into last, so a grid holding only that
+            ' line counts as having no details.
             If DGDetails.Rows.Count - 1 <= 0 Then
                 iError += 1
                 Msg1 &= vbCrLf & iError & "明細資料未輸入"
@@ -223,6 +223,11 @@ Partial Public Class F011A_獎金管理
     End Sub
 
 
+    ''' <summary>Mono-only (the grid has no new-row placeholder): adds the blank line the next line is typed into.</summary>
+    Sub 新增空白行()
+        Ds.Tables("Details").Rows.Add(Ds.Tables("Details").NewRow)
+    End Sub
+
     Private Sub DGDetails_DataError(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewDataErrorEventArgs) Handles DGDetails.DataError
         Dim errorMSG As String = "明細的欄位所輸入的資料不合法或錯誤: " & vbCrLf & vbCrLf & _
             "第" & e.ColumnIndex.ToString() & "個欄位" & vbCrLf & _
@@ -339,6 +344,7 @@ Partial Public Class F011A_獎金管理
         If (beEdit = False And beAddnew = False) Or e.RowIndex < 0 Then Exit Sub
         Select Case DGDetails.Columns(e.ColumnIndex).Name
             Case "員工姓名", "業績"
+                If e.RowIndex = DGDetails.Rows.Count - 1 AndAlso NoNull(DGDetails.Rows(e.RowIndex).Cells(e.ColumnIndex).Value) <> "" Then 新增空白行()
                 計算(e.RowIndex)
                 計算合計()
         End Select

@@ -187,6 +187,8 @@ Partial Class F011A_獎金管理
         Me.DGDetails.Columns("單據編號").Visible = False
         Me.DGDetails.Columns("總序").Visible = False
         Me.DGDetails.Dock = System.Windows.Forms.DockStyle.Fill
+        ' Mono-only: no new-row placeholder, Mono's grid loses the lines typed into it; 新增空白行 adds the line to type into.
+        Me.DGDetails.AllowUserToAddRows = False
         Me.DGDetails.Name = "DGDetails"
         Me.ContextMenuStrip1.Name = "ContextMenuStrip1"
         Me.ComboBox5.Name = "ComboBox5"

@@ -96,7 +96,7 @@ EndSub:
         If Not CheckSavedataOK() Then Exit Function
 
         Me.Validate()
-        ' Mono's grid adds a second, blank line when its new-row placeholder is entered: new lines left blank are dropped.
+        ' The blank line typed into last (新增空白行) and any other new line left blank are dropped.
         For Each Blank As DataRow In Ds.Tables("Details").Select("員工姓名 IS NULL AND 業績 IS NULL", "", DataViewRowState.Added) : Blank.Delete() : Next
 
         If SqlVerFlag Then
@@ -349,6 +349,7 @@ EndSub:
         dgListGrid.Enabled = Not Ft
         Panel4.Enabled = Not Ft
         If Ft Then
+            新增空白行()
             Panel1.BackColor = Color.FromArgb(224, 224, 224)
         Else
             Panel1.BackColor = Color.FromArgb(239, 239, 239)

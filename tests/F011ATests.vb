@@ -19,10 +19,10 @@ Public Class F011ATests
     ''' <summary>Employees, their rules, two documents (PS00000002 the last) and the delete right.</summary>
     Private Shared Sub Seed()
         StandIn.Exec("DELETE FROM EL17A; DELETE FROM 獎金規則主表; DELETE FROM 獎金規則明細; DELETE FROM 獎金管理主表; DELETE FROM 獎金管理明細; DELETE FROM UserRights;" &
-            "INSERT INTO EL17A (EL17A0, EL17A2, 部門) VALUES (N'E1', N'王小明', N'業務部'), (N'E2', N'李大華', N'業務部');" &
-            "INSERT INTO 獎金規則主表 (單據編號, 員工姓名) VALUES (N'R1', N'王小明'), (N'R2', N'李大華');" &
+            "INSERT INTO EL17A (EL17A0, EL17A2, 部門) VALUES (N'E1', N'王小明', N'業務部'), (N'E2', N'李大華', N'業務部'), (N'E3', N'陳美玲', N'業務部');" &
+            "INSERT INTO 獎金規則主表 (單據編號, 員工姓名) VALUES (N'R1', N'王小明'), (N'R2', N'李大華'), (N'R3', N'陳美玲');" &
             "INSERT INTO 獎金規則明細 (單據編號, 項次, 金額起, 金額迄, 提撥方式, 總金額或比率, 提撥比率) VALUES " &
-            "(N'R1', 1, 0, 100000, N'比例提撥', 5, 60), (N'R1', 2, 100001, 500000, N'固定金額', 8000, 50), (N'R2', 1, 1, 50000, N'比率提撥', 10, 100);" &
+            "(N'R1', 1, 0, 100000, N'比例提撥', 5, 60), (N'R1', 2, 100001, 500000, N'固定金額', 8000, 50), (N'R2', 1, 1, 50000, N'比率提撥', 10, 100), (N'R3', 1, 1, 900000, N'比例提撥', 2, 50);" &
             "INSERT INTO 獎金管理主表 (單據編號, 月份, 備註, 建檔者, 建檔日期) VALUES (N'PS00000001', N'202404', N'四月', N'tester', 20240501), (N'PS00000002', N'202405', N'五月', N'tester', 20240601);" &
             "INSERT INTO 獎金管理明細 (單據編號, 項次, 員工姓名, 業績, 計價方式, 比率, 提撥金額, 業績獎金, 團體獎金) VALUES " &
             "(N'PS00000001', 1, N'王小明', 50000, N'比例提撥', 5, 2500, 1500, 1000), (N'PS00000002', 1, N'王小明', 200000, N'固定金額', 8000, 8000, 4000, 4000), (N'PS00000002', 2, N'李大華', 30000, N'比率提撥', 10, 3000, 3000, 0);" &
@@ -35,14 +35,12 @@ Public Class F011ATests
     End Sub
 
     ''' <summary>
-    ''' Enters a line as the user does: the employee picked in the combo laid over the cell, the
-    ''' sales typed, then the cell left.
+    ''' Enters a line as the user does: the employee cell clicked and the employee picked in the combo
+    ''' laid over it, the sales typed, then the cell left.
     ''' </summary>
     Private Shared Sub EnterLine(f As F011A_獎金管理, row As Integer, name As String, sales As Object)
         Dim g = Grid(f)
         If name IsNot Nothing Then
-            g.CurrentCell = g.Rows(row).Cells("備註")
-            Ui.Pump()
             g.CurrentCell = g.Rows(row).Cells("員工姓名")
             Ui.Pump()
             Assert.True(f.ComboBox5.Visible)
@@ -106,15 +104,19 @@ Public Class F011ATests
                  EnterLine(f, 0, "王小明", 40000)
                  Assert.Equal("王小明 40000 比例提撥 5.0000 2000 1200 800", Line(f, 0))
                  EnterLine(f, 1, "李大華", 20000)
-                 Assert.Equal({"60000", "4000", "3200"}, {f.LabSumTotal.Text, f.LabReturnSum.Text, f.LabStockNo.Text})
+                 EnterLine(f, 2, "陳美玲", 300000)
+                 Assert.Equal({"360000", "10000", "6200"}, {f.LabSumTotal.Text, f.LabReturnSum.Text, f.LabStockNo.Text})
                  f.bnSave.PerformClick()
                  Assert.Equal("PS00000003", f.txtID.Text)
+                 f.bnMoveFirst.PerformClick()
+                 f.bnMoveLast.PerformClick()
+                 Assert.Equal("陳美玲 300000.00 比例提撥 2.0000 6000 3000 3000", Line(f, 2))
              End Sub)
         Dim Head = StandIn.Rows("SELECT * FROM 獎金管理主表 WHERE 單據編號 = 'PS00000003'")
         Assert.Equal({Month, "新單", "tester"}, {Head.Rows(0)("月份"), Head.Rows(0)("備註"), Head.Rows(0)("建檔者")})
         Assert.Equal(CInt(Format(Now, "yyyyMMdd")), Head.Rows(0)("建檔日期"))
         Dim Lines = StandIn.Rows("SELECT 員工姓名, 業績, 提撥金額, 業績獎金, 團體獎金 FROM 獎金管理明細 WHERE 單據編號 = 'PS00000003' ORDER BY 總序")
-        Assert.Equal({"王小明 40000.00 2000 1200 800", "李大華 20000.00 2000 2000 0"}, Lines.Rows.Cast(Of DataRow).Select(Function(r) String.Join(" ", r.ItemArray)))
+        Assert.Equal({"王小明 40000.00 2000 1200 800", "李大華 20000.00 2000 2000 0", "陳美玲 300000.00 6000 3000 3000"}, Lines.Rows.Cast(Of DataRow).Select(Function(r) String.Join(" ", r.ItemArray)))
         Assert.Empty(Ui.Texts)
     End Sub
 
