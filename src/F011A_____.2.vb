@@ -223,9 +223,10 @@ Partial Public Class F011A_獎金管理
     End Sub
 
 
-    ''' <summary>Mono-only (the grid has no new-row placeholder): adds the blank line the next line is typed into.</summary>
+    ''' <summary>Mono-only (the grid has no new-row placeholder): adds the blank line the next line is typed into, numbered by DefaultValuesNeeded.</summary>
     Sub 新增空白行()
         Ds.Tables("Details").Rows.Add(Ds.Tables("Details").NewRow)
+        DGDetails_DefaultValuesNeeded(DGDetails, New DataGridViewRowEventArgs(DGDetails.Rows(DGDetails.Rows.Count - 1)))
     End Sub
 
     Private Sub DGDetails_DataError(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewDataErrorEventArgs) Handles DGDetails.DataError

@@ -115,8 +115,8 @@ Public Class F011ATests
         Dim Head = StandIn.Rows("SELECT * FROM 獎金管理主表 WHERE 單據編號 = 'PS00000003'")
         Assert.Equal({Month, "新單", "tester"}, {Head.Rows(0)("月份"), Head.Rows(0)("備註"), Head.Rows(0)("建檔者")})
         Assert.Equal(CInt(Format(Now, "yyyyMMdd")), Head.Rows(0)("建檔日期"))
-        Dim Lines = StandIn.Rows("SELECT 員工姓名, 業績, 提撥金額, 業績獎金, 團體獎金 FROM 獎金管理明細 WHERE 單據編號 = 'PS00000003' ORDER BY 總序")
-        Assert.Equal({"王小明 40000.00 2000 1200 800", "李大華 20000.00 2000 2000 0", "陳美玲 300000.00 6000 3000 3000"}, Lines.Rows.Cast(Of DataRow).Select(Function(r) String.Join(" ", r.ItemArray)))
+        Dim Lines = StandIn.Rows("SELECT 項次, 員工姓名, 業績, 提撥金額, 業績獎金, 團體獎金 FROM 獎金管理明細 WHERE 單據編號 = 'PS00000003' ORDER BY 總序")
+        Assert.Equal({"1 王小明 40000.00 2000 1200 800", "2 李大華 20000.00 2000 2000 0", "3 陳美玲 300000.00 6000 3000 3000"}, Lines.Rows.Cast(Of DataRow).Select(Function(r) String.Join(" ", r.ItemArray)))
         Assert.Empty(Ui.Texts)
     End Sub
 
@@ -195,6 +195,17 @@ Public Class F011ATests
              End Sub)
         Assert.Equal("40000.00 4000 4000", String.Join(" ", StandIn.Rows("SELECT 業績, 提撥金額, 業績獎金 FROM 獎金管理明細 WHERE 員工姓名 = N'李大華'").Rows(0).ItemArray))
         Assert.Equal("五月 tester", String.Join(" ", StandIn.Rows("SELECT 備註, 修改者 FROM 獎金管理主表 WHERE 單據編號 = 'PS00000002'").Rows(0).ItemArray))
+    End Sub
+
+    <Fact>
+    Public Sub A_line_added_while_editing_is_numbered_after_the_others()
+        Seed()
+        Show(Sub(f)
+                 f.bnEdit.PerformClick()
+                 EnterLine(f, 2, "陳美玲", 10000)
+                 f.bnSave.PerformClick()
+             End Sub)
+        Assert.Equal({"1 王小明", "2 李大華", "3 陳美玲"}, StandIn.Rows("SELECT 項次, 員工姓名 FROM 獎金管理明細 WHERE 單據編號 = 'PS00000002' ORDER BY 總序").Rows.Cast(Of DataRow).Select(Function(r) String.Join(" ", r.ItemArray)))
     End Sub
 
     <Fact>
