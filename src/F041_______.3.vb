@@ -102,6 +102,10 @@ Partial Public Class F041_銷項發票管理
             Return False
         End If
         Me.Validate()
+        ' Under Mono entering the new-row line adds a line (DGDetails_CellEnter): new lines left blank are dropped,
+        ' the grid's cell left first, as dropping the current line would enter the new-row line again.
+        DGDetails.CurrentCell = Nothing
+        For Each Blank As DataRow In Ds.Tables("Details").Select("ProductName IS NULL AND Quantity IS NULL AND Unit IS NULL AND UnitPrice IS NULL", "", DataViewRowState.Added) : Blank.Delete() : Next
 
         If SqlVerFlag Then
             MainBuilder = New SqlCommandBuilder(MainDateAdapter)

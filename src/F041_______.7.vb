@@ -13,7 +13,7 @@ Partial Public Class F041_銷項發票管理
         XX = 0
         For I% = 0 To DGDetails.Rows.Count - 1
             ' Val gives 0 for empty or non-numeric cells, so blank lines add nothing.
-            XX = CDec(XX) + Val(DGDetails.Rows(I).Cells("Amount").Value)
+            XX = CDec(XX) + Val(NoNull(DGDetails.Rows(I).Cells("Amount").Value))
         Next
         TxtSubTotal.Text = XX
 
@@ -51,6 +51,14 @@ Partial Public Class F041_銷項發票管理
 
     Private Sub DGDetails_CellEnter(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DGDetails.CellEnter
         If beAddnew = False And beEdit = False Then
+            Exit Sub
+        End If
+        ' Mono's grid loses a line typed into its new-row line: entering that line adds a line to the table instead.
+        If DGDetails.Rows(e.RowIndex).IsNewRow Then
+            DGDetails.AllowUserToAddRows = False
+            Ds.Tables("Details").Rows.Add()
+            DGDetails.AllowUserToAddRows = True
+            DGDetails.CurrentCell = DGDetails.Rows(e.RowIndex).Cells(e.ColumnIndex)
             Exit Sub
         End If
         ' Only the Unit and DeliveryType columns get the dropdown overlay. Every other column

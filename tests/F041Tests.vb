@@ -95,6 +95,23 @@ Public Class F041Tests
         Return seen
     End Function
 
+    ''' <summary>Types a line as the user does: each cell made current, typed and left; the unit picked in the combo laid over its cell.</summary>
+    Private Sub TypeLine(f As F041_銷項發票管理, row As Integer, name As String, quantity As String, price As String)
+        For Each c In {"ProductName|" & name, "Quantity|" & quantity, "Unit|", "UnitPrice|" & price, "Explain|"}
+            Dim v = c.Split("|"c)
+            f.DGDetails.CurrentCell = f.DGDetails.Rows(row).Cells(v(0))
+            Ui.Pump()
+            If v(0) = "Unit" Then f.ComboBox5.SelectedIndex = 0
+            If v(1) = "" Then Continue For
+            f.DGDetails.BeginEdit(True)
+            f.DGDetails.EditingControl.Text = v(1)
+        Next
+    End Sub
+
+    Private Function Totals(f As F041_銷項發票管理) As String()
+        Return Nums({f.TxtSubTotal.Text, f.TxtTaxAmount.Text, f.TxtSumTotal.Text})
+    End Function
+
     Private Function Printed(f As F041_銷項發票管理) As ReportDocument
         Return Viewer.Capture(Sub() Click(f, "bnPrint"))
     End Function
@@ -176,6 +193,25 @@ Public Class F041Tests
                  Assert.Equal({"確定刪除這一行嗎? "}, Ui.Texts)
                  Assert.Equal({"標籤B"}, Lines(f, "ProductName"))
              End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub Lines_typed_into_the_new_row_line_show_their_amounts_and_are_saved_after_the_others_blank_ones_left_out()
+        PutData("SA0001")
+        Show(Sub(f)
+                 TypeLine(f, 2, "名片", "3", "7")
+                 f.DGDetails.CurrentCell = f.DGDetails.Rows(3).Cells("ProductName")  'stepped into and left blank, as Enter does
+                 TypeLine(f, 4, "海報", "2", "5")
+                 Assert.Equal({"標籤A", "標籤B", "名片", "", "海報"}, Lines(f, "ProductName"))
+                 Assert.Equal({"250", "500", "21", "0", "10"}, Nums(Lines(f, "Amount")))
+                 Assert.Equal({"781", "39", "820"}, Totals(f))
+                 f.txtInvoiceAccount.Text = "B1"
+                 f.ButNewInvoiceNo.PerformClick()
+                 f.txtInvoiceDate.Text = "20261201"
+                 Click(f, "bnSave")
+             End Sub)
+        Assert.Equal({"1 標籤A 100 張 250", "2 標籤B 50 捲 500", "3 名片 3 張 21", "4 海報 2 張 10"}, Db("SELECT ItemNo, ProductName, Quantity, Unit, Amount FROM D014_SalesInvoice_Details WHERE InvoiceNo = 'AB00000011' ORDER BY ItemNo"))
+        Assert.Equal({"781 39 820"}, Db("SELECT SubTotal, TaxAmount, SumTotal FROM D014_SalesInvoice_Main WHERE InvoiceNo = 'AB00000011'"))
     End Sub
 
     <Fact>
