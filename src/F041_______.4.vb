@@ -21,7 +21,11 @@ Partial Public Class F041_銷項發票管理
         If MsgBox("確定刪除這一行嗎? ", MsgBoxStyle.YesNo) = MsgBoxResult.Yes Then
             Try
                 ' The line is deleted through its bound row: Mono's grid does not delete a bound line with Rows.RemoveAt.
-                DGDetails.Rows(DGDetails.CurrentCell.RowIndex).DataBoundItem.Delete()
+                Dim Row As Object = DGDetails.Rows(DGDetails.CurrentCell.RowIndex).DataBoundItem
+                ' The cell is left first: Mono's grid opens the right-clicked cell and would end that edit in the next line.
+                DGDetails.CurrentCell = Nothing
+                Row.Delete()
+                計算合計()
             Catch ex As Exception
                 MsgBox(ex.Message)
             Finally

@@ -215,6 +215,19 @@ Public Class F041Tests
     End Sub
 
     <Fact>
+    Public Sub A_line_deleted_from_the_menu_after_a_right_click_leaves_the_next_line_as_it_was_and_the_totals_follow()
+        PutData("SA0001")
+        Show(Sub(f)
+                 Dim r = f.DGDetails.GetCellDisplayRectangle(f.DGDetails.Columns("Quantity").Index, 0, False)
+                 Raise(f.DGDetails, "OnMouseDown", New MouseEventArgs(MouseButtons.Right, 1, r.X + 5, r.Y + 5, 0))
+                 Click(f.ContextMenuStrip1.Items(0))
+                 Assert.Equal({"標籤B"}, Lines(f, "ProductName"))
+                 Assert.Equal({"50", "10", "500"}, Nums({"Quantity", "UnitPrice", "Amount"}.SelectMany(Function(c) Lines(f, c))))
+                 Assert.Equal({"500", "25", "525"}, Totals(f))
+             End Sub)
+    End Sub
+
+    <Fact>
     Public Sub The_tax_follows_the_rate_setting_rounded_and_none_for_zero_rated_or_exempt()
         PutData("SA0001")
         StandIn.Exec("UPDATE 系統選項設定 SET 值 = '7' WHERE 名稱 = N'發票稅率'")
