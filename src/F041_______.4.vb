@@ -12,9 +12,9 @@ Partial Public Class F041_銷項發票管理
         If (beEdit = False) And (beAddnew = False) Then
             Exit Sub
         End If
-        ' Allows only rows before the last two. With 5 rows (4 data rows plus the new-row
-        ' placeholder), indexes 0–2 can be deleted, and 3 and 4 are refused.
-        If DGDetails.CurrentCell.RowIndex + 1 >= DGDetails.Rows.Count - 1 Then
+        ' Refuses only the last row, the new-row placeholder. With 5 rows (4 data rows plus the
+        ' placeholder), indexes 0–3 can be deleted, and 4 is refused.
+        If DGDetails.CurrentCell.RowIndex >= DGDetails.Rows.Count - 1 Then
             MsgBox("選取的資料列無效")
             Exit Sub
         End If

@@ -215,6 +215,17 @@ Public Class F041Tests
     End Sub
 
     <Fact>
+    Public Sub The_last_line_is_deleted_from_the_menu()
+        PutData("SA0001")
+        Show(Sub(f)
+                 f.DGDetails.CurrentCell = f.DGDetails.Rows(1).Cells("ProductName")
+                 Click(f.ContextMenuStrip1.Items(0))
+                 Assert.Equal({"確定刪除這一行嗎? "}, Ui.Texts)
+                 Assert.Equal({"標籤A"}, Lines(f, "ProductName"))
+             End Sub)
+    End Sub
+
+    <Fact>
     Public Sub A_line_deleted_from_the_menu_after_a_right_click_leaves_the_next_line_as_it_was_and_the_totals_follow()
         PutData("SA0001")
         Show(Sub(f)
