@@ -12,16 +12,20 @@ Partial Public Class F041_銷項發票管理
         If (beEdit = False) And (beAddnew = False) Then
             Exit Sub
         End If
-        ' Allows only rows before the last two. With 5 rows (4 data rows plus the new-row
-        ' placeholder), indexes 0–2 can be deleted, and 3 and 4 are refused.
-        If DGDetails.CurrentCell.RowIndex + 1 >= DGDetails.Rows.Count - 1 Then
+        ' Refuses only the last row, the new-row placeholder. With 5 rows (4 data rows plus the
+        ' placeholder), indexes 0–3 can be deleted, and 4 is refused.
+        If DGDetails.CurrentCell.RowIndex >= DGDetails.Rows.Count - 1 Then
             MsgBox("選取的資料列無效")
             Exit Sub
         End If
         If MsgBox("確定刪除這一行嗎? ", MsgBoxStyle.YesNo) = MsgBoxResult.Yes Then
             Try
                 ' The line is deleted through its bound row: Mono's grid does not delete a bound line with Rows.RemoveAt.
-                DGDetails.Rows(DGDetails.CurrentCell.RowIndex).DataBoundItem.Delete()
+                Dim Row As Object = DGDetails.Rows(DGDetails.CurrentCell.RowIndex).DataBoundItem
+                ' The cell is left first: Mono's grid opens the right-clicked cell and would end that edit in the next line.
+                DGDetails.CurrentCell = Nothing
+                Row.Delete()
+                計算合計()
             Catch ex As Exception
                 MsgBox(ex.Message)
             Finally
