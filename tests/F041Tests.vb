@@ -141,7 +141,7 @@ Public Class F041Tests
                  Assert.Equal({"100", "50"}, Nums(Lines(f, "Quantity")))
                  Assert.Equal({"張", "捲"}, Lines(f, "Unit"))
                  Assert.Equal({"P-1 PO-9", ""}, Lines(f, "Explain"))
-                 Assert.Equal({"750", "38", "788"}, Nums({f.TxtSubTotal.Text, f.TxtTaxAmount.Text, f.TxtSumTotal.Text}))
+                 Assert.Equal({"750", "38", "788"}, Totals(f))
                  Assert.Empty(Ui.Texts)
              End Sub)
         Assert.Equal({"FORM F041_銷項發票管理", "ENDED"}, Launcher.Run("1,測試公司,tester,016,app,zh-TW,rpt,SA0001"))
@@ -185,9 +185,9 @@ Public Class F041Tests
                  f.DGDetails.CurrentCell = f.DGDetails.Rows(1).Cells("Explain")
                  Ui.Pump()
                  Assert.Equal({"250", "600"}, Nums(Lines(f, "Amount")))
-                 Assert.Equal({"850", "43", "893"}, Nums({f.TxtSubTotal.Text, f.TxtTaxAmount.Text, f.TxtSumTotal.Text}))
+                 Assert.Equal({"850", "43", "893"}, Totals(f))
                  f.TxtTaxType.Text = "零稅率"
-                 Assert.Equal({"850", "0", "850"}, Nums({f.TxtSubTotal.Text, f.TxtTaxAmount.Text, f.TxtSumTotal.Text}))
+                 Assert.Equal({"850", "0", "850"}, Totals(f))
                  f.DGDetails.CurrentCell = f.DGDetails.Rows(0).Cells("ProductName")
                  Click(f.ContextMenuStrip1.Items(0))
                  Assert.Equal({"確定刪除這一行嗎? "}, Ui.Texts)
@@ -246,7 +246,7 @@ Public Class F041Tests
                  For Each c In {"應稅|53", "免稅|0", "零税率|0", "|53", "免税|0"}
                      Dim v = c.Split("|"c)
                      f.TxtTaxType.Text = v(0)
-                     Assert.Equal({"750", v(1), CStr(750 + Val(v(1)))}, Nums({f.TxtSubTotal.Text, f.TxtTaxAmount.Text, f.TxtSumTotal.Text}))
+                     Assert.Equal({"750", v(1), CStr(750 + Val(v(1)))}, Totals(f))
                  Next
              End Sub)
     End Sub
@@ -346,7 +346,7 @@ Public Class F041Tests
                  Click(f, "ToolStripButton1")
                  Assert.Equal(2, Ui.Texts.Count)
                  Assert.Equal("Y", f.TxtIinvalid.Text)
-                 Assert.Equal({"0", "0", "0"}, Nums({f.TxtSubTotal.Text, f.TxtTaxAmount.Text, f.TxtSumTotal.Text}))
+                 Assert.Equal({"0", "0", "0"}, Totals(f))
                  Ui.Texts.Clear()
                  Click(f, "ToolStripButton1")
                  Assert.Equal({Res("本張發票本來就已經作廢不需要重新作廢")}, Ui.Texts)
