@@ -979,6 +979,7 @@ Partial Public Class A000_FormBase
     ''' </summary>
     Private Sub bnCancel_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles bnCancel.Click
         If BeforeCancelEdit() Then
+            DGDetails.CancelEdit()  ' Mono keeps the grid's cell edit open while the record is read again: it is ended here, unkept.
             beAddNew = False
             beEdit = False
             IsChangeFlag = False

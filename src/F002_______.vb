@@ -82,6 +82,7 @@ Partial Public Class F002_銷貨退回管理
 #Region "取消編輯"
     Sub ToCancel()
 
+        DGDetails.CancelEdit()  ' Mono keeps the grid's cell edit open while the record is read again: it is ended here, unkept.
         beEdit = False
         beAddnew = False
         ' RemoveAt drops the edit row rather than marking it deleted. AcceptChanges then clears
@@ -302,6 +303,7 @@ Partial Public Class F002_銷貨退回管理
         ' Validate commits the cell or field being edited so its value reaches the bound tables
         ' before they are written.
         Me.Validate()  '<---按存檔時，先關閉編輯欄位。
+        DGDetails.EndEdit()  ' Mono's Validate does nothing: the grid's cell being edited is closed here, its value kept.
 
 
 #Region "修改轉換"

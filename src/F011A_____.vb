@@ -96,6 +96,7 @@ EndSub:
         If Not CheckSavedataOK() Then Exit Function
 
         Me.Validate()
+        DGDetails.EndEdit()  ' Mono's Validate does nothing: the grid's cell being edited is closed here, its value kept.
         ' The blank line typed into last (新增空白行) and any other new line left blank are dropped.
         For Each Blank As DataRow In Ds.Tables("Details").Select("員工姓名 IS NULL AND 業績 IS NULL", "", DataViewRowState.Added) : Blank.Delete() : Next
 
@@ -378,6 +379,7 @@ EndSub:
     End Sub
 
     Sub ToCancel()
+        DGDetails.CancelEdit()  ' Mono keeps the grid's cell edit open while the record is read again: it is ended here, unkept.
         beEdit = False
         beAddnew = False
         DtEdit.Rows.RemoveAt(0)

@@ -122,6 +122,7 @@ Public Class F002Tests
         Ui.Pump()
     End Sub
 
+    ''' <summary>Save and cancel are clicked with a line's cell still being typed in.</summary>
     <Fact>
     Public Sub Editing_a_line_saves_it_and_cancelling_an_edit_brings_the_old_values_back()
         PutData()
@@ -129,12 +130,12 @@ Public Class F002Tests
                  Open(f, "RT00000002")
                  Click(f, "bnEdit")
                  Assert.True(f.bnSave.Visible)
-                 SetLine(f, 1, "UnitPrice", 4D)
+                 Ui.TypeInto(f.DGDetails, 0, "ValuationQuantity", "77")
                  Click(f, "bnSave")
                  Assert.False(f.bnSave.Visible)
                  Click(f, "bnEdit")
                  f.txtExplain.Text = "改過"
-                 SetLine(f, 0, "UnitPrice", 9D)
+                 Ui.TypeInto(f.DGDetails, 1, "UnitPrice", "9")
                  Ui.Answer(DialogResult.No)
                  Click(f, "bnCancel")
                  Assert.True(f.bnSave.Visible)
@@ -143,10 +144,12 @@ Public Class F002Tests
                  Assert.Equal({"確定放棄編輯? ", "確定放棄編輯? "}, Ui.Texts)
                  Assert.False(f.bnSave.Visible)
                  Assert.Equal("", f.txtExplain.Text)
-                 Assert.Equal({"2", "4"}, Lines(f, "UnitPrice").Select(Function(v) Val(v).ToString))
+                 Assert.Equal({"154", "30"}, Lines(f, "SubTotal").Select(Function(v) Val(v).ToString))
+                 Click(f, "bnMoveFirst")
+                 Assert.Equal({"名片"}, Lines(f, "ProductName"))
              End Sub)
-        Assert.Equal("140 tester", String.Join(" ", StandIn.Rows("SELECT SumTotal, ModifyUser FROM D023_DeliveryReturn_Main WHERE DeliveryReturnNo = 'RT00000002'").Rows(0).ItemArray.Select(Function(o) If(IsNumeric(o), Val(o.ToString).ToString, o.ToString))))
-        Assert.Equal({"100", "40"}, StandIn.Rows("SELECT SubTotal FROM D023_DeliveryReturn_Details WHERE DeliveryReturnNo = 'RT00000002' ORDER BY ItemNo").Rows.Cast(Of DataRow).Select(Function(r) Val(r(0).ToString).ToString))
+        Assert.Equal("184 tester", String.Join(" ", StandIn.Rows("SELECT SumTotal, ModifyUser FROM D023_DeliveryReturn_Main WHERE DeliveryReturnNo = 'RT00000002'").Rows(0).ItemArray.Select(Function(o) If(IsNumeric(o), Val(o.ToString).ToString, o.ToString))))
+        Assert.Equal({"154", "30"}, StandIn.Rows("SELECT SubTotal FROM D023_DeliveryReturn_Details WHERE DeliveryReturnNo = 'RT00000002' ORDER BY ItemNo").Rows.Cast(Of DataRow).Select(Function(r) Val(r(0).ToString).ToString))
     End Sub
 
     <Fact>

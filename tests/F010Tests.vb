@@ -159,11 +159,13 @@ Public Class F010Tests
                End Sub)
     End Sub
 
+    ''' <summary>Cancel is clicked with a line's cell still being typed in.</summary>
     <Fact>
     Public Sub Job4_cancelling_an_add_asks_when_lines_were_entered_and_leaves_everything_as_it_was()
         Data()
         Screen(Sub(f)
                    AddTwoLines(f)
+                   Ui.TypeInto(f.DGDetails, 0, "AfterAdjustmentReserve", "77")
                    Ui.Answer(DialogResult.Yes)
                    f.bnCancel.PerformClick()
                    Assert.Contains("資料已經變更，是否確定放棄 ?", Ui.Texts)
@@ -171,6 +173,9 @@ Public Class F010Tests
                    Assert.Equal("PJ02", f.txtID.Text)
                    Assert.Equal(1, f.DGDetails.Rows.Count)
                    Assert.Equal(0, f.TabControl1.SelectedIndex)
+                   f.bnMovePrevious.PerformClick()
+                   f.bnMoveNext.PerformClick()
+                   Assert.Equal("A001", f.DGDetails.Rows(0).Cells("ProductNo").Value)
                End Sub)
         Assert.Equal(3, StandIn.Rows("SELECT * FROM D025_ProductInventoryingAdjustment_Main").Rows.Count)
         Assert.Equal("10,20.5", Stock())

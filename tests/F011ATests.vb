@@ -175,23 +175,25 @@ Public Class F011ATests
         Assert.Equal(3, StandIn.Rows("SELECT * FROM 獎金管理明細").Rows.Count)
     End Sub
 
+    ''' <summary>Save and cancel are clicked with the sales cell still being typed in.</summary>
     <Fact>
     Public Sub Editing_saves_the_changed_line_and_cancelling_brings_the_old_values_back()
         Seed()
         Show(Sub(f)
                  f.bnEdit.PerformClick()
-                 EnterLine(f, 1, Nothing, 40000)
-                 Assert.Equal("李大華 40000 比率提撥 10.0000 4000 4000 0", Line(f, 1))
+                 Ui.TypeInto(Grid(f), 1, "業績", "40000")
                  f.bnSave.PerformClick()
                  Assert.Equal("tester", f.txtModiftUser.Text)
                  f.bnEdit.PerformClick()
                  f.txtExplain.Text = "改過"
-                 EnterLine(f, 0, Nothing, 10)
+                 Ui.TypeInto(Grid(f), 0, "業績", "10")
                  Ui.Answer(DialogResult.Yes)
                  f.bnCancel.PerformClick()
                  Assert.Equal("五月", f.txtExplain.Text)
                  Assert.Equal("王小明 200000.00 固定金額 8000.0000 8000 4000 4000", Line(f, 0))
                  Assert.True(f.bnEdit.Visible)
+                 f.bnMoveFirst.PerformClick()
+                 Assert.Equal("王小明 50000.00 比例提撥 5.0000 2500 1500 1000", Line(f, 0))
              End Sub)
         Assert.Equal("40000.00 4000 4000", String.Join(" ", StandIn.Rows("SELECT 業績, 提撥金額, 業績獎金 FROM 獎金管理明細 WHERE 員工姓名 = N'李大華'").Rows(0).ItemArray))
         Assert.Equal("五月 tester", String.Join(" ", StandIn.Rows("SELECT 備註, 修改者 FROM 獎金管理主表 WHERE 單據編號 = 'PS00000002'").Rows(0).ItemArray))

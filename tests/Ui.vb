@@ -69,6 +69,15 @@ Public Module Ui
         If failure IsNot Nothing Then Throw New Exception("The step failed: " & failure.Message, failure)
     End Sub
 
+    ''' <summary>Types text into a grid's cell as a user does, and leaves the cell being edited, as a click on a toolbar button does.</summary>
+    Public Sub TypeInto(grid As DataGridView, row As Integer, column As String, text As String)
+        grid.CurrentCell = grid.Rows(row).Cells(column)
+        Pump()
+        grid.BeginEdit(True)
+        grid.EditingControl.Text = text
+        Pump()
+    End Sub
+
     ''' <summary>Lets the form's pending messages run (events queued by the program).</summary>
     Public Sub Pump()
         For i = 1 To 5
