@@ -96,7 +96,9 @@ EndSub:
         If Not CheckSavedataOK() Then Exit Function
 
         Me.Validate()
-        DGDetails.EndEdit()  ' Mono's Validate does nothing: the grid's cell being edited is closed here, its value kept.
+        ' Mono's Validate does nothing: the grid's cell being edited is closed here and its line committed, its value kept.
+        DGDetails.EndEdit()
+        BindingContext(DGDetails.DataSource).EndCurrentEdit()
         ' The blank line typed into last (新增空白行) and any other new line left blank are dropped.
         For Each Blank As DataRow In Ds.Tables("Details").Select("員工姓名 IS NULL AND 業績 IS NULL", "", DataViewRowState.Added) : Blank.Delete() : Next
 

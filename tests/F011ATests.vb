@@ -181,7 +181,7 @@ Public Class F011ATests
         Seed()
         Show(Sub(f)
                  f.bnEdit.PerformClick()
-                 Ui.TypeInto(Grid(f), 1, "業績", "40000")
+                 Ui.TypeInto(Grid(f), 0, "業績", "40000")
                  f.bnSave.PerformClick()
                  Assert.Equal("tester", f.txtModiftUser.Text)
                  f.bnEdit.PerformClick()
@@ -190,12 +190,12 @@ Public Class F011ATests
                  Ui.Answer(DialogResult.Yes)
                  f.bnCancel.PerformClick()
                  Assert.Equal("五月", f.txtExplain.Text)
-                 Assert.Equal("王小明 200000.00 固定金額 8000.0000 8000 4000 4000", Line(f, 0))
+                 Assert.Equal("王小明 40000.00 比例提撥 5.0000 2000 1200 800", Line(f, 0))
                  Assert.True(f.bnEdit.Visible)
                  f.bnMoveFirst.PerformClick()
                  Assert.Equal("王小明 50000.00 比例提撥 5.0000 2500 1500 1000", Line(f, 0))
              End Sub)
-        Assert.Equal("40000.00 4000 4000", String.Join(" ", StandIn.Rows("SELECT 業績, 提撥金額, 業績獎金 FROM 獎金管理明細 WHERE 員工姓名 = N'李大華'").Rows(0).ItemArray))
+        Assert.Equal("40000.00 2000 1200", String.Join(" ", StandIn.Rows("SELECT 業績, 提撥金額, 業績獎金 FROM 獎金管理明細 WHERE 單據編號 = 'PS00000002' AND 項次 = 1").Rows(0).ItemArray))
         Assert.Equal("五月 tester", String.Join(" ", StandIn.Rows("SELECT 備註, 修改者 FROM 獎金管理主表 WHERE 單據編號 = 'PS00000002'").Rows(0).ItemArray))
     End Sub
 
