@@ -46,9 +46,7 @@ Public Class F011ATests
             Assert.True(f.ComboBox5.Visible)
             f.ComboBox5.SelectedItem = name
         End If
-        g.CurrentCell = g.Rows(row).Cells("業績")
-        g.BeginEdit(False)
-        g.EditingControl.Text = CStr(sales)
+        Ui.TypeInto(g, row, "業績", CStr(sales))
         g.CurrentCell = g.Rows(row).Cells("備註")
         Ui.Pump()
     End Sub

@@ -99,12 +99,10 @@ Public Class F041Tests
     Private Sub TypeLine(f As F041_銷項發票管理, row As Integer, name As String, quantity As String, price As String)
         For Each c In {"ProductName|" & name, "Quantity|" & quantity, "Unit|", "UnitPrice|" & price, "Explain|"}
             Dim v = c.Split("|"c)
+            If v(1) <> "" Then Ui.TypeInto(f.DGDetails, row, v(0), v(1)) : Continue For
             f.DGDetails.CurrentCell = f.DGDetails.Rows(row).Cells(v(0))
             Ui.Pump()
             If v(0) = "Unit" Then f.ComboBox5.SelectedIndex = 0
-            If v(1) = "" Then Continue For
-            f.DGDetails.BeginEdit(True)
-            f.DGDetails.EditingControl.Text = v(1)
         Next
     End Sub
 
