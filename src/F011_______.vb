@@ -360,7 +360,7 @@ Public Class F011_獎金管理系統
             .Add("月份")
             .Add("備註")
         End With
-        ComboBox1.Text = "月份"
+        ComboBox4.Text = "月份"
 
         Me.Label20.Visible = False
         Me.Label21.Visible = False
@@ -438,7 +438,7 @@ Public Class F011_獎金管理系統
             MsgBox("月份請輸入 西元 yyyyMM 格式。")
             Return False
         End If
-        If Strings.Right(Me.txtBOX1.Text.Trim, 2) > 12 Or Strings.Right(Me.txtBOX1.Text, 2) < 1 Then
+        If Val(Strings.Right(Me.txtBOX1.Text.Trim, 2)) > 12 Or Val(Strings.Right(Me.txtBOX1.Text, 2)) < 1 Then
             MsgBox("月份請輸入 西元 yyyyMM 格式。")
             Return False
         End If
@@ -457,10 +457,10 @@ Public Class F011_獎金管理系統
         If Me.DGDetails.Rows(CountIndex).Cells("員工姓名").Value Is Nothing Then
             Exit Sub
         End If
-        填入獎金規則(Me.DGDetails.Rows(CountIndex).Cells("員工姓名").Value.ToString, Val(Me.DGDetails.Rows(CountIndex).Cells("業績").Value.ToString))
+        填入獎金規則(Me.DGDetails.Rows(CountIndex).Cells("員工姓名").Value.ToString, Val(Me.DGDetails.Rows(CountIndex).Cells("業績").Value.ToString), CountIndex)
     End Sub
 
-    Public Sub 填入獎金規則(ByVal Pn As String, ByVal Tsum As Decimal)
+    Public Sub 填入獎金規則(ByVal Pn As String, ByVal Tsum As Decimal, ByVal CountIndex As Integer)
 
         If Tsum = 0 Or Pn = "" Then
             Exit Sub
@@ -476,20 +476,16 @@ Public Class F011_獎金管理系統
                     Dim reader As SqlClient.SqlDataReader = cmd.ExecuteReader
                     If reader.Read Then
                         With Me.DGDetails
-                            For CountIndex As Integer = 0 To .RowCount - 2
-
-                                .Rows(CountIndex).Cells("計價方式").Value = NoNull(reader.Item("提撥方式"))
-                                .Rows(CountIndex).Cells("比率").Value = NoNull(reader.Item("總金額或比率"))
-                                Select Case NoNull(reader.Item("提撥方式"))
-                                    Case "比例提撥", "比率提撥"
-                                        .Rows(CountIndex).Cells("提撥金額").Value = (Val(.Rows(CountIndex).Cells("業績").Value)) * (Val(NoNull(reader.Item("總金額或比率"))) / 100)
-                                    Case Else
-                                        .Rows(CountIndex).Cells("提撥金額").Value = Val(NoNull(reader.Item("總金額或比率")))
-                                End Select
-                                .Rows(CountIndex).Cells("業績獎金").Value = (Val(.Rows(CountIndex).Cells("提撥金額").Value)) * (Val(NoNull(reader.Item("提撥比率"))) / 100)
-                            Next
+                            .Rows(CountIndex).Cells("計價方式").Value = NoNull(reader.Item("提撥方式"))
+                            .Rows(CountIndex).Cells("比率").Value = NoNull(reader.Item("總金額或比率"))
+                            Select Case NoNull(reader.Item("提撥方式"))
+                                Case "比例提撥", "比率提撥"
+                                    .Rows(CountIndex).Cells("提撥金額").Value = (Val(.Rows(CountIndex).Cells("業績").Value)) * (Val(NoNull(reader.Item("總金額或比率"))) / 100)
+                                Case Else
+                                    .Rows(CountIndex).Cells("提撥金額").Value = Val(NoNull(reader.Item("總金額或比率")))
+                            End Select
+                            .Rows(CountIndex).Cells("業績獎金").Value = (Val(.Rows(CountIndex).Cells("提撥金額").Value)) * (Val(NoNull(reader.Item("提撥比率"))) / 100)
                         End With
-
                     End If
                     Conn.Close()
                     reader = Nothing
@@ -504,13 +500,15 @@ Public Class F011_獎金管理系統
                     Dim reader As OleDbDataReader = cmd.ExecuteReader
                     If reader.Read Then
                         With Me.DGDetails
-                            For CountIndex As Integer = 0 To .RowCount - 1
-
-                                .Rows(CountIndex).Cells("colValuationWay").Value = NoNull(reader.Item("提撥方式"))
-                                .Rows(CountIndex).Cells("colPersonalName").Value = NoNull(reader.Item("總金額或比率"))
-                                .Rows(CountIndex).Cells("colRate").Value = NoNull(reader.Item("提撥比率"))
-
-                            Next
+                            .Rows(CountIndex).Cells("計價方式").Value = NoNull(reader.Item("提撥方式"))
+                            .Rows(CountIndex).Cells("比率").Value = NoNull(reader.Item("總金額或比率"))
+                            Select Case NoNull(reader.Item("提撥方式"))
+                                Case "比例提撥", "比率提撥"
+                                    .Rows(CountIndex).Cells("提撥金額").Value = (Val(.Rows(CountIndex).Cells("業績").Value)) * (Val(NoNull(reader.Item("總金額或比率"))) / 100)
+                                Case Else
+                                    .Rows(CountIndex).Cells("提撥金額").Value = Val(NoNull(reader.Item("總金額或比率")))
+                            End Select
+                            .Rows(CountIndex).Cells("業績獎金").Value = (Val(.Rows(CountIndex).Cells("提撥金額").Value)) * (Val(NoNull(reader.Item("提撥比率"))) / 100)
                         End With
                     End If
                     Conn.Close()
