@@ -165,11 +165,12 @@ EndSub:
                     End Select
                 End With
             Next I
-            ' AcceptChanges clears row states so a later save does not send these rows again.
-            DetilAdapter.Update(Ds, "Details") : Ds.Tables("Details").AcceptChanges()
+            ' The lines are accepted only once the transaction is committed, so a save that fails and is
+            ' rolled back sends them again on the next try.
+            DetilAdapter.AcceptChangesDuringUpdate = False : DetilAdapter.Update(Ds, "Details")
             SaveMain()
             MainDateAdapter.Update(DtEdit)
-            Tr.Commit()
+            Tr.Commit() : Ds.Tables("Details").AcceptChanges()
         Catch ex As System.Exception
             'Rollback the transaction. 
             Tr.Rollback()
@@ -210,13 +211,8 @@ EndSub:
             .Rows(0).BeginEdit()
             .Rows(0).Item("單據編號") = txtID.Text
             .Rows(0).Item("月份") = txtPayMonth.Text
-            .Rows(0).Item("建檔者") = TxtCreateUser.Text
-            ' Dates are stored as eight-digit numbers in yyyyMMdd form, converted with Val.
-            .Rows(0).Item("建檔日期") = Val(txtCreateDate.Text)
-            .Rows(0).Item("修改者") = txtModiftUser.Text
-            .Rows(0).Item("修改日期") = Val(txtModifyDate.Text)
-            .Rows(0).Item("備註") = txtExplain.Text
-            ' The form's create or modify fields are refreshed with the current user and day.
+            ' The form's create or modify fields are refreshed with the current user and day before
+            ' they are copied into the row.
             If beAddnew Then
                 TxtCreateUser.Text = UserName
                 txtCreateDate.Text = Val(Format(Now, "yyyyMMdd"))
@@ -224,6 +220,12 @@ EndSub:
                 txtModiftUser.Text = UserName
                 txtModifyDate.Text = Val(Format(Now, "yyyyMMdd"))
             End If
+            .Rows(0).Item("建檔者") = TxtCreateUser.Text
+            ' Dates are stored as eight-digit numbers in yyyyMMdd form, converted with Val.
+            .Rows(0).Item("建檔日期") = Val(txtCreateDate.Text)
+            .Rows(0).Item("修改者") = txtModiftUser.Text
+            .Rows(0).Item("修改日期") = Val(txtModifyDate.Text)
+            .Rows(0).Item("備註") = txtExplain.Text
 
             .Rows(0).EndEdit()
 

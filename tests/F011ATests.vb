@@ -197,6 +197,24 @@ Public Class F011ATests
         Assert.Equal("五月 tester", String.Join(" ", StandIn.Rows("SELECT 備註, 修改者 FROM 獎金管理主表 WHERE 單據編號 = 'PS00000002'").Rows(0).ItemArray))
     End Sub
 
+    ''' <summary>The header is changed elsewhere meanwhile, so the save fails; once that change is undone, saving again writes the line too.</summary>
+    <Fact>
+    Public Sub A_save_that_failed_and_was_rolled_back_writes_the_lines_when_tried_again()
+        Seed()
+        Show(Sub(f)
+                 f.bnEdit.PerformClick()
+                 Ui.TypeInto(Grid(f), 0, "業績", "40000")
+                 StandIn.Exec("UPDATE 獎金管理主表 SET 備註 = N'別處' WHERE 單據編號 = 'PS00000002'")
+                 f.bnSave.PerformClick()
+                 Assert.True(f.bnSave.Visible)
+                 StandIn.Exec("UPDATE 獎金管理主表 SET 備註 = N'五月' WHERE 單據編號 = 'PS00000002'")
+                 f.bnSave.PerformClick()
+                 Assert.True(f.bnEdit.Visible)
+             End Sub)
+        Assert.Equal(1, Ui.Texts.Count)
+        Assert.Equal("40000.00 2000 1200 tester", String.Join(" ", StandIn.Rows("SELECT 業績, 提撥金額, 業績獎金, 修改者 FROM 獎金管理明細, 獎金管理主表 WHERE 獎金管理明細.單據編號 = 'PS00000002' AND 項次 = 1 AND 獎金管理主表.單據編號 = 'PS00000002'").Rows(0).ItemArray))
+    End Sub
+
     <Fact>
     Public Sub A_line_added_while_editing_is_numbered_after_the_others()
         Seed()
