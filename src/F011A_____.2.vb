@@ -428,6 +428,14 @@ Partial Public Class F011A_獎金管理
                             .Rows(NowRowIndex).Cells("業績獎金").Value = Val(.Rows(NowRowIndex).Cells("提撥金額").Value) * (Val(NoNull(rs("提撥比率"))) / 100)
                             .Rows(NowRowIndex).Cells("團體獎金").Value = Val(.Rows(NowRowIndex).Cells("提撥金額").Value) * ((100 - Val(NoNull(rs("提撥比率")))) / 100)
                         End With
+                    Else
+                        With Me.DGDetails
+                            .Rows(NowRowIndex).Cells("計價方式").Value = "不詳"
+                            .Rows(NowRowIndex).Cells("比率").Value = 0
+                            .Rows(NowRowIndex).Cells("提撥金額").Value = 0
+                            .Rows(NowRowIndex).Cells("業績獎金").Value = 0
+                            .Rows(NowRowIndex).Cells("團體獎金").Value = 0
+                        End With
                     End If
                     MyC.Close()
                     rs = Nothing
@@ -462,6 +470,7 @@ Partial Public Class F011A_獎金管理
                             .Rows(NowRowIndex).Cells("比率").Value = 0
                             .Rows(NowRowIndex).Cells("提撥金額").Value = 0
                             .Rows(NowRowIndex).Cells("業績獎金").Value = 0
+                            .Rows(NowRowIndex).Cells("團體獎金").Value = 0
                         End With
 
                     End If

@@ -268,7 +268,7 @@ Public Class F011ATests
     End Sub
 
     <Fact>
-    Public Sub The_rule_gives_a_percentage_or_a_fixed_amount_and_sales_outside_every_range_change_nothing()
+    Public Sub The_rule_gives_a_percentage_or_a_fixed_amount_and_sales_outside_every_range_clear_the_bonus()
         Seed()
         Show(Sub(f)
                  CType(C(f, "bnAddNew"), ToolStripItem).PerformClick()
@@ -277,9 +277,9 @@ Public Class F011ATests
                  EnterLine(f, 0, Nothing, 100001)
                  Assert.Equal("王小明 100001 固定金額 8000.0000 8000 4000 4000", Line(f, 0))
                  EnterLine(f, 0, Nothing, 600000)
-                 Assert.Equal("王小明 600000 固定金額 8000.0000 8000 4000 4000", Line(f, 0))
+                 Assert.Equal("王小明 600000 不詳 0 0 0 0", Line(f, 0))
                  EnterLine(f, 1, "李大華", 60000)
-                 Assert.Equal("李大華 60000     ", Line(f, 1))
+                 Assert.Equal("李大華 60000 不詳 0 0 0 0", Line(f, 1))
                  Ui.Answer(DialogResult.Yes)
                  f.bnCancel.PerformClick()
              End Sub)
