@@ -197,6 +197,24 @@ Public Class F011ATests
         Assert.Equal("五月 tester", String.Join(" ", StandIn.Rows("SELECT 備註, 修改者 FROM 獎金管理主表 WHERE 單據編號 = 'PS00000002'").Rows(0).ItemArray))
     End Sub
 
+    ''' <summary>The header is changed elsewhere meanwhile, so the save fails; once that change is undone, saving again writes the line too.</summary>
+    <Fact>
+    Public Sub A_save_that_failed_and_was_rolled_back_writes_the_lines_when_tried_again()
+        Seed()
+        Show(Sub(f)
+                 f.bnEdit.PerformClick()
+                 Ui.TypeInto(Grid(f), 0, "業績", "40000")
+                 StandIn.Exec("UPDATE 獎金管理主表 SET 備註 = N'別處' WHERE 單據編號 = 'PS00000002'")
+                 f.bnSave.PerformClick()
+                 Assert.True(f.bnSave.Visible)
+                 StandIn.Exec("UPDATE 獎金管理主表 SET 備註 = N'五月' WHERE 單據編號 = 'PS00000002'")
+                 f.bnSave.PerformClick()
+                 Assert.True(f.bnEdit.Visible)
+             End Sub)
+        Assert.Equal(1, Ui.Texts.Count)
+        Assert.Equal("40000.00 2000 1200 tester", String.Join(" ", StandIn.Rows("SELECT 業績, 提撥金額, 業績獎金, 修改者 FROM 獎金管理明細, 獎金管理主表 WHERE 獎金管理明細.單據編號 = 'PS00000002' AND 項次 = 1 AND 獎金管理主表.單據編號 = 'PS00000002'").Rows(0).ItemArray))
+    End Sub
+
     <Fact>
     Public Sub A_line_added_while_editing_is_numbered_after_the_others()
         Seed()
@@ -250,7 +268,7 @@ Public Class F011ATests
     End Sub
 
     <Fact>
-    Public Sub The_rule_gives_a_percentage_or_a_fixed_amount_and_sales_outside_every_range_change_nothing()
+    Public Sub The_rule_gives_a_percentage_or_a_fixed_amount_and_sales_outside_every_range_clear_the_bonus()
         Seed()
         Show(Sub(f)
                  CType(C(f, "bnAddNew"), ToolStripItem).PerformClick()
@@ -259,9 +277,9 @@ Public Class F011ATests
                  EnterLine(f, 0, Nothing, 100001)
                  Assert.Equal("王小明 100001 固定金額 8000.0000 8000 4000 4000", Line(f, 0))
                  EnterLine(f, 0, Nothing, 600000)
-                 Assert.Equal("王小明 600000 固定金額 8000.0000 8000 4000 4000", Line(f, 0))
+                 Assert.Equal("王小明 600000 不詳 0 0 0 0", Line(f, 0))
                  EnterLine(f, 1, "李大華", 60000)
-                 Assert.Equal("李大華 60000     ", Line(f, 1))
+                 Assert.Equal("李大華 60000 不詳 0 0 0 0", Line(f, 1))
                  Ui.Answer(DialogResult.Yes)
                  f.bnCancel.PerformClick()
              End Sub)
