@@ -81,8 +81,8 @@ Module 資料庫操作
     End Function
 
     ''' <summary>
-    ''' Reads one field of the row whose Tsn equals TsIndex. It returns "" when no row exists and
-    ''' Nothing after an error.
+    ''' Reads one field of the row whose Tsn equals TsIndex. It returns "" when no row exists or the
+    ''' field is null, and Nothing after an error.
     ''' </summary>
     Public Function GetFieldValue(ByVal TabName As String, ByVal FieldName As String, ByVal TsIndex As Long) As String
         Dim sql As String = "Select " & FieldName & " From " & TabName & " Where Tsn =" & TsIndex
@@ -93,7 +93,7 @@ Module 資料庫操作
             ' both the reader and the connection.
             da = SA000_設定連線(sql, com) '因為八位數有機會三秒就塞爆，所以，改用存取，讀完動作緒關掉
             If da.read Then
-                Return da(FieldName)
+                Return NoNull(da(FieldName))
             Else
                 Return ""
             End If

@@ -20,6 +20,15 @@ Public Class DataAccessTests
     End Sub
 
     <Fact>
+    Public Sub A_field_by_row_number_gives_its_text_or_empty_text_for_a_null()
+        StandIn.Exec("DELETE FROM D024_Immediate_Communication; INSERT INTO D024_Immediate_Communication (Tsn, Sender, Message) VALUES (7, N'王小明', NULL)")
+        StandIn.Login()
+        Assert.Equal("王小明", GetFieldValue("D024_Immediate_Communication", "Sender", 7))
+        Assert.Equal("", GetFieldValue("D024_Immediate_Communication", "Message", 7))
+        Assert.Empty(Ui.Texts)
+    End Sub
+
+    <Fact>
     Public Sub The_start_up_takes_the_company_name_for_a_company_number()
         StandIn.Exec("DELETE FROM CompanyAccount; INSERT INTO CompanyAccount (CompanyNo, CompanyName) VALUES (N'C01', N'甲公司')")
         StandIn.Login(company:="C01")
