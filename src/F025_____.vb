@@ -84,17 +84,17 @@ Public Class F025_歷史訊息
     Dim DBTableName As String
     Me.Cursor = Cursors.WaitCursor
     ' Only one period is used; anything other than the first four buttons falls back to 365 days
-    ' back, always ending today.
+    ' back, always ending today. "\/" writes a slash whatever the culture's date separator ("-", ".").
     If RadioButton1.Checked Then
-      SelD = Format(Now, "yyyy/MM/dd")
+      SelD = Format(Now, "yyyy\/MM\/dd")
     ElseIf RadioButton2.Checked Then
-      SelD = Format(DateAdd("d", -1, SD), "yyyy/MM/dd")
+      SelD = Format(DateAdd("d", -1, SD), "yyyy\/MM\/dd")
     ElseIf RadioButton3.Checked Then
-      SelD = Format(DateAdd("d", -3, SD), "yyyy/MM/dd")
+      SelD = Format(DateAdd("d", -3, SD), "yyyy\/MM\/dd")
     ElseIf RadioButton4.Checked Then
-      SelD = Format(DateAdd("d", -7, SD), "yyyy/MM/dd")
+      SelD = Format(DateAdd("d", -7, SD), "yyyy\/MM\/dd")
     Else
-      SelD = Format(DateAdd("d", -365, SD), "yyyy/MM/dd")
+      SelD = Format(DateAdd("d", -365, SD), "yyyy\/MM\/dd")
     End If
     If SqlVerFlag Then
       ' SQL Server compares text: removing the slashes gives yyyyMMdd, the same form CONVERT style
@@ -106,7 +106,7 @@ Public Class F025_歷史訊息
       ' Access compares real date literals, so the bounds run from midnight on the first day to
       ' 23:59:59 today, keeping every message sent today.
       SelD = SelD & " 00:00:00"
-      NowDate = Format(SD, "yyyy/MM/dd") & " 23:59:59"
+      NowDate = Format(SD, "yyyy\/MM\/dd") & " 23:59:59"
       CmdConditon = "( SenderDate  >= #" + SelD + "#  AND  SenderDate <= #" + NowDate + "#  ) "
     End If
 

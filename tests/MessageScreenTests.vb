@@ -125,4 +125,21 @@ Public Class MessageScreenTests
                 End Sub)
         Assert.Empty(Ui.Texts)
     End Sub
+
+    <Fact>
+    Public Sub A_period_keeps_to_its_days_where_the_culture_writes_dates_with_dashes()
+        Messages()
+        StandIn.Login(user:="李大華")
+        Dim culture = Threading.Thread.CurrentThread.CurrentCulture
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("nl-NL")
+        Try
+            History(Sub(f)
+                        f.RadioButton3.Checked = True
+                        f.Button2.PerformClick()
+                        Assert.Equal({"0", "1", "2"}, Shown(f, "Message").OrderBy(Function(m) m))
+                    End Sub)
+        Finally
+            Threading.Thread.CurrentThread.CurrentCulture = culture
+        End Try
+    End Sub
 End Class
