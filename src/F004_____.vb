@@ -97,7 +97,7 @@ Public Class F004_新增留言
         Dim int1 As Integer
         If lstSelected.Items.Count = 0 Then
             Me.Button5.Enabled = False
-        Else
+        ElseIf lstSelected.SelectedIndex >= 0 Then
             Me.Button5.Enabled = True
             Dim i As Integer = lstAll.Items.Add(lstSelected.Text)
             int1 = lstSelected.SelectedIndex

@@ -56,6 +56,9 @@ Public Class MessageScreenTests
                        Assert.False(f.Button5.Enabled)
                        f.Button2.PerformClick()
                        Assert.True(f.Button5.Enabled)
+                       f.lstSelected.SelectedIndex = -1
+                       f.Button3.PerformClick()
+                       Assert.Empty(Items(f.lstAll))
                        f.TextBox1.Text = " "
                        f.Button5.PerformClick()
                        f.TextBox1.Text = "x"
