@@ -13,12 +13,19 @@ Public Class F004_新增留言
 #Region "按下comboBox1准備備切換"
     Private Sub ComboBox1_Click(sender As Object, e As System.EventArgs) Handles ComboBox1.Click
         M001_StarModule.載入員工資料(lstAll, ComboBox1.Text.ToString)
+        ' Names already on the right stay off the left, so no one is added twice.
+        For Each Chosen As Object In Me.lstSelected.Items
+            Me.lstAll.Items.Remove(Chosen)
+        Next
     End Sub
 #End Region
 
 #Region "部門下拉式選單選擇變更後"
     Private Sub ComboBox1_SelectedIndexChanged(sender As System.Object, e As System.EventArgs) Handles ComboBox1.SelectedIndexChanged
         M001_StarModule.載入員工資料(lstAll, ComboBox1.Text.ToString)
+        For Each Chosen As Object In Me.lstSelected.Items
+            Me.lstAll.Items.Remove(Chosen)
+        Next
     End Sub
 #End Region
 
