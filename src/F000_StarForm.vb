@@ -86,6 +86,7 @@ Public Class F000_StarForm
             MsgBox(ex.Message)
             Me.Close()
             Me.Dispose()
+            End
 
         End Try
 
@@ -122,6 +123,12 @@ Public Class F000_StarForm
                 SqlVerFlag = True
             End If
             設定連線() '設定資料庫連線
+            If DataSourceString = "" Or CompanyName1 = "" Then
+                MsgBox("參數錯誤1!")
+                Me.Close()
+                Me.Dispose()
+                Exit Sub
+            End If
 
             ' Only "001" opens modeless; every other function returns here only after its window
             ' is closed.
@@ -129,11 +136,6 @@ Public Class F000_StarForm
 
             Me.Cursor = System.Windows.Forms.Cursors.Default
             Me.Close()
-
-            If DataSourceString = "" Or CompanyName1 = "" Then
-                MsgBox("參數錯誤1!")
-                Me.Dispose()
-            End If
 
         Catch ex As Exception
             MsgBox(ex.Message)
