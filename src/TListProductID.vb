@@ -79,6 +79,7 @@ Public Class TListProductID
         Else
             strProductID = False
         End If
+        F.Dispose()
 
         Return strProductID
 
