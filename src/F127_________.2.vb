@@ -418,7 +418,7 @@ Partial Public Class F127_電子發票列印設定
     End Function
     Public Overridable Function BeforeDelete() As Boolean
 
-        If GetUserAdmission("物料管理", "物料管理", "刪除", True) = False Then
+        If GetUserAdmission("電子發票列印設定", "電子發票列印設定", "刪除", True) = False Then
             Return False
 
         Else

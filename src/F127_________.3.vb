@@ -331,7 +331,8 @@ Partial Public Class F127_電子發票列印設定
                 ' With no current ID there is no starting point, so Next does nothing.
                 If MyID <> Nothing Then
                     tmpSqlStr = "SELECT TOP 1 " & MyIDFieldName & " FROM " & MyTableName & _
-                                        " WHERE " & MyIDFieldName & " > @ID"
+                                        " WHERE " & MyIDFieldName & " > @ID" & _
+                                        " ORDER BY " & MyIDFieldName
 
                     If SqlVerFlag Then
                         Dim mCmd As New SqlClient.SqlCommand

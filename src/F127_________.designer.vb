@@ -1113,7 +1113,7 @@ Partial Class F127_電子發票列印設定
         Me.GroupBox1.Controls.Add(Me.Label7)
         Me.GroupBox1.Controls.Add(Me.Label3)
         Me.GroupBox1.Controls.Add(Me.TextTitleFontName)
-        Me.GroupBox1.Location = New System.Drawing.Point(28, 333)
+        Me.GroupBox1.Location = New System.Drawing.Point(28, 281)
         Me.GroupBox1.Name = "GroupBox1"
         Me.GroupBox1.Size = New System.Drawing.Size(233, 113)
         Me.GroupBox1.TabIndex = 51

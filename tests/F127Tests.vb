@@ -66,6 +66,7 @@ Public Class F127Tests
                  Assert.Equal(New Point(113, 57), f.LabTitle.Location)  ' 40 and 20 / 20 × 56.7
                  Assert.Equal(12, f.LabDay.Font.Size)
                  Assert.Equal(New Point(10, 5), f.picSrc2.Location)
+                 Assert.False(f.GroupBox1.Bounds.IntersectsWith(f.GroupBox4.Bounds))  ' 發票號碼 clear of 日期
              End Sub)
     End Sub
 
@@ -115,7 +116,7 @@ Public Class F127Tests
     <Fact>
     Public Sub Delete_asks_and_removes_the_layout()
         TwoLayouts()
-        StandIn.Exec("INSERT INTO UserRights (UserName, ProgramName, RightName) VALUES ('tester', '物料管理', '刪除')")
+        StandIn.Exec("INSERT INTO UserRights (UserName, ProgramName, RightName) VALUES ('tester', '電子發票列印設定', '刪除')")
         Open(Sub(f)
                  Ui.Answer(DialogResult.Yes)
                  Press(f, "bnDelete")
