@@ -13,7 +13,7 @@ Public Class K001_製版管理系統
     Dim AllowPrint As Boolean
     Dim StartFlage As Boolean
     Dim MyID As String
-    Dim AllowEdit As Boolean
+    Dim AllowEdit As Boolean = True
     Dim FConnection As SqlConnection
     Dim MainDateAdapter As New SqlDataAdapter
     Dim DetilAdapter As New SqlDataAdapter
@@ -258,9 +258,9 @@ Public Class K001_製版管理系統
     End Sub
     Sub ReadDetil(ByVal Fid As String)
 
-        Dim strSql = "SELECT D023_DeliveryReturn_Details.*  " _
-                     & " FROM D023_DeliveryReturn_Details " _
-                     & "WHERE DeliveryReturnNo=@Fid"
+        Dim strSql = "SELECT " & DetialTableName & ".*  " _
+                     & " FROM " & DetialTableName & " " _
+                     & "WHERE " & DetialIDFieldName & "=@Fid"
 
         ' Fill appends, so the previous document's rows are cleared first. Without this the grid
         ' would mix two documents.
@@ -278,6 +278,9 @@ Public Class K001_製版管理系統
             DetilAdapter.Fill(DS, "Details")
 
 
+            ' Mono-only: Mono gives the bound rows no cell for the column that RowCount added at load,
+            ' and throws when it paints the last column, so that column goes before the first binding.
+            If DGDetails.DataSource Is Nothing Then DGDetails.Columns.Clear()
             ' Mono-only: Mono's grid clears DataMember when DataSource is set, so DataSource goes first.
             DGDetails.DataSource = DS
             DGDetails.DataMember = "Details"

@@ -92,7 +92,7 @@ Public Class QueryScreenTests
     Public Sub The_plate_screen_opens_on_the_last_bonus_document_with_its_lines_or_on_none()
         StandIn.Exec("DELETE FROM 獎金管理主表; INSERT INTO 獎金管理主表 (單據編號, 建檔者, 建檔日期, 修改者, 修改日期) VALUES " &
                      "(N'PS00000002', N'陳美玲', 20240514, N'林志強', 20240515), (N'PS00000001', N'王小明', 20240401, N'李大華', 20240402)")
-        StandIn.Exec("DELETE FROM D023_DeliveryReturn_Details; INSERT INTO D023_DeliveryReturn_Details (DeliveryReturnNo, LabNo, ProductName) VALUES (N'PS00000002', N'L01', N'貼紙')")
+        StandIn.Exec("DELETE FROM 獎金管理明細; INSERT INTO 獎金管理明細 (單據編號, 項次, 員工姓名) VALUES (N'PS00000002', 1, N'張三'), (N'PS00000001', 1, N'李四')")
         StandIn.Login()
         GarnoNor.My.MyProject.Forms.K001_製版管理系統 = Nothing  'a fresh screen, as F000 shows it once
         Ui.ShowModal(GarnoNor.My.MyProject.Forms.K001_製版管理系統, Sub(f)
@@ -100,7 +100,9 @@ Public Class QueryScreenTests
                                                             Assert.Equal({"PS00000002", "陳美玲", "20240514", "林志強", "20240515"},
                                                                          {k.bnPosition.Text, k.TxtCreateUser.Text, k.txtCreateDate.Text, k.txtModiftUser.Text, k.txtModifyDate.Text})
                                                             Dim line = k.DGDetails.Rows(0).Cells
-                                                            Assert.Equal(New Object() {"PS00000002", "L01", "貼紙"}, {line("DeliveryReturnNo").Value, line("LabNo").Value, line("ProductName").Value})
+                                                            Assert.Equal(New Object() {"PS00000002", 1, "張三"}, {line("單據編號").Value, line("項次").Value, line("員工姓名").Value})
+                                                            Assert.Equal(k.DGDetails.ColumnCount, line.Count)  'a cell for each column: Mono throws painting one without
+                                                            Assert.True(k.bnEdit.Enabled)
                                                         End Sub)
         StandIn.Exec("DELETE FROM 獎金管理主表")
         GarnoNor.My.MyProject.Forms.K001_製版管理系統 = Nothing  'a fresh screen, as F000 shows it once
