@@ -37,7 +37,7 @@ Public Class frmBase
         bnLast.Enabled = FStatus = "0"
         bnAddNew.Enabled = (FStatus = "0") And AllowAddNew
         ' Edit needs a current record. Nothing and "" both count as none.
-        bnEdit.Enabled = FStatus = "0" And MyID <> Nothing
+        bnEdit.Enabled = FStatus = "0" And MyID <> Nothing And AllowEdit
         bnEndEdit.Enabled = FStatus = "1" Or FStatus = "2"
         bnCancelEdit.Enabled = FStatus = "1" Or FStatus = "2"
         bnSearch.Enabled = (FStatus = "0") And SearchTextBox.Text <> ""
@@ -325,9 +325,8 @@ Public Class frmBase
             MyTableStatus = "2"
             ControlsStatus(True)
             AfterEdit()
+            beEdit = True
         End If
-
-        beEdit = True
 
         SetButtons()
 
@@ -395,13 +394,11 @@ Public Class frmBase
             End If
             MyTableStatus = "0"
             IsChangeFlag = False
+            beEdit = False
+            FillData(MyID)
         End If
 
-
-        beEdit = False
-
         SetButtons()
-        FillData(MyID)
 
     End Sub
 
@@ -424,10 +421,13 @@ Public Class frmBase
             ' MyConnection must be assigned and closed before any move button is used. Open throws
             ' on a connection that is already open.
             MyConnection.Open()
-            ' On an empty table MIN returns DBNull, and DBNull.ToString gives "". The check below
-            ' then treats it as no record.
-            mId = mCmd.ExecuteScalar.ToString
-            MyConnection.Close()
+            Try
+                ' On an empty table MIN returns DBNull, and DBNull.ToString gives "". The check
+                ' below then treats it as no record.
+                mId = mCmd.ExecuteScalar.ToString
+            Finally
+                MyConnection.Close()
+            End Try
 
             ' In VB a string compared with Nothing is compared as "", so an empty result leaves
             ' the current record shown.
@@ -466,10 +466,13 @@ Public Class frmBase
             mCmd.Parameters.AddWithValue("@ID", If(MyID, ""))
 
             MyConnection.Open()
-            ' ExecuteScalar returns Nothing when no row matches, so the first record stays in
-            ' place.
-            mId = mCmd.ExecuteScalar
-            MyConnection.Close()
+            Try
+                ' ExecuteScalar returns Nothing when no row matches, so the first record stays in
+                ' place.
+                mId = mCmd.ExecuteScalar
+            Finally
+                MyConnection.Close()
+            End Try
 
             If mId <> Nothing Then
 
@@ -508,8 +511,11 @@ Public Class frmBase
                 mCmd.Parameters.AddWithValue("@ID", MyID)
 
                 MyConnection.Open()
-                mId = mCmd.ExecuteScalar
-                MyConnection.Close()
+                Try
+                    mId = mCmd.ExecuteScalar
+                Finally
+                    MyConnection.Close()
+                End Try
 
                 If mId <> Nothing Then
 
@@ -544,8 +550,11 @@ Public Class frmBase
             mCmd.Connection = MyConnection
 
             MyConnection.Open()
-            mId = mCmd.ExecuteScalar.ToString
-            MyConnection.Close()
+            Try
+                mId = mCmd.ExecuteScalar.ToString
+            Finally
+                MyConnection.Close()
+            End Try
 
             If mId <> Nothing Then
 
@@ -583,8 +592,7 @@ Public Class frmBase
     Private Sub bnSearch_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bnSearch.Click
 
 
-        MyID = SearchTextBox.Text
-        If MyID <> Nothing Then
+        If SearchTextBox.Text <> Nothing Then
             Dim mCmd As SqlClient.SqlCommand
             Dim mSQL = "SELECT TOP 1 " & MyIDFieldName & " FROM " & MyTableName & " WHERE " & MyIDFieldName & " = @ID"
             Dim mId As String
@@ -592,11 +600,14 @@ Public Class frmBase
             mCmd = New SqlClient.SqlCommand
             mCmd.CommandText = mSQL
             mCmd.Connection = MyConnection
-            mCmd.Parameters.AddWithValue("@ID", MyID)
+            mCmd.Parameters.AddWithValue("@ID", SearchTextBox.Text)
 
             MyConnection.Open()
-            mId = mCmd.ExecuteScalar
-            MyConnection.Close()
+            Try
+                mId = mCmd.ExecuteScalar
+            Finally
+                MyConnection.Close()
+            End Try
 
             If mId <> Nothing Then
 
@@ -662,7 +673,7 @@ Public Class frmBase
         bnPrevious.Visible = Not InEditFlag
         bnNext.Visible = Not InEditFlag
         bnLast.Visible = Not InEditFlag
-        SearchTextBox.Visible = Not InEditFlag
+        SearchTextBox.Visible = IsShowFindId And Not InEditFlag
 
 
         BindingNavigatorSeparator1.Visible = Not InEditFlag
