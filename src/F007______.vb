@@ -35,7 +35,7 @@ Public Class F007_分類帳報表
         Dim DateBelow As Date
         Dim SubNoSql, AccIDSql As String
         Label6.Visible = True
-        If AccID = "" Then AccIDSql = "" Else AccIDSql = " AND (AccNo ='" & AccID & "')"
+        If AccID = "" Then AccIDSql = "" Else AccIDSql = " AND (AccNo =@AccNo)"
         If SubNo = "" Then SubNoSql = "" Else SubNoSql = " AND ( SubjectCode ='" & SubNo & "') "
         ItemNo = 0
         Try
@@ -125,7 +125,7 @@ Public Class F007_分類帳報表
                     "From D004_Subpoena_Main,D004_Subpoena_Details Where  " & _
                     " (D004_Subpoena_Main.SubpoenaDate >= " & Format(D1, "yyyyMMdd") & " ) And " & _
                     " (D004_Subpoena_Main.SubpoenaDate <=" & Format(D2, "yyyyMMdd") & " ) " & _
-                            BorrowStr & _
+                            BorrowStr & AccIDSql & _
                             " And (D004_Subpoena_Main.SubpoenaNo=D004_Subpoena_Details.SubpoenaNo)  Order By D004_Subpoena_Details.SubjectCode" & _
                             ",SubpoenaDate,D004_Subpoena_Main.SubpoenaNo,ItemNo,D004_Subpoena_Details.Explain,Borrow"
                     Dim SqlCin As Object = New SqlClient.SqlConnection(PrivomexSourceString)
@@ -135,6 +135,7 @@ Public Class F007_分類帳報表
                         ' This is a prefix match, so sub-accounts under this code are listed too.
                         ' LLender keeps running across them rather than restarting for each one.
                         SqlCom.Parameters.AddWithValue("@SubjectCode", NoNull(SqlMDRea.Item("AccountCode")) & "%")
+                        If AccID <> "" Then SqlCom.Parameters.AddWithValue("@AccNo", AccID)
                         SqlCom.ExecuteNonQuery()
                         Dim SqlReaDR As SqlClient.SqlDataReader = SqlCom.ExecuteReader
                         SubjectCoden = ""
@@ -233,6 +234,8 @@ Public Class F007_分類帳報表
                         Else
                             row3("T餘額") = TotalLender - TotalBorrow
                         End If
+                        ' The total row follows the entries of an account that had any in the range.
+                        If AccCounter Then APJDT.Rows.Add(row3)
                         LBorrow += TotalBorrow
                         LLenderSum += TotalLender
                         System.Windows.Forms.Application.DoEvents()
@@ -244,6 +247,7 @@ Public Class F007_分類帳報表
                         If Not SqlCin Is Nothing Then CType(SqlCin, IDisposable).Dispose()
                     End Try
                 Loop
+                SqlMDIN.Close()
                 If I = 0 Then
                     MsgBox("查無資料。")
                     Exit Sub

@@ -65,11 +65,12 @@ Public Class AccountingReportTests
         Dim report = Run(New F007_分類帳報表, #3/1/2024#, #3/31/2024#, account:="A1")
         Assert.IsType(Of P014_CrystalReport)(report)
         Assert.Equal({"測試公司", CStr(#3/1/2024#) & " ~ " & CStr(#3/31/2024#), "A1"}, {Text(report, "CompanyText"), Text(report, "FindText"), Text(report, "AccNo1")})
-        Assert.Equal({"1101 期初   700", "1101 收現 1000  1700", "1101 退款  50 1650", "1101 付現  600 1050", "1101 利息 50  1100", "1101 付現  60 1040",
-                      "2101 期初   700", "2101 未付  200 900",
-                      "4101 期初   0", "4101 銷貨  1000 1000", "4102 期初   0", "4102 退回 50  50", "5101 期初   0", "5101 進貨 600  600",
-                      "6101 期初   0", "6101 薪資 200  200", "7101 期初   0", "7101 利息  50 50", "7201 期初   0", "7201 利息 20  20",
-                      "8101 期初   0", "8101 稅 40  40"}, Lines(report))
+        'Only the entries of account A1 (V04 is A2's, so 5101 shows nothing); each account's entries end in its total.
+        Assert.Equal({"1101 期初   700", "1101 收現 1000  1700", "1101 退款  50 1650", "1101 利息 50  1700", "1101 付現  60 1640", " 合計 1050 110 940",
+                      "2101 期初   700", "2101 未付  200 900", " 合計 0 200 200",
+                      "4101 期初   0", "4101 銷貨  1000 1000", " 合計 0 1000 1000", "4102 期初   0", "4102 退回 50  50", " 合計 50 0 50",
+                      "6101 期初   0", "6101 薪資 200  200", " 合計 200 0 200", "7101 期初   0", "7101 利息  50 50", " 合計 0 50 50",
+                      "7201 期初   0", "7201 利息 20  20", " 合計 20 0 20", "8101 期初   0", "8101 稅 40  40", " 合計 40 0 40"}, Lines(report))
         Assert.Equal({"V03", "20240301"}, {Column(report, "SubpoenaNo")(1), Column(report, "SubpoenaDate")(1)})
         Assert.Empty(Ui.Texts)
     End Sub
@@ -80,8 +81,8 @@ Public Class AccountingReportTests
         StandIn.Login()
         'V02 (2024/02/29) is the day before: in the opening balance; V03 (2024/03/01) is the first day: listed.
         Dim report = Run(New F007_分類帳報表, #3/1/2024#, #3/1/2024#, "1101-現金")
-        Assert.Equal({"1101 期初   700", "1101 收現 1000  1700", "1101 退款  50 1650"}, Lines(report))
-        'A range with no entries: each account with a balance shows its opening row only; those at zero (1102) none.
+        Assert.Equal({"1101 期初   700", "1101 收現 1000  1700", "1101 退款  50 1650", " 合計 1000 50 950"}, Lines(report))
+        'A range with no entries: each account with a balance shows its opening row only (no total); those at zero (1102) none.
         report = Run(New F007_分類帳報表, #5/1/2024#, #5/31/2024#)
         Assert.Equal({"1101 期初   2039", "2101 期初   900", "4101 期初   1999", "4102 期初   50", "5101 期初   600",
                       "6101 期初   200", "7101 期初   50", "7201 期初   20", "8101 期初   40"}, Lines(report))
