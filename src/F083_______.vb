@@ -249,6 +249,8 @@ Public Class F083_應收帳款查詢
                     Dim dr As System.Data.OleDb.OleDbDataReader = Ocm.ExecuteReader()
 
                     列印銷貨明細表Extracted(D1, d2, CustomerName, workTable, dr, "銷貨")
+                    ' The reader is closed before the next command runs on the same connection.
+                    dr.Close()
                     SQLString = "Select D023_DeliveryReturn_Main.DeliveryReturnNo AS DeliveryNo1, D023_DeliveryReturn_Main.*" & _
                                                      ",D023_DeliveryReturn_Details.* From D023_DeliveryReturn_Main  " & _
                                                      ",D023_DeliveryReturn_Details   Where " & CompanyNoString & "(D023_DeliveryReturn_Main.PayingMonth >= '" & D1 & "' )" & _
@@ -263,7 +265,7 @@ Public Class F083_應收帳款查詢
             End If
             指定報表內容(workTable)
         Catch ex As Exception
-            Me.Cursor = Cursors.WaitCursor
+            Me.Cursor = Cursors.Default
             MsgBox(ex.Message + "/載入資料。")
             Me.Close()
         End Try
