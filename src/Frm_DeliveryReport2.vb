@@ -92,6 +92,9 @@ Public Class Frm_DeliveryReport2
                         R1("Explain") = NoNull(DR1.Item("Explain"))
                         T1.Rows.Add(R1)
                     End While
+                    ' Closing the connection also closes its reader, so neither is held while the
+                    ' viewer is open.
+                    CN1.Close()
 
                     Dim Report As New P013_CrystalReport()
                     CrpT = Report.ReportDefinition.ReportObjects("CompanyText")
@@ -99,8 +102,8 @@ Public Class Frm_DeliveryReport2
                     Report.SetDataSource(T1)
                     CrystalReportViewer1.ReportSource = Report
                     Me.Cursor = Cursors.Default
-                    ' The connection is opened inside Using, and ShowDialog blocks here, so the
-                    ' connection stays open until the viewer is closed.
+                    ' ShowDialog blocks here until the viewer is closed; the connection is already
+                    ' closed, and End Using then disposes it.
                     Me.ShowDialog()
                 End Using
             Else
@@ -193,6 +196,7 @@ Public Class Frm_DeliveryReport2
                         R1("Explain") = NoNull(DR1.Item("Explain"))
                         T1.Rows.Add(R1)
                     End While
+                    CN1.Close()
                     Dim Report As New P015_CrystalReport()
                     CrpT = Report.ReportDefinition.ReportObjects("CompanyText")
                     CrpT.Text = CompanyName1
