@@ -18,7 +18,8 @@ Public Class F007_分類帳報表
     ''' <summary>
     ''' Builds the ledger table for D1 to D2 and hands it to the report form. SubNo is the subject
     ''' code text, which may carry a name after a hyphen; AccID is the account code. The table holds
-    ''' one opening row per subject code, then one row per voucher entry with a running balance.
+    ''' one opening row per subject code, then one row per voucher entry with a running balance,
+    ''' and a total row after each account's entries.
     ''' </summary>
     Public Sub 列印分類帳(ByVal D1 As Date, ByVal D2 As Date, ByVal SubNo As String, ByVal AccID As String)
         Dim TotalBorrow As Double, TotalLender As Double
