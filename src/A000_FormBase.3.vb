@@ -672,14 +672,16 @@ Partial Public Class A000_FormBase
                     drow.Rows(I).EndEdit()
                     drow = Nothing
                 Next
+                ' The lines are accepted only after the commit, so a save rolled back writes them again.
+                DetilAd.AcceptChangesDuringUpdate = False
                 DetilAd.Update(Ds, "Details")
-                Ds.Tables("Details").AcceptChanges()
 
                 ' SaveMain runs after the lines are written and before the header update, inside
                 ' the same transaction, so a derived screen can adjust DtEdit at this point.
                 SaveMain()
                 MainDa.Update(DtEdit)
                 TelverelTran.Commit()
+                Ds.Tables("Details").AcceptChanges()
                 AfterCancelEdit()
                 If beAddNew Then
                     Dim TmpID As String
@@ -750,12 +752,13 @@ Partial Public Class A000_FormBase
                     drow.Rows(I).EndEdit()
                     drow = Nothing
                 Next
+                DetilOledbAd.AcceptChangesDuringUpdate = False
                 DetilOledbAd.Update(Ds, "Details")
-                Ds.Tables("Details").AcceptChanges()
 
                 SaveMain()
                 MainOledbDa.Update(DtEdit)
                 OledbTran.Commit()
+                Ds.Tables("Details").AcceptChanges()
                 AfterCancelEdit()
                 If beAddNew Then
                     Dim TmpID As String

@@ -540,11 +540,12 @@ Public Class F010_產品盤點調整
                             End If
                         End With
                     Next
+                    DetilAd.AcceptChangesDuringUpdate = False  ' the lines are accepted only after the commit, so a save rolled back writes them again
                     DetilAd.Update(Ds, "Details")
-                    Ds.Tables("Details").AcceptChanges()
                     Call SaveMain()
                     MainDa.Update(DtEdit)
                     MyTrans.Commit()
+                    Ds.Tables("Details").AcceptChanges()
                     AfterCancelEdit()
                     If beAddNew Then
                         TempStr = MyID
@@ -603,11 +604,12 @@ Public Class F010_產品盤點調整
                             End If
                         End With
                     Next
+                    DetilOledbAd.AcceptChangesDuringUpdate = False  ' the lines are accepted only after the commit, so a save rolled back writes them again
                     DetilOledbAd.Update(Ds, "Details")
-                    Ds.Tables("Details").AcceptChanges()
                     Call SaveMain()
                     MainOledbDa.Update(DtEdit)
                     MyTrans.Commit()
+                    Ds.Tables("Details").AcceptChanges()
 
                     AfterCancelEdit()
                     If beAddNew Then

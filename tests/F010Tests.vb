@@ -242,6 +242,30 @@ Public Class F010Tests
         Assert.Equal("10,20.5", Stock())
     End Sub
 
+    ''' <summary>The header is refused after the lines were written (a unique index the test puts on Explain, which PJ02 holds as "A"); Save is clicked again with another explanation.</summary>
+    <Fact>
+    Public Sub A_save_retried_after_the_header_was_refused_writes_the_lines_and_the_stock()
+        Data()
+        StandIn.Exec("CREATE UNIQUE INDEX Test_Explain ON D025_ProductInventoryingAdjustment_Main (Explain)")
+        Try
+            Screen(Sub(f)
+                       AddTwoLines(f)
+                       f.txtBOX5.Text = "A"
+                       f.bnSave.PerformClick()
+                       Assert.Equal("1", f.MyTableStatus)
+                       Assert.Equal("10,20.5", Stock())
+                       f.txtBOX5.Text = "月底盤點"
+                       f.bnSave.PerformClick()
+                       Assert.Equal("0", f.MyTableStatus)
+                       Assert.Equal(1, Ui.Texts.Count)
+                   End Sub)
+        Finally
+            StandIn.Exec("DROP INDEX Test_Explain")
+        End Try
+        Assert.Equal(2, StandIn.Rows("SELECT * FROM D025_ProductlInventoryingAdjustment_Details WHERE ProductAdjuctmentNo NOT IN ('PJ02')").Rows.Count)
+        Assert.Equal("7,22", Stock())
+    End Sub
+
     <Fact>
     Public Sub Cancel_answered_No_keeps_the_edit_and_the_lines_are_read_only_while_browsing()
         Data()
