@@ -365,14 +365,16 @@ Partial Public Class F002_銷貨退回管理
                 End With
             Next
 
-            ' The lines are written before the header row.
+            ' The lines are written before the header row, and accepted only after the commit, so a
+            ' save rolled back writes them again.
+            DetilAdapter.AcceptChangesDuringUpdate = False
             DetilAdapter.Update(Ds, "Details")
-            Ds.Tables("Details").AcceptChanges()
 
             SaveMain()
             MainDateAdapter.Update(DtEdit)
 
             Mytrans.Commit()
+            Ds.Tables("Details").AcceptChanges()
 
 
             If beAddnew Then

@@ -275,4 +275,24 @@ Public Class F002Tests
         Assert.Equal(4, StandIn.Rows("SELECT DeliveryReturnNo FROM D023_DeliveryReturn_Main").Rows.Count)
         Assert.Equal(5, StandIn.Rows("SELECT Tsn FROM D023_DeliveryReturn_Details").Rows.Count)
     End Sub
+
+    ''' <summary>The header is refused after the lines were written (a custom invoice amount too large for decimal(18,2)); Save is clicked again with the amount put right.</summary>
+    <Fact>
+    Public Sub A_save_retried_after_the_header_was_refused_writes_the_lines()
+        PutData()
+        Show(Sub(f)
+                 Click(f, "bnAddNew")
+                 Pick(f, f.txtCustomerName, "甲公司")
+                 Pick(f, f.txtDeliveryNo, "SA001")
+                 Pick(f, f.txtInvoiceTypeStr, "自訂發票")
+                 f.txtInvoiceAmount.Text = "100000000000000000"
+                 Click(f, "bnSave")
+                 Assert.Single(Ui.Texts)
+                 f.txtInvoiceAmount.Text = "350"
+                 Click(f, "bnSave")
+                 Assert.Single(Ui.Texts)
+                 Assert.False(f.bnSave.Visible)
+             End Sub)
+        Assert.Equal({"名片", "貼紙"}, StandIn.Rows("SELECT ProductName FROM D023_DeliveryReturn_Details WHERE DeliveryReturnNo = 'RT00000004' ORDER BY ItemNo").Rows.Cast(Of DataRow).Select(Function(r) CStr(r(0))))
+    End Sub
 End Class
