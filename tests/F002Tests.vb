@@ -234,7 +234,7 @@ Public Class F002Tests
              End Sub)
     End Sub
 
-    ''' <summary>計算 on the delivery note's lines (350): each tax type, an empty ratio (a new return's), zero-rated with and without an invoice.</summary>
+    ''' <summary>計算 on the delivery note's lines (350): each tax type, an empty ratio (a new return's), zero-rated with and without an invoice, a custom invoice's amount with the tax included.</summary>
     <Fact>
     Public Sub The_totals_follow_the_tax_type_the_invoice_kind_and_the_ratio()
         PutData()
@@ -255,6 +255,9 @@ Public Class F002Tests
                  Assert.Equal("350 350 0 350 350", Totals("零稅率"))
                  f.txtInvoiceTypeStr.Text = "不開發票"
                  Assert.Equal("350 0 0 0 350", Totals("零稅率"))
+                 f.txtInvoiceTypeStr.Text = "自訂發票"
+                 f.txtInvoiceAmount.Text = "1050"
+                 Assert.Equal("350 1050 50 1050 350", Totals("稅內含"))
                  Assert.Empty(Ui.Texts)
              End Sub)
     End Sub
