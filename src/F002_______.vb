@@ -379,8 +379,10 @@ Partial Public Class F002_銷貨退回管理
 
             If beAddnew Then
                 ' The new number is held in MID while the list reloads, then that record is
-                ' opened.
+                ' opened. As in ToCancel, the add ends first, so the boxes' handlers do not work
+                ' the totals out again from the boxes being read.
                 Dim MID As String = MyId
+                beAddnew = False
                 S001_Load載入清單()
                 OpenMdb(MID)
                 TabControl1.SelectedIndex = 0

@@ -298,4 +298,25 @@ Public Class F002Tests
              End Sub)
         Assert.Equal({"名片", "貼紙"}, StandIn.Rows("SELECT ProductName FROM D023_DeliveryReturn_Details WHERE DeliveryReturnNo = 'RT00000004' ORDER BY ItemNo").Rows.Cast(Of DataRow).Select(Function(r) CStr(r(0))))
     End Sub
+
+    ''' <summary>A custom invoice's amount (1000) is not the lines' sum (350): the saved return shows it, and an edit saved untouched keeps it.</summary>
+    <Fact>
+    Public Sub A_saved_custom_invoice_shows_its_own_amount_and_an_edit_keeps_it()
+        PutData()
+        Show(Sub(f)
+                 Click(f, "bnAddNew")
+                 Pick(f, f.txtCustomerName, "甲公司")
+                 Pick(f, f.txtDeliveryNo, "SA001")
+                 Pick(f, f.txtInvoiceTypeStr, "自訂發票")
+                 f.txtTaxRatio.Text = "5"
+                 Pick(f, f.txtTaxType, "稅外加")
+                 f.txtInvoiceAmount.Text = "1000"
+                 Click(f, "bnSave")
+                 Assert.Equal(1000, Val(f.txtInvoiceAmount.Text))
+                 Click(f, "bnEdit")
+                 Click(f, "bnSave")
+                 Assert.Empty(Ui.Texts)
+             End Sub)
+        Assert.Equal("1000 50 1050", String.Join(" ", StandIn.Rows("SELECT InvoiceAmount, TaxAmount, InvoiceTotalSum FROM D023_DeliveryReturn_Main WHERE DeliveryReturnNo = 'RT00000004'").Rows(0).ItemArray.Select(Function(o) Val(o.ToString))))
+    End Sub
 End Class
