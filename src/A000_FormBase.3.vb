@@ -26,8 +26,8 @@ Partial Public Class A000_FormBase
         bnPosition.ReadOnly = FStatus <> "0"
         bnDelete.Enabled = FStatus = "0" And Not (MyID = Nothing) And AllowEdit
         ' This assignment replaces the one above. Print therefore ends up needing browse state, a
-        ' current record and AllowEdit, and AllowPrint no longer takes part.
-        bnPrint.Enabled = FStatus = "0" And Not (MyID = Nothing) And AllowEdit
+        ' current record, AllowEdit and AllowPrint.
+        bnPrint.Enabled = FStatus = "0" And Not (MyID = Nothing) And AllowEdit And AllowPrint
         bnApplyfor.Enabled = FStatus = "0" And Not (MyID = Nothing) And AllowEdit
         bnApprov.Enabled = FStatus = "0" And Not (MyID = Nothing) And AllowEdit
 

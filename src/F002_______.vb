@@ -299,7 +299,6 @@ Partial Public Class F002_銷貨退回管理
 
         Dim I As Integer
 
-        TelverelConnB.Open()
         ' Validate commits the cell or field being edited so its value reaches the bound tables
         ' before they are written.
         Me.Validate()  '<---按存檔時，先關閉編輯欄位。
@@ -341,6 +340,7 @@ Partial Public Class F002_銷貨退回管理
 
 
         Try
+            TelverelConnB.Open()
 #Region "存檔"
 
             ' A number is taken only for a new record. It has to be set before the lines loop,

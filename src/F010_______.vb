@@ -441,8 +441,11 @@ Public Class F010_產品盤點調整
                 tem.ShowDialog()
 
                 '********************//
-                str = "Update D010_PurchaseManagement_Main SET PurchaseCondition='" & My.Resources.待核准 & "' WHERE PurchaseNo='" & MyID & "'"
-                Call SqlCommandFun(str)
+                str = "Update D025_ProductInventoryingAdjustment_Main SET PurchaseCondition=@State WHERE ProductAdjuctmentNo=@ID"
+                Dim Cmd As Object = If(SqlVerFlag, CObj(New SqlClient.SqlCommand(str, TelverelConn)), New OleDb.OleDbCommand(str, OledbConn))
+                Cmd.Parameters.AddWithValue("@State", My.Resources.待核准)
+                Cmd.Parameters.AddWithValue("@ID", MyID)
+                Cmd.ExecuteNonQuery()
         End Select
 
     End Sub
