@@ -26,8 +26,8 @@ Partial Public Class A000_FormBase
         bnPosition.ReadOnly = FStatus <> "0"
         bnDelete.Enabled = FStatus = "0" And Not (MyID = Nothing) And AllowEdit
         ' This assignment replaces the one above. Print therefore ends up needing browse state, a
-        ' current record and AllowEdit, and AllowPrint no longer takes part.
-        bnPrint.Enabled = FStatus = "0" And Not (MyID = Nothing) And AllowEdit
+        ' current record, AllowEdit and AllowPrint.
+        bnPrint.Enabled = FStatus = "0" And Not (MyID = Nothing) And AllowEdit And AllowPrint
         bnApplyfor.Enabled = FStatus = "0" And Not (MyID = Nothing) And AllowEdit
         bnApprov.Enabled = FStatus = "0" And Not (MyID = Nothing) And AllowEdit
 
@@ -672,14 +672,16 @@ Partial Public Class A000_FormBase
                     drow.Rows(I).EndEdit()
                     drow = Nothing
                 Next
+                ' The lines are accepted only after the commit, so a save rolled back writes them again.
+                DetilAd.AcceptChangesDuringUpdate = False
                 DetilAd.Update(Ds, "Details")
-                Ds.Tables("Details").AcceptChanges()
 
                 ' SaveMain runs after the lines are written and before the header update, inside
                 ' the same transaction, so a derived screen can adjust DtEdit at this point.
                 SaveMain()
                 MainDa.Update(DtEdit)
                 TelverelTran.Commit()
+                Ds.Tables("Details").AcceptChanges()
                 AfterCancelEdit()
                 If beAddNew Then
                     Dim TmpID As String
@@ -750,12 +752,13 @@ Partial Public Class A000_FormBase
                     drow.Rows(I).EndEdit()
                     drow = Nothing
                 Next
+                DetilOledbAd.AcceptChangesDuringUpdate = False
                 DetilOledbAd.Update(Ds, "Details")
-                Ds.Tables("Details").AcceptChanges()
 
                 SaveMain()
                 MainOledbDa.Update(DtEdit)
                 OledbTran.Commit()
+                Ds.Tables("Details").AcceptChanges()
                 AfterCancelEdit()
                 If beAddNew Then
                     Dim TmpID As String

@@ -299,7 +299,6 @@ Partial Public Class F002_銷貨退回管理
 
         Dim I As Integer
 
-        TelverelConnB.Open()
         ' Validate commits the cell or field being edited so its value reaches the bound tables
         ' before they are written.
         Me.Validate()  '<---按存檔時，先關閉編輯欄位。
@@ -341,6 +340,7 @@ Partial Public Class F002_銷貨退回管理
 
 
         Try
+            TelverelConnB.Open()
 #Region "存檔"
 
             ' A number is taken only for a new record. It has to be set before the lines loop,
@@ -365,20 +365,24 @@ Partial Public Class F002_銷貨退回管理
                 End With
             Next
 
-            ' The lines are written before the header row.
+            ' The lines are written before the header row, and accepted only after the commit, so a
+            ' save rolled back writes them again.
+            DetilAdapter.AcceptChangesDuringUpdate = False
             DetilAdapter.Update(Ds, "Details")
-            Ds.Tables("Details").AcceptChanges()
 
             SaveMain()
             MainDateAdapter.Update(DtEdit)
 
             Mytrans.Commit()
+            Ds.Tables("Details").AcceptChanges()
 
 
             If beAddnew Then
                 ' The new number is held in MID while the list reloads, then that record is
-                ' opened.
+                ' opened. As in ToCancel, the add ends first, so the boxes' handlers do not work
+                ' the totals out again from the boxes being read.
                 Dim MID As String = MyId
+                beAddnew = False
                 S001_Load載入清單()
                 OpenMdb(MID)
                 TabControl1.SelectedIndex = 0

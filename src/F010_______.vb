@@ -441,8 +441,11 @@ Public Class F010_產品盤點調整
                 tem.ShowDialog()
 
                 '********************//
-                str = "Update D010_PurchaseManagement_Main SET PurchaseCondition='" & My.Resources.待核准 & "' WHERE PurchaseNo='" & MyID & "'"
-                Call SqlCommandFun(str)
+                str = "Update D025_ProductInventoryingAdjustment_Main SET PurchaseCondition=@State WHERE ProductAdjuctmentNo=@ID"
+                Dim Cmd As Object = If(SqlVerFlag, CObj(New SqlClient.SqlCommand(str, TelverelConn)), New OleDb.OleDbCommand(str, OledbConn))
+                Cmd.Parameters.AddWithValue("@State", My.Resources.待核准)
+                Cmd.Parameters.AddWithValue("@ID", MyID)
+                Cmd.ExecuteNonQuery()
         End Select
 
     End Sub
@@ -540,11 +543,12 @@ Public Class F010_產品盤點調整
                             End If
                         End With
                     Next
+                    DetilAd.AcceptChangesDuringUpdate = False  ' the lines are accepted only after the commit, so a save rolled back writes them again
                     DetilAd.Update(Ds, "Details")
-                    Ds.Tables("Details").AcceptChanges()
                     Call SaveMain()
                     MainDa.Update(DtEdit)
                     MyTrans.Commit()
+                    Ds.Tables("Details").AcceptChanges()
                     AfterCancelEdit()
                     If beAddNew Then
                         TempStr = MyID
@@ -603,11 +607,12 @@ Public Class F010_產品盤點調整
                             End If
                         End With
                     Next
+                    DetilOledbAd.AcceptChangesDuringUpdate = False  ' the lines are accepted only after the commit, so a save rolled back writes them again
                     DetilOledbAd.Update(Ds, "Details")
-                    Ds.Tables("Details").AcceptChanges()
                     Call SaveMain()
                     MainOledbDa.Update(DtEdit)
                     MyTrans.Commit()
+                    Ds.Tables("Details").AcceptChanges()
 
                     AfterCancelEdit()
                     If beAddNew Then

@@ -234,7 +234,7 @@ Public Class F002Tests
              End Sub)
     End Sub
 
-    ''' <summary>計算 on the delivery note's lines (350): each tax type, an empty ratio (a new return's), zero-rated with and without an invoice.</summary>
+    ''' <summary>計算 on the delivery note's lines (350): each tax type, an empty ratio (a new return's), zero-rated with and without an invoice, a custom invoice's amount with the tax included.</summary>
     <Fact>
     Public Sub The_totals_follow_the_tax_type_the_invoice_kind_and_the_ratio()
         PutData()
@@ -255,6 +255,9 @@ Public Class F002Tests
                  Assert.Equal("350 350 0 350 350", Totals("零稅率"))
                  f.txtInvoiceTypeStr.Text = "不開發票"
                  Assert.Equal("350 0 0 0 350", Totals("零稅率"))
+                 f.txtInvoiceTypeStr.Text = "自訂發票"
+                 f.txtInvoiceAmount.Text = "1050"
+                 Assert.Equal("350 1050 50 1050 350", Totals("稅內含"))
                  Assert.Empty(Ui.Texts)
              End Sub)
     End Sub
@@ -274,5 +277,46 @@ Public Class F002Tests
              End Sub)
         Assert.Equal(4, StandIn.Rows("SELECT DeliveryReturnNo FROM D023_DeliveryReturn_Main").Rows.Count)
         Assert.Equal(5, StandIn.Rows("SELECT Tsn FROM D023_DeliveryReturn_Details").Rows.Count)
+    End Sub
+
+    ''' <summary>The header is refused after the lines were written (a custom invoice amount too large for decimal(18,2)); Save is clicked again with the amount put right.</summary>
+    <Fact>
+    Public Sub A_save_retried_after_the_header_was_refused_writes_the_lines()
+        PutData()
+        Show(Sub(f)
+                 Click(f, "bnAddNew")
+                 Pick(f, f.txtCustomerName, "甲公司")
+                 Pick(f, f.txtDeliveryNo, "SA001")
+                 Pick(f, f.txtInvoiceTypeStr, "自訂發票")
+                 f.txtInvoiceAmount.Text = "100000000000000000"
+                 Click(f, "bnSave")
+                 Assert.Single(Ui.Texts)
+                 f.txtInvoiceAmount.Text = "350"
+                 Click(f, "bnSave")
+                 Assert.Single(Ui.Texts)
+                 Assert.False(f.bnSave.Visible)
+             End Sub)
+        Assert.Equal({"名片", "貼紙"}, StandIn.Rows("SELECT ProductName FROM D023_DeliveryReturn_Details WHERE DeliveryReturnNo = 'RT00000004' ORDER BY ItemNo").Rows.Cast(Of DataRow).Select(Function(r) CStr(r(0))))
+    End Sub
+
+    ''' <summary>A custom invoice's amount (1000) is not the lines' sum (350): the saved return shows it, and an edit saved untouched keeps it.</summary>
+    <Fact>
+    Public Sub A_saved_custom_invoice_shows_its_own_amount_and_an_edit_keeps_it()
+        PutData()
+        Show(Sub(f)
+                 Click(f, "bnAddNew")
+                 Pick(f, f.txtCustomerName, "甲公司")
+                 Pick(f, f.txtDeliveryNo, "SA001")
+                 Pick(f, f.txtInvoiceTypeStr, "自訂發票")
+                 f.txtTaxRatio.Text = "5"
+                 Pick(f, f.txtTaxType, "稅外加")
+                 f.txtInvoiceAmount.Text = "1000"
+                 Click(f, "bnSave")
+                 Assert.Equal(1000, Val(f.txtInvoiceAmount.Text))
+                 Click(f, "bnEdit")
+                 Click(f, "bnSave")
+                 Assert.Empty(Ui.Texts)
+             End Sub)
+        Assert.Equal("1000 50 1050", String.Join(" ", StandIn.Rows("SELECT InvoiceAmount, TaxAmount, InvoiceTotalSum FROM D023_DeliveryReturn_Main WHERE DeliveryReturnNo = 'RT00000004'").Rows(0).ItemArray.Select(Function(o) Val(o.ToString))))
     End Sub
 End Class
