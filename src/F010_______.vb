@@ -441,11 +441,8 @@ Public Class F010_產品盤點調整
                 tem.ShowDialog()
 
                 '********************//
-                str = "Update D025_ProductInventoryingAdjustment_Main SET PurchaseCondition=@State WHERE ProductAdjuctmentNo=@ID"
-                Dim Cmd As Object = If(SqlVerFlag, CObj(New SqlClient.SqlCommand(str, TelverelConn)), New OleDb.OleDbCommand(str, OledbConn))
-                Cmd.Parameters.AddWithValue("@State", My.Resources.待核准)
-                Cmd.Parameters.AddWithValue("@ID", MyID)
-                Cmd.ExecuteNonQuery()
+                str = "Update D025_ProductInventoryingAdjustment_Main SET PurchaseCondition='" & My.Resources.待核准 & "' WHERE ProductAdjuctmentNo='" & MyID & "'"
+                Call SqlCommandFun(str)
         End Select
 
     End Sub

@@ -117,13 +117,6 @@ CREATE TABLE D005_ProductManager (
     CONSTRAINT PK_D005_ProductManager PRIMARY KEY (ProductNo)
 );
 
--- D010_PurchaseManagement_Main: purchase orders (F010 sets PurchaseCondition).
-CREATE TABLE D010_PurchaseManagement_Main (
-    PurchaseNo nvarchar(20) NOT NULL,
-    PurchaseCondition nvarchar(20) NULL,
-    CONSTRAINT PK_D010_PurchaseManagement_Main PRIMARY KEY (PurchaseNo)
-);
-
 -- D025: product stock-take adjustments (F010). The detail table name is spelt as in the code.
 CREATE TABLE D025_ProductInventoryingAdjustment_Main (
     ProductAdjuctmentNo nvarchar(20) NOT NULL,
