@@ -197,9 +197,10 @@ Partial Public Class F041_銷項發票管理
             Next
 
             ' Line items are written before the header, and both use the same transaction, so a
-            ' failure in either undoes both.
+            ' failure in either undoes both. The lines stay changed until the commit, so a save made
+            ' again after a failure sends them again.
+            DetilAdapter.AcceptChangesDuringUpdate = False
             DetilAdapter.Update(Ds, "Details")
-            Ds.Tables("Details").AcceptChanges()
             ' This must run before the header Update so the text box values reach the DataTable
             ' row.
             Call SaveMain()
@@ -231,6 +232,7 @@ Partial Public Class F041_銷項發票管理
             End If
 
             tTransCommand.Commit()
+            Ds.Tables("Details").AcceptChanges()
             MyTableStatus = 0
             MaxID = MyId
 
@@ -243,9 +245,11 @@ Partial Public Class F041_銷項發票管理
 
             TabControl1.SelectedIndex = 0
             MsgBox("請重新整理銷貨單。")
+            Return True
 
         Catch ex As Exception
-            tTransCommand.Rollback()
+            ' A committed transaction has no connection any more and nothing to roll back.
+            If tTransCommand.Connection IsNot Nothing Then tTransCommand.Rollback()
             MessageBox.Show(ex.Message, "更新錯誤", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             Ds.EnforceConstraints = True

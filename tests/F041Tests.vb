@@ -273,6 +273,27 @@ Public Class F041Tests
     End Sub
 
     <Fact>
+    Public Sub A_save_refused_at_the_header_when_another_user_changed_it_writes_the_lines_when_saved_again()
+        PutData()
+        Show(Sub(f)
+                 Browse(f)
+                 Open(f, "AB00000010")
+                 Click(f, "bnEdit")
+                 Ui.TypeInto(f.DGDetails, 0, "Quantity", "30")
+                 f.DGDetails.CurrentCell = f.DGDetails.Rows(0).Cells("Explain")
+                 StandIn.Exec("UPDATE D014_SalesInvoice_Main SET Explain = N'另一人' WHERE InvoiceNo = 'AB00000010'")
+                 Click(f, "bnSave")
+                 Assert.True(f.bnSave.Visible)
+                 StandIn.Exec("UPDATE D014_SalesInvoice_Main SET Explain = NULL WHERE InvoiceNo = 'AB00000010'")
+                 Ui.Texts.Clear()
+                 Click(f, "bnSave")
+                 Assert.Equal({"請重新整理銷貨單。"}, Ui.Texts)
+             End Sub)
+        Assert.Equal({"30 300"}, Db("SELECT Quantity, Amount FROM D014_SalesInvoice_Details WHERE InvoiceNo = 'AB00000010'"))
+        Assert.Equal({"300 15 315"}, Db("SELECT SubTotal, TaxAmount, SumTotal FROM D014_SalesInvoice_Main WHERE InvoiceNo = 'AB00000010'"))
+    End Sub
+
+    <Fact>
     Public Sub The_save_checks_each_stop_the_save_with_their_message()
         PutData()
         Show(Sub(f)
