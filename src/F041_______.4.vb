@@ -66,9 +66,9 @@ Partial Public Class F041_銷項發票管理
         ' space. Any other label exits before PrintDate is touched.
         Select Case Label4.Text.Trim
             Case "電子發票", "电子发票"
-                油單式發票列印()
+                If 油單式發票列印() = False Then Exit Sub
             Case "401發票", "401发票", "401 發票"
-                發票401套表列印()
+                If 發票401套表列印() = False Then Exit Sub
             Case Else
                 MsgBox(My.Resources.手開發票不需要列印, MsgBoxStyle.OkOnly)
                 Exit Sub
@@ -82,7 +82,8 @@ Partial Public Class F041_銷項發票管理
         OpenMdb(MyId)
 
     End Sub
-    Sub 油單式發票列印()
+    ''' <summary>False, with the message shown, when the invoice was not shown for printing.</summary>
+    Function 油單式發票列印() As Boolean
         Dim ComNameT As String = "", ComAdd As String = "", ComTaxNo As String = "", ComTel As String = ""
         Dim Conn As Object = Nothing
         Dim rs As Object = Nothing
@@ -96,11 +97,13 @@ Partial Public Class F041_銷項發票管理
             ComAdd = Conn("AddressC").ToString.Trim
             ComTaxNo = Conn("CompanyNo").ToString.Trim
             ComTel = Conn("Tel").ToString.Trim
+            Conn.CLOSE()
+            rs.CLOSE()
         Else
             MsgBox("發票簿無此發票公司資料。")
             Conn.CLOSE()
             rs.CLOSE()
-            Exit Sub
+            Exit Function
         End If
         '*************************************************
 
@@ -144,11 +147,12 @@ Partial Public Class F041_銷項發票管理
             ' closes.
             Me.Cursor = Cursors.Default
             Frm_DeliveryReport2.ShowDialog()
+            Return True
         Catch ex As Exception
             Me.Cursor = Cursors.Default
             MsgBox(ex.Message)
             Ds = Nothing
         End Try
-    End Sub
+    End Function
 
 End Class

@@ -25,7 +25,8 @@ Partial Public Class F041_銷項發票管理
         Exit Sub
 
     End Sub
-    Public Sub 發票401套表列印()
+    ''' <summary>False, with the message shown, when the invoice was not shown for printing.</summary>
+    Public Function 發票401套表列印() As Boolean
         Me.Cursor = Cursors.WaitCursor
         Try
             Dim StrSql As String
@@ -87,12 +88,13 @@ Partial Public Class F041_銷項發票管理
             Frm_DeliveryReport2.ShowDialog()
             Ds = Nothing
             workTable = Nothing
+            Return True
         Catch ex As Exception
             ' The cursor is also reset here, or it would stay busy after an error.
             Me.Cursor = Cursors.Default
             MsgBox(ex.Message)
         End Try
-    End Sub
+    End Function
 
     Private Shared Sub GetWorkTable(ByVal workTable As DataTable)
         With workTable.Columns
