@@ -635,7 +635,7 @@ Partial Class F041_銷項發票管理
         'bnMoveLast
         '
         Me.bnMoveLast.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Image
-        Me.bnMoveLast.Image = My.Resources.Resources.arrow_forward_321
+        Me.bnMoveLast.Image = My.Resources.Resources.arrow_forward_322
         Me.bnMoveLast.Name = "bnMoveLast"
         resources.ApplyResources(Me.bnMoveLast, "bnMoveLast")
         '

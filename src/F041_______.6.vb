@@ -212,6 +212,7 @@ Partial Public Class F041_銷項發票管理
         Str = My.Resources.Resources.明細的欄位所輸入的資料不合法或錯誤 + ": " & vbCrLf & vbCrLf & _
         "第" + e.ColumnIndex.ToString() + My.Resources.Resources.個欄位 + vbCrLf & "第" + _
         (e.RowIndex + 1).ToString + My.Resources.Resources.筆記錄 + vbCrLf & vbCrLf + My.Resources.Resources.系統錯誤訊息 + ":" + vbCrLf + vbCrLf + e.Exception.ToString() + vbCrLf + vbCrLf + My.Resources.Resources.請按Esc鍵來取消明細的編輯或輸入一個正確且合法的資料
+        MsgBox(Str)
     End Sub
     Sub 發票作廢()
         If Me.TxtIinvalid.Text.Trim = "Y" Then
@@ -250,6 +251,7 @@ Partial Public Class F041_銷項發票管理
 
             If Not SqlCommandFun交易(StrSql, Po_Conn, SqlTrans) Then
                 SqlTrans.Rollback()
+                Po_Conn.close()
                 Exit Sub
             End If
 
@@ -257,6 +259,7 @@ Partial Public Class F041_銷項發票管理
 
             If Not SqlCommandFun交易(Str2, Po_Conn, SqlTrans) Then
                 SqlTrans.Rollback()
+                Po_Conn.close()
                 Exit Sub
             End If
 
