@@ -32,12 +32,12 @@ Partial Public Class A000_FormBase
         bnApprov.Enabled = FStatus = "0" And Not (MyID = Nothing) And AllowEdit
 
     End Sub
-    Private Sub F000_FormBase_Leave(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub A000_FormBase_Leave(ByVal sender As Object, ByVal e As System.EventArgs)
 
 
     End Sub
 
-    Private Sub frmBase_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub A000_FormBase_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         ' Status must be "0" before SetButtons below, or the buttons would start in an edit
         ' layout.
@@ -607,10 +607,9 @@ Partial Public Class A000_FormBase
     End Sub
 
     ''' <summary>
-    ''' Wired to bnSave.Click, so this is the Save handler despite its name. The save runs only if
-    ''' BeforeEndEdit allows it.
+    ''' The save runs only if BeforeEndEdit allows it.
     ''' </summary>
-    Private Sub bnCancelEdit_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles bnSave.Click
+    Private Sub bnSave_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles bnSave.Click
         If BeforeEndEdit() Then
             ToSave2()
 

@@ -1,6 +1,6 @@
 Public Class F007_分類帳報表
 
-    Private Sub P007_分類帳報表_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
+    Private Sub F007_分類帳報表_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
         ' The range defaults to the first day of the current month through today.
         DateTimePicker1.Value = Format(Now, "yyyy/MM/") + "01"
         DateTimePicker2.Value = Now

@@ -9,7 +9,7 @@ Public Class F008_損益表
         '在 InitializeComponent() 呼叫之後加入任何初始設定。
     End Sub
 
-    Private Sub P007_分類帳報表_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub F008_損益表_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' The default range runs from the first day of the current year up to now.
         DateTimePicker1.Value = CDate(Format(Now(), "yyyy") + "/01/01")
         DateTimePicker2.Value = Now()

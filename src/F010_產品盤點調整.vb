@@ -3,7 +3,7 @@ Public Class F010_產品盤點調整
     Private Sub F010_產品盤點調整_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Leave
 
     End Sub
-    Private Sub F010_產品盤點調整_Load1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub F010_產品盤點調整_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         StartFlage = True
         '//抬頭文字
         SetTextBox()
@@ -409,7 +409,7 @@ Public Class F010_產品盤點調整
         Return False
 
     End Function
-    Private Sub fmBase_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing
+    Private Sub F010_產品盤點調整_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing
 
         If MyTableStatus <> "0" Then
             If MessageBox.Show(My.Resources.資料尚未儲存仍要離開本作業嗎, My.Resources.資料未儲存, MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2) = Windows.Forms.DialogResult.No Then

@@ -1,7 +1,7 @@
 Imports CrystalDecisions.CrystalReports.Engine
 Public Class F012_獎金查詢
 
-    Private Sub F012_獎金查詢_Load1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub F012_獎金查詢_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Me.Label4.Text = "姓名"
         Me.Label2.Text = "月份"
         Me.Label1.Visible = False

@@ -572,7 +572,7 @@ Public Class frmBase
         End If
 
     End Sub
-    Private Sub fmBase_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
+    Private Sub frmBase_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         ' Prompts only while adding or editing. The default button is No, so pressing Enter keeps
         ' the form open.
         If MyTableStatus <> "0" Then
@@ -710,7 +710,7 @@ Public Class frmBase
 
     End Sub
 
-    Private Sub ToolStripButton1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bnSearchData.Click
+    Private Sub bnSearchData_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bnSearchData.Click
         '查詢資料
         Serach()
 
