@@ -370,7 +370,7 @@ Public Class F010_產品盤點調整
         If DGDetails.Rows(CountIndex).Cells("AfterAdjustmentReserve").Value Is Nothing Then
             Exit Sub
         End If
-        DGDetails.Rows(CountIndex).Cells("Difference").Value = RoundA(Val(CStr(DGDetails.Rows(CountIndex).Cells("AfterAdjustmentReserve").Value.ToString)) - Val(CStr(DGDetails.Rows(CountIndex).Cells("OriginalReserve").Value.ToString)), 2, 0)
+        DGDetails.Rows(CountIndex).Cells("Difference").Value = RoundA(Val(DGDetails.Rows(CountIndex).Cells("AfterAdjustmentReserve").Value.ToString) - Val(DGDetails.Rows(CountIndex).Cells("OriginalReserve").Value.ToString), 2, 0)
 
     End Sub
 
