@@ -140,15 +140,15 @@ Public Class F010_產品盤點調整
             .RowTemplate.Height = 25
 
 
-            Dim colmabc As DataGridViewTextBoxColumn = New DataGridViewTextBoxColumn()
-            With colmabc
+            Dim colID As DataGridViewTextBoxColumn = New DataGridViewTextBoxColumn()
+            With colID
                 .DataPropertyName = "ProductAdjuctmentNo"
                 .HeaderText = "調整單號"
                 .Name = "ProductAdjuctmentNo"
                 .ReadOnly = True
                 .Width = 100
                 .SortMode = DataGridViewColumnSortMode.Programmatic
-                dgListGrid.Columns.Add(colmabc)
+                dgListGrid.Columns.Add(colID)
             End With
 
             Dim col0 As DataGridViewTextBoxColumn = New DataGridViewTextBoxColumn()
