@@ -15,7 +15,7 @@ Public Class F012_獎金查詢
 
     End Sub
 
-    Dim a As Int32
+    Dim ProgressValue As Int32
 
 
     Public Overrides Sub 執行()
@@ -23,26 +23,26 @@ Public Class F012_獎金查詢
         Me.Cursor = Cursors.WaitCursor
         Dim ds As New DataSet
 
-        Dim str23 As String
-        Dim strw1 As String
+        Dim strSQL As String
+        Dim strWhere As String
 
         ' An empty name adds no filter, covering all employees.
         If ComboBox2.Text = "" Then
-            strw1 = ""
+            strWhere = ""
         Else
             ' Single quotes are doubled so a name containing ' stays inside the SQL string
             ' literal.
-            strw1 = " AND (員工姓名='" & Replace(ComboBox2.Text, "'", "''") & "')"
+            strWhere = " AND (員工姓名='" & Replace(ComboBox2.Text, "'", "''") & "')"
         End If
 
-        str23 = ""
+        strSQL = ""
         
         If SqlVerFlag = True Then
             ' 月份 is compared as text, so zero-padded yyyyMM keeps string order equal to month
             ' order (202403 < 202411); both ends are inclusive.
-            str23 = "SELECT 獎金管理明細.項次, 獎金管理明細.員工姓名,獎金管理明細.業績, 獎金管理明細.計價方式,獎金管理明細.比率,獎金管理明細.提撥金額,獎金管理明細.業績獎金,獎金管理明細.備註,獎金管理明細.總序,獎金管理明細.單據編號,獎金管理主表.單據編號, 獎金管理主表.月份,獎金管理主表.FieldEnd, 獎金管理主表.建檔者, 獎金管理主表.建檔日期,獎金管理主表.修改者, 獎金管理主表.修改日期, 獎金管理主表.總序, 獎金管理主表.備註 FROM 獎金管理主表 INNER JOIN 獎金管理明細 ON 獎金管理主表.單據編號=獎金管理明細.單據編號 WHERE (月份 >='" & Format(DateTimePicker1.Value, "yyyyMM") & "' AND 月份 <='" & Format(DateTimePicker2.Value, "yyyyMM") & "' ) " & strw1 & " ORDER BY 員工姓名"
+            strSQL = "SELECT 獎金管理明細.項次, 獎金管理明細.員工姓名,獎金管理明細.業績, 獎金管理明細.計價方式,獎金管理明細.比率,獎金管理明細.提撥金額,獎金管理明細.業績獎金,獎金管理明細.備註,獎金管理明細.總序,獎金管理明細.單據編號,獎金管理主表.單據編號, 獎金管理主表.月份,獎金管理主表.FieldEnd, 獎金管理主表.建檔者, 獎金管理主表.建檔日期,獎金管理主表.修改者, 獎金管理主表.修改日期, 獎金管理主表.總序, 獎金管理主表.備註 FROM 獎金管理主表 INNER JOIN 獎金管理明細 ON 獎金管理主表.單據編號=獎金管理明細.單據編號 WHERE (月份 >='" & Format(DateTimePicker1.Value, "yyyyMM") & "' AND 月份 <='" & Format(DateTimePicker2.Value, "yyyyMM") & "' ) " & strWhere & " ORDER BY 員工姓名"
         Else
-            str23 = "SELECT 獎金管理明細.項次, 獎金管理明細.員工姓名,獎金管理明細.業績, 獎金管理明細.計價方式,獎金管理明細.比率,獎金管理明細.提撥金額,獎金管理明細.業績獎金,獎金管理明細.備註,獎金管理明細.總序,獎金管理明細.單據編號,獎金管理主表.單據編號, 獎金管理主表.月份,獎金管理主表.FieldEnd, 獎金管理主表.建檔者, 獎金管理主表.建檔日期,獎金管理主表.修改者, 獎金管理主表.修改日期, 獎金管理主表.總序, 獎金管理主表.備註 FROM 獎金管理主表,獎金管理明細  WHERE ( 獎金管理主表.單據編號=獎金管理明細.單據編號)  AND  (月份 >='" & Format(DateTimePicker1.Value, "yyyyMM") & "' AND 月份 <='" & Format(DateTimePicker2.Value, "yyyyMM") & "' ) " & strw1 & " ORDER BY 員工姓名"
+            strSQL = "SELECT 獎金管理明細.項次, 獎金管理明細.員工姓名,獎金管理明細.業績, 獎金管理明細.計價方式,獎金管理明細.比率,獎金管理明細.提撥金額,獎金管理明細.業績獎金,獎金管理明細.備註,獎金管理明細.總序,獎金管理明細.單據編號,獎金管理主表.單據編號, 獎金管理主表.月份,獎金管理主表.FieldEnd, 獎金管理主表.建檔者, 獎金管理主表.建檔日期,獎金管理主表.修改者, 獎金管理主表.修改日期, 獎金管理主表.總序, 獎金管理主表.備註 FROM 獎金管理主表,獎金管理明細  WHERE ( 獎金管理主表.單據編號=獎金管理明細.單據編號)  AND  (月份 >='" & Format(DateTimePicker1.Value, "yyyyMM") & "' AND 月份 <='" & Format(DateTimePicker2.Value, "yyyyMM") & "' ) " & strWhere & " ORDER BY 員工姓名"
         End If
 
 
@@ -54,7 +54,7 @@ Public Class F012_獎金查詢
             .Maximum = 100
             .Minimum = 0
         End With
-        Dim Table As DataTable = GetDataTable(str23, ds, "ListEditA")
+        Dim Table As DataTable = GetDataTable(strSQL, ds, "ListEditA")
         Dim objRpt As P017_CrystalReport1
 
         objRpt = New P017_CrystalReport1
@@ -79,12 +79,12 @@ Public Class F012_獎金查詢
 
     Private Sub Timer1_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer1.Tick
         ' Steps by 5 and wraps, 95 -> 100 -> 0, so the bar cycles rather than tracking real
-        ' progress; a keeps its value between runs.
-        a = a + 5
-        If a >= 100 Then
-            a = 0
+        ' progress; ProgressValue keeps its value between runs.
+        ProgressValue = ProgressValue + 5
+        If ProgressValue >= 100 Then
+            ProgressValue = 0
         End If
-        Me.ProgressBar1.Value = a
+        Me.ProgressBar1.Value = ProgressValue
         Application.DoEvents()
     End Sub
 End Class
