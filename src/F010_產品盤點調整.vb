@@ -102,9 +102,7 @@ Public Class F010_產品盤點調整
     Public Overrides Sub SaveMain()
 
         '//建立主檔資料
-        Dim SaveOperater As DataTable
-        SaveOperater = DtEdit
-        With SaveOperater
+        With DtEdit
             .Rows(0).BeginEdit()
 
             .Rows(0).Item("ProductAdjuctmentNo") = Me.txtID.Text
