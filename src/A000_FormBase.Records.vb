@@ -471,14 +471,14 @@ Partial Public Class A000_FormBase
             Try
 
                 Dim I As Integer
-                Dim drow As DataTable
+                Dim dtDetails As DataTable
                 ' Every line row is marked deleted, and the lines are written before the header
                 ' row is removed.
                 For I = 0 To Ds.Tables("Details").Rows.Count - 1
-                    drow = Ds.Tables("Details")
-                    drow.Rows(I).EndEdit()
-                    drow.Rows(I).Delete()
-                    drow = Nothing
+                    dtDetails = Ds.Tables("Details")
+                    dtDetails.Rows(I).EndEdit()
+                    dtDetails.Rows(I).Delete()
+                    dtDetails = Nothing
                 Next
 
                 DetilAd.Update(Ds, "Details")
@@ -544,12 +544,12 @@ Partial Public Class A000_FormBase
             Try
 
                 Dim I As Integer
-                Dim drow As DataTable
+                Dim dtDetails As DataTable
                 For I = 0 To Ds.Tables("Details").Rows.Count - 1
-                    drow = Ds.Tables("Details")
-                    drow.Rows(I).EndEdit()
-                    drow.Rows(I).Delete()
-                    drow = Nothing
+                    dtDetails = Ds.Tables("Details")
+                    dtDetails.Rows(I).EndEdit()
+                    dtDetails.Rows(I).Delete()
+                    dtDetails = Nothing
                 Next
 
                 DetilOledbAd.Update(Ds, "Details")
@@ -660,16 +660,16 @@ Partial Public Class A000_FormBase
                     MyID = txtID.Text
                 End If
                 Dim I As Integer
-                Dim drow As DataTable
+                Dim dtDetails As DataTable
                 ' Lines are renumbered from 1 in their current row order and tied to the header
                 ' ID. For example, three rows numbered 2, 5 and 7 are saved as 1, 2 and 3.
                 For I = 0 To Ds.Tables("Details").Rows.Count - 1
-                    drow = Ds.Tables("Details")
-                    drow.Rows(I).BeginEdit()
-                    drow.Rows(I)("項次") = I + 1
-                    drow.Rows(I)(DetialIDFieldName) = MyID
-                    drow.Rows(I).EndEdit()
-                    drow = Nothing
+                    dtDetails = Ds.Tables("Details")
+                    dtDetails.Rows(I).BeginEdit()
+                    dtDetails.Rows(I)("項次") = I + 1
+                    dtDetails.Rows(I)(DetialIDFieldName) = MyID
+                    dtDetails.Rows(I).EndEdit()
+                    dtDetails = Nothing
                 Next
                 ' The lines are accepted only after the commit, so a save rolled back writes them again.
                 DetilAd.AcceptChangesDuringUpdate = False
@@ -741,15 +741,15 @@ Partial Public Class A000_FormBase
                     MyID = txtID.Text
                 End If
                 Dim I As Integer
-                Dim drow As DataTable
+                Dim dtDetails As DataTable
 
                 For I = 0 To Ds.Tables("Details").Rows.Count - 1
-                    drow = Ds.Tables("Details")
-                    drow.Rows(I).BeginEdit()
-                    drow.Rows(I)("項次") = I + 1
-                    drow.Rows(I)(DetialIDFieldName) = MyID
-                    drow.Rows(I).EndEdit()
-                    drow = Nothing
+                    dtDetails = Ds.Tables("Details")
+                    dtDetails.Rows(I).BeginEdit()
+                    dtDetails.Rows(I)("項次") = I + 1
+                    dtDetails.Rows(I)(DetialIDFieldName) = MyID
+                    dtDetails.Rows(I).EndEdit()
+                    dtDetails = Nothing
                 Next
                 DetilOledbAd.AcceptChangesDuringUpdate = False
                 DetilOledbAd.Update(Ds, "Details")
