@@ -206,21 +206,21 @@ Public Class F008_損益表
         ' Net operating cost is debits minus credits, e.g. 600 - 20 = 580.
         Dim 當期營業毛損 As Decimal = Decimal.Subtract(Amount5, Borrow)
 
-        ' PerCent holds the gross profit amount, not a ratio: net revenue minus net cost, e.g. 950
-        ' - 580 = 370, shown as 370 / 950 * 100 = 38.95 on the report.
-        Dim PerCent As Decimal = Decimal.Subtract(營業收入淨額, 當期營業毛損)
+        ' Gross profit is net revenue minus net cost, e.g. 950 - 580 = 370, shown as
+        ' 370 / 950 * 100 = 38.95 on the report.
+        Dim 營業毛利 As Decimal = Decimal.Subtract(營業收入淨額, 當期營業毛損)
         NewItem = 本期捐益表.NewRow
         Dim CategoryRow2 As DataRow = 本期捐益表.NewRow
         add_i += 1
         NewItem("ItemNo") = add_i
         NewItem("Title") = "02 營業成本"
         NewItem("Title2") = "營業毛利"
-        NewItem("TotalAmount2") = PerCent
+        NewItem("TotalAmount2") = 營業毛利
         ' Gross profit and the revenue and expense detail rows divide by Person銷貨收入, while the
         ' subtotal rows below divide by 營業收入淨額. Every division is guarded because Decimal.Divide
         ' throws DivideByZeroException on a zero divisor.
         If Person銷貨收入 <> 0 Then
-            NewItem("Per_Cent") = RoundA(Convert.ToDouble(Decimal.Multiply(Decimal.Divide(PerCent, Person銷貨收入), 100)), 2, 1)
+            NewItem("Per_Cent") = RoundA(Convert.ToDouble(Decimal.Multiply(Decimal.Divide(營業毛利, Person銷貨收入), 100)), 2, 1)
         End If
         本期捐益表.Rows.Add(NewItem)
 
@@ -315,7 +315,7 @@ Public Class F008_損益表
         Dim 營業純益 As Decimal = Decimal.Subtract(Decimal.Subtract(營業收入淨額, 當期營業毛損), 當期營業費用)
         NewItem("Title3") = "營業純益"
         NewItem("TotalAmount3") = 營業純益
-        If PerCent <> 0 And 營業收入淨額 <> 0 Then
+        If 營業毛利 <> 0 And 營業收入淨額 <> 0 Then
             NewItem("Per_Cent") = RoundA(Convert.ToDouble(Decimal.Multiply(Decimal.Divide(營業純益, 營業收入淨額), 100)), 2, 1)
         End If
 
