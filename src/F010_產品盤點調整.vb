@@ -277,7 +277,7 @@ Public Class F010_產品盤點調整
         '讀取明細
         Dim filter As String = ""
 
-        Dim toDate As String = Format(DateTimePicker1.Value, "yyyyMMdd")
+        Dim fromDate As String = Format(DateTimePicker1.Value, "yyyyMMdd")
         Dim theToDate As String = Format(DateTimePicker2.Value, "yyyyMMdd")
         If Me.ComboBox4.Text = "" Then
             filter = ""
@@ -292,7 +292,7 @@ Public Class F010_產品盤點調整
                 Order = " ORDER BY Explain"
         End Select
         ListSqlSTR = "select D025_ProductInventoryingAdjustment_Main.* from D025_ProductInventoryingAdjustment_Main" & _
-                     " WHERE  (CreateDate>=" & toDate & _
+                     " WHERE  (CreateDate>=" & fromDate & _
                      " AND CreateDate <=" & theToDate & ") " & filter & Order
 
         S001_Load載入清單(ListSqlSTR)
