@@ -154,7 +154,7 @@ Partial Public Class F041_銷項發票管理
         Return True
     End Function
 
-    Private Sub TextBox4_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TxtIinvalid.TextChanged
+    Private Sub TxtIinvalid_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TxtIinvalid.TextChanged
         If sender.text.trim = "Y" Then
             sender.BackColor = Color.FromArgb(255, 255, 0, 0)
         Else
@@ -279,7 +279,7 @@ Partial Public Class F041_銷項發票管理
     Private Sub ToolStripButton1_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton1.Click
         Call 發票作廢()
     End Sub
-    Private Sub Button1_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ButNewInvoiceNo.Click
+    Private Sub ButNewInvoiceNo_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ButNewInvoiceNo.Click
         txtID.Text = 取得新發票號碼(txtInvoiceAccount.Text.Trim)
     End Sub
     ''' <summary>

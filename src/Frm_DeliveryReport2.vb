@@ -1,7 +1,7 @@
 Imports System.Data.SqlClient
 Imports Tem = CrystalDecisions.CrystalReports.Engine
 Public Class Frm_DeliveryReport2
-    Private Sub Form4_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub Frm_DeliveryReport2_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
     End Sub
 
