@@ -291,9 +291,9 @@ Partial Public Class F041_銷項發票管理
         Dim StrSql As String
 
         StrSql = "Select NowNo, StartNo,EndNo  From D030_InvoiceBook Where (D030_InvoiceBook.InvoiceBookMonth ='" & Replace(Tf, "'", "''") & "')"
-        Dim Trans As Object = Nothing
+        Dim Conn As Object = Nothing
         Dim mdr As Object = Nothing
-        mdr = SA000_設定連線(StrSql, Trans)
+        mdr = SA000_設定連線(StrSql, Conn)
         TmpStr = ""
         TmpStr2 = ""
         TmpStr3 = ""
@@ -342,7 +342,7 @@ Partial Public Class F041_銷項發票管理
             End If
         End If
         mdr.close()
-        Trans.close()
+        Conn.close()
         Return TmpStr3
     End Function
     Sub 銷貨單呼叫()

@@ -85,24 +85,24 @@ Partial Public Class F041_銷項發票管理
     ''' <summary>False, with the message shown, when the invoice was not shown for printing.</summary>
     Function 油單式發票列印() As Boolean
         Dim ComNameT As String = "", ComAdd As String = "", ComTaxNo As String = "", ComTel As String = ""
+        Dim Reader As Object = Nothing
         Dim Conn As Object = Nothing
-        Dim rs As Object = Nothing
         '讀取資料庫公司行號資料表取得本公司資料
         Dim strsql As Object = "SELECT TOP 1 T1.*  FROM D030_InvoiceBook AS T0  " _
                                 & ",CompanyAccount AS T1  WHERE  (T0.InvoiceAccount=T1.CompanyNo) AND ( t0.InvoiceBookMonth='" _
                                 & Replace(txtInvoiceAccount.Text.Trim, "'", "''") & "')"
-        Conn = SA000_設定連線(strsql, rs)
-        If Conn.READ Then
-            ComNameT = Conn("CompanyName").ToString.Trim
-            ComAdd = Conn("AddressC").ToString.Trim
-            ComTaxNo = Conn("CompanyNo").ToString.Trim
-            ComTel = Conn("Tel").ToString.Trim
+        Reader = SA000_設定連線(strsql, Conn)
+        If Reader.READ Then
+            ComNameT = Reader("CompanyName").ToString.Trim
+            ComAdd = Reader("AddressC").ToString.Trim
+            ComTaxNo = Reader("CompanyNo").ToString.Trim
+            ComTel = Reader("Tel").ToString.Trim
+            Reader.CLOSE()
             Conn.CLOSE()
-            rs.CLOSE()
         Else
             MsgBox("發票簿無此發票公司資料。")
+            Reader.CLOSE()
             Conn.CLOSE()
-            rs.CLOSE()
             Exit Function
         End If
         '*************************************************

@@ -8,14 +8,14 @@ Partial Public Class F041_銷項發票管理
         ' Stored positions are multiplied by this before they reach the report, e.g. an I_Left of
         ' 10 becomes 380.
         Dim ratio As Single = 38 '放大尺寸比例
-        Dim tmp As Object = Nothing
+        Dim Conn As Object = Nothing
         Dim sSQL401 As String
         sSQL401 = " SELECT     D033_InvoicePrintSet_Main.*, D033_InvoicePrintSet_Details.* " & _
                    "FROM  D033_InvoicePrintSet_Main INNER JOIN  " & _
                    "D033_InvoicePrintSet_Details ON D033_InvoicePrintSet_Main.InvoicePrintSettNo = D033_InvoicePrintSet_Details.InvoicePrintSettNo"
-        ' tmp is filled by this call and closed after the reader, so it must stay open for the
+        ' Conn is filled by this call and closed after the reader, so it must stay open for the
         ' whole loop.
-        Dim o401 As Object = 資料庫操作.SA000_設定連線(sSQL401, tmp)
+        Dim o401 As Object = 資料庫操作.SA000_設定連線(sSQL401, Conn)
         Dim obj As CrystalDecisions.CrystalReports.Engine.FieldObject
         Dim obj_F As CrystalDecisions.CrystalReports.Engine.TextObject
         ' Every joined row is applied in read order, so when two rows share an ItemName the last
@@ -146,9 +146,9 @@ Partial Public Class F041_銷項發票管理
             obj_New = oRpt.ReportDefinition.Sections("Section5")
             obj_New.Height = Val(o401("BlowHeight")) * ratio
         End While
-        ' The reader is closed before tmp.
+        ' The reader is closed before Conn.
         o401.close()
-        tmp.close()
+        Conn.close()
         ' The caller gets the query text back, not a success flag.
         Return sSQL401
     End Function
