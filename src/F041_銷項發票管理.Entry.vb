@@ -9,13 +9,13 @@ Partial Public Class F041_銷項發票管理
         If DGDetails.Rows.Count = 0 Then
             Exit Sub
         End If
-        Dim XX As Decimal
-        XX = 0
+        Dim SubTotal As Decimal
+        SubTotal = 0
         For I% = 0 To DGDetails.Rows.Count - 1
             ' Val gives 0 for empty or non-numeric cells, so blank lines add nothing.
-            XX = CDec(XX) + Val(NoNull(DGDetails.Rows(I).Cells("Amount").Value))
+            SubTotal = SubTotal + Val(NoNull(DGDetails.Rows(I).Cells("Amount").Value))
         Next
-        TxtSubTotal.Text = XX
+        TxtSubTotal.Text = SubTotal
 
         Select Case TxtTaxType.Text
             ' Both traditional and simplified spellings of zero-rated and exempt are matched. Any
@@ -30,7 +30,7 @@ Partial Public Class F041_銷項發票管理
         End Select
 
         ' The grand total is the subtotal plus the tax as read back from its label.
-        TxtSumTotal.Text = CDec(XX) + Val(TxtTaxAmount.Text)
+        TxtSumTotal.Text = SubTotal + Val(TxtTaxAmount.Text)
     End Sub
 
 
@@ -107,7 +107,7 @@ Partial Public Class F041_銷項發票管理
 
         ' Any key hides the combo. Enter on Unit moves the selection to UnitPrice.
         ComboBox5.Visible = False
-        If e.KeyCode = 13 Then
+        If e.KeyCode = Keys.Enter Then
             Select Case DGDetails.Columns(DGDetails.CurrentCell.ColumnIndex).Name
                 Case "Unit"
 
