@@ -91,7 +91,7 @@ Partial Public Class F041_銷項發票管理
     Public Function ToSave2() As Boolean
 
         Dim MaxID As String
-        Dim TempString, MySoorceDoc As String
+        Dim MySoorceDoc As String
 
         Dim tTransCommand
 
@@ -144,7 +144,6 @@ Partial Public Class F041_銷項發票管理
             .DeleteCommand.Transaction = tTransCommand
         End With
         Try
-            TempString = ""
             If beAddnew Then
                 Dim tSql As String
                 If SqlVerFlag Then
@@ -178,7 +177,6 @@ Partial Public Class F041_銷項發票管理
 
                 MyId = txtID.Text
             End If
-            TempString = ""
 
             Dim cntRecord As Integer = New Integer
             Dim tDtRecord As DataTable
