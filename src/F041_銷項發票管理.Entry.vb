@@ -137,7 +137,7 @@ Partial Public Class F041_銷項發票管理
     End Sub
 
 
-    Private Sub Button1_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
+    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
         S001_Load載入清單()
     End Sub
 

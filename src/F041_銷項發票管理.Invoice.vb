@@ -276,7 +276,7 @@ Partial Public Class F041_銷項發票管理
         ' and the zeroed totals.
         Call OpenMdb(TempID)
     End Sub
-    Private Sub ToolStripButton1_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton1.Click
+    Private Sub ToolStripButton1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton1.Click
         Call 發票作廢()
     End Sub
     Private Sub ButNewInvoiceNo_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ButNewInvoiceNo.Click
