@@ -286,11 +286,11 @@ Partial Public Class F041_銷項發票管理
     ''' Returns "" when the book month is missing or the book is used up. Otherwise it returns the
     ''' next number.
     ''' </summary>
-    Function 取得新發票號碼(ByVal Tf As String) As String
+    Function 取得新發票號碼(ByVal BookMonth As String) As String
         Dim TmpStr, TmpStr2, TmpStr3 As String
         Dim StrSql As String
 
-        StrSql = "Select NowNo, StartNo,EndNo  From D030_InvoiceBook Where (D030_InvoiceBook.InvoiceBookMonth ='" & Replace(Tf, "'", "''") & "')"
+        StrSql = "Select NowNo, StartNo,EndNo  From D030_InvoiceBook Where (D030_InvoiceBook.InvoiceBookMonth ='" & Replace(BookMonth, "'", "''") & "')"
         Dim Conn As Object = Nothing
         Dim mdr As Object = Nothing
         mdr = SA000_設定連線(StrSql, Conn)
