@@ -154,7 +154,7 @@ Partial Public Class F041_銷項發票管理
         Return True
     End Function
 
-    Private Sub TextBox4_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TxtIinvalid.TextChanged
+    Private Sub TxtIinvalid_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TxtIinvalid.TextChanged
         If sender.text.trim = "Y" Then
             sender.BackColor = Color.FromArgb(255, 255, 0, 0)
         Else
@@ -276,24 +276,24 @@ Partial Public Class F041_銷項發票管理
         ' and the zeroed totals.
         Call OpenMdb(TempID)
     End Sub
-    Private Sub ToolStripButton1_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton1.Click
+    Private Sub ToolStripButton1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton1.Click
         Call 發票作廢()
     End Sub
-    Private Sub Button1_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ButNewInvoiceNo.Click
+    Private Sub ButNewInvoiceNo_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ButNewInvoiceNo.Click
         txtID.Text = 取得新發票號碼(txtInvoiceAccount.Text.Trim)
     End Sub
     ''' <summary>
     ''' Returns "" when the book month is missing or the book is used up. Otherwise it returns the
     ''' next number.
     ''' </summary>
-    Function 取得新發票號碼(ByVal Tf As String) As String
+    Function 取得新發票號碼(ByVal BookMonth As String) As String
         Dim TmpStr, TmpStr2, TmpStr3 As String
         Dim StrSql As String
 
-        StrSql = "Select NowNo, StartNo,EndNo  From D030_InvoiceBook Where (D030_InvoiceBook.InvoiceBookMonth ='" & Replace(Tf, "'", "''") & "')"
-        Dim Trans As Object = Nothing
+        StrSql = "Select NowNo, StartNo,EndNo  From D030_InvoiceBook Where (D030_InvoiceBook.InvoiceBookMonth ='" & Replace(BookMonth, "'", "''") & "')"
+        Dim Conn As Object = Nothing
         Dim mdr As Object = Nothing
-        mdr = SA000_設定連線(StrSql, Trans)
+        mdr = SA000_設定連線(StrSql, Conn)
         TmpStr = ""
         TmpStr2 = ""
         TmpStr3 = ""
@@ -342,7 +342,7 @@ Partial Public Class F041_銷項發票管理
             End If
         End If
         mdr.close()
-        Trans.close()
+        Conn.close()
         Return TmpStr3
     End Function
     Sub 銷貨單呼叫()
