@@ -188,13 +188,13 @@ Partial Public Class F011A_獎金管理
 
     End Function
 
-    Private Sub txtOrderNumber_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtExplain.KeyDown, txtPayMonth.KeyDown, txtID.KeyDown
+    Private Sub txtID_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtExplain.KeyDown, txtPayMonth.KeyDown, txtID.KeyDown
         If e.KeyCode = Keys.Enter Then
             NexttBox.Focus()
         End If
     End Sub
 
-    Private Sub txtApplyWay_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtExplain.KeyPress, txtPayMonth.KeyPress, txtID.KeyPress
+    Private Sub txtID_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtExplain.KeyPress, txtPayMonth.KeyPress, txtID.KeyPress
         If (beEdit = False And beAddnew = False) Then
             ' The typed character is replaced, so text cannot be entered unless the form is adding
             ' or editing.
@@ -204,7 +204,7 @@ Partial Public Class F011A_獎金管理
         End If
     End Sub
 
-    Private Sub txtApplyWay_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtExplain.LostFocus, txtPayMonth.LostFocus, txtID.LostFocus
+    Private Sub txtID_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtExplain.LostFocus, txtPayMonth.LostFocus, txtID.LostFocus
         sender.backcolor = Color.White
     End Sub
 
@@ -351,7 +351,7 @@ Partial Public Class F011A_獎金管理
         End Select
     End Sub
 
-    Private Sub txtCustomerName_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles txtExplain.MouseMove, txtPayMonth.MouseMove, txtID.MouseMove
+    Private Sub txtID_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles txtExplain.MouseMove, txtPayMonth.MouseMove, txtID.MouseMove
         Application.DoEvents()
     End Sub
 
