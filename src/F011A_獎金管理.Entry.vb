@@ -49,7 +49,6 @@ Partial Public Class F011A_獎金管理
         Dim ErrStr As String = ""
         Dim Msg1, Msg2 As String
         Dim iError As Integer
-        Dim Res As Boolean
         Dim PC As TListProductID
         Try
             Msg1 = ""
@@ -97,8 +96,7 @@ Partial Public Class F011A_獎金管理
             If Msg2 <> "" Then
                 Msg2 = "請留意以下提示資訊! " & vbCrLf & Msg2
             End If
-            Res = PC(Msg1, Msg2)
-            Return Res
+            Return PC(Msg1, Msg2)
         Catch ex As Exception
             MsgBox(ex.Message)
             Return False
@@ -212,13 +210,13 @@ Partial Public Class F011A_獎金管理
         If (beEdit = False And beAddnew = False) Then
             Exit Sub
         End If
-        Dim iColCount As Integer = DGDetails.Rows.Count
+        Dim iRowCount As Integer = DGDetails.Rows.Count
         '設定每行的預設值: 包含非繫結欄位及繫結欄位. 
         With e.Row
 
             ' The item number is the current row count, padded to two digits. For example, a count
             ' of 3 gives "03", and 100 wraps to "00".
-            .Cells("項次").Value = Strings.Right("00" & iColCount, 2)
+            .Cells("項次").Value = Strings.Right("00" & iRowCount, 2)
         End With
     End Sub
 
@@ -441,10 +439,10 @@ Partial Public Class F011A_獎金管理
                     rs = Nothing
                 End Using
             Else
-                Dim s1 As New System.Data.OleDb.OleDbConnectionStringBuilder
-                s1.Provider = "Microsoft.Jet.OLEDB.4.0"
-                s1.DataSource = PrivomexSourceString
-                Using OneC As New OleDb.OleDbConnection(s1.ConnectionString)
+                Dim builder As New System.Data.OleDb.OleDbConnectionStringBuilder
+                builder.Provider = "Microsoft.Jet.OLEDB.4.0"
+                builder.DataSource = PrivomexSourceString
+                Using OneC As New OleDb.OleDbConnection(builder.ConnectionString)
                     OneC.Open()
                     Dim MyCm As New OleDb.OleDbCommand(SelStr, OneC)
                     Dim rs As OleDb.OleDbDataReader
@@ -538,7 +536,7 @@ Partial Public Class F011A_獎金管理
     Private Sub txtPayMonth_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtPayMonth.DoubleClick
         If beEdit = False And beAddnew = False Then Exit Sub
         If txtPayMonth.Text.Trim <> "" Then
-            If MsgBox("您確定要將新的月份" + Format(Now, "yyyyMM") + " 取代目前 " + txtPayMonth.Text.ToString + "?", MsgBoxStyle.YesNo) = MsgBoxResult.No Then Exit Sub
+            If MsgBox("您確定要將新的月份" + Format(Now, "yyyyMM") + " 取代目前 " + txtPayMonth.Text + "?", MsgBoxStyle.YesNo) = MsgBoxResult.No Then Exit Sub
         End If
         txtPayMonth.Text = Format(Now, "yyyyMM")
     End Sub

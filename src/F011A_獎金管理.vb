@@ -184,15 +184,15 @@ EndSub:
         End Try
 
 
-        Dim JJ As String
+        Dim SavedID As String
 
         ' The id is captured before the flags are cleared so the saved record can be reloaded by
         ' it.
-        JJ = MyId
+        SavedID = MyId
         If beAddnew Then
             beAddnew = False
             beEdit = False
-            OpenMdb(JJ)
+            OpenMdb(SavedID)
         End If
 
 
@@ -201,7 +201,7 @@ EndSub:
         beEdit = False
 
         ContrlButtonStyls(False)
-        OpenMdb(JJ)
+        OpenMdb(SavedID)
 
 
     End Function
