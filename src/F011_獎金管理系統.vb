@@ -47,7 +47,7 @@ Public Class F011_獎金管理系統
 
     Public Overrides Function 重新整理() As Boolean
 
-        Dim WhereSql, OrderSql, Str As String
+        Dim WhereSql, OrderSql As String
 
         If StartFlage = False Then      '未載入完成則離開
             Return Nothing
@@ -61,13 +61,11 @@ Public Class F011_獎金管理系統
             If FieldName = "" Then
                 WhereSql = ""
             Else
-                WhereSql = "WHERE " & FieldName & "='" & Replace(ComboBox5.Text.ToString, "'", "''") & "'"
+                WhereSql = "WHERE " & FieldName & "='" & Replace(ComboBox5.Text, "'", "''") & "'"
             End If
         End If
 
-        Str = Me.ComboBox1.Text.ToString
-
-        Select Case Str
+        Select Case Me.ComboBox1.Text
             Case "單據編號", ""
                 OrderSql = " ORDER BY 單據編號"
             Case "月份", "月份"
@@ -103,7 +101,7 @@ Public Class F011_獎金管理系統
     End Sub
 
     Public Overrides Sub SaveMain()
-        Me.txtInvoiceType.Text = M001_StarModule.發票狀況ToInt(txtInvoiceTypeStr.Text.ToString)
+        Me.txtInvoiceType.Text = M001_StarModule.發票狀況ToInt(txtInvoiceTypeStr.Text)
 
         With Me.DtEdit
             .Rows(0).BeginEdit()
@@ -427,7 +425,6 @@ Public Class F011_獎金管理系統
 
     Public Overrides Function BeforeEndEdit() As Boolean
 
-        Dim IntResult As Integer
         If Me.txtBOX1.Text = "" Then
             MsgBox("月份必須輸入")
             Return False
@@ -444,8 +441,7 @@ Public Class F011_獎金管理系統
         End If
 
 
-        IntResult = (Me.DGDetails.RowCount - 1)
-        If IntResult = 0 Then
+        If Me.DGDetails.RowCount - 1 = 0 Then
             MsgBox("明細並未輸入。")
             Return False
         End If
@@ -491,10 +487,10 @@ Public Class F011_獎金管理系統
                     reader = Nothing
                 End Using
             Else
-                Dim OleConn As New OleDbConnectionStringBuilder
-                OleConn.Provider = "Microsoft.Jet.OLEDB.4.0"
-                OleConn.DataSource = PrivomexSourceString
-                Using Conn As New OleDb.OleDbConnection(OleConn.ConnectionString)
+                Dim builder As New OleDbConnectionStringBuilder
+                builder.Provider = "Microsoft.Jet.OLEDB.4.0"
+                builder.DataSource = PrivomexSourceString
+                Using Conn As New OleDb.OleDbConnection(builder.ConnectionString)
                     Conn.Open()
                     Dim cmd As New OleDb.OleDbCommand(StrSql, Conn)
                     Dim reader As OleDbDataReader = cmd.ExecuteReader
@@ -530,13 +526,13 @@ Public Class F011_獎金管理系統
         SQL = "SELECT 獎金管理明細.項次, 獎金管理明細.員工姓名,獎金管理明細.業績, 獎金管理明細.計價方式,獎金管理明細.比率,獎金管理明細.提撥金額,獎金管理明細.業績獎金,獎金管理明細.備註,獎金管理明細.總序,獎金管理明細.單據編號,獎金管理主表.單據編號, 獎金管理主表.月份,獎金管理主表.FieldEnd, 獎金管理主表.建檔者, 獎金管理主表.建檔日期,獎金管理主表.修改者, 獎金管理主表.修改日期, 獎金管理主表.總序, 獎金管理主表.備註 " & _
               "FROM PrintWorks.dbo.獎金管理主表 獎金管理主表 INNER JOIN PrintWorks.dbo.獎金管理明細 獎金管理明細 ON 獎金管理主表.單據編號=獎金管理明細.單據編號 WHERE 獎金管理主表.單據編號 ='" & Replace(MyID, "'", "''") & "'"
         Dt = GetDataTable(SQL, Ds, "ListEdit")
-        Dim Frm As New P011_CrystalReport1
+        Dim rptDoc As New P011_CrystalReport1
         Dim objRepTitle As CrystalDecisions.CrystalReports.Engine.TextObject
-        objRepTitle = Frm.ReportDefinition.ReportObjects("CompanyText")
+        objRepTitle = rptDoc.ReportDefinition.ReportObjects("CompanyText")
         objRepTitle.Text = M001_StarModule.CompanyName1
 
-        Frm.SetDataSource(Dt)
-        Frm_DeliveryReport2.CrystalReportViewer1.ReportSource = Frm
+        rptDoc.SetDataSource(Dt)
+        Frm_DeliveryReport2.CrystalReportViewer1.ReportSource = rptDoc
         Me.Cursor = System.Windows.Forms.Cursors.Default
         Frm_DeliveryReport2.ShowDialog()
 
