@@ -407,7 +407,7 @@ Partial Public Class F002_銷貨退回管理
 
         ' The invoice state is typed as text in txtInvoiceTypeStr and stored as the integer from
         ' 發票狀況ToInt.
-        txtInvoiceType.Text = CStr(發票狀況ToInt(txtInvoiceTypeStr.Text.ToString))
+        txtInvoiceType.Text = CStr(發票狀況ToInt(txtInvoiceTypeStr.Text))
 
         With DtEdit
 
