@@ -131,17 +131,17 @@ Public Class K001_製版管理系統
 #End Region
     Function 重新整理() As Boolean
 
-        Dim TempWhy As String
-        ' Holds the list query text. With StartFlage still False it returns False and ListSqlSTR
+        Dim WhereSql As String
+        ' With StartFlage still False it returns False and ListSqlSTR
         ' stays unchanged, so Load must set StartFlage first.
-        Dim SortWhy As String
+        Dim OrderSql As String
 
 
         If StartFlage = False Then Exit Function
 
-        TempWhy = ""
-        SortWhy = ""
-        ListSqlSTR = "select 獎金規則主表.* from 獎金規則主表   " & TempWhy & SortWhy
+        WhereSql = ""
+        OrderSql = ""
+        ListSqlSTR = "select 獎金規則主表.* from 獎金規則主表   " & WhereSql & OrderSql
 
         Return True
 
@@ -151,7 +151,7 @@ Public Class K001_製版管理系統
         Dim MyMaxID As String
         ' MAX picks the largest ID in the field's sort order, so with text IDs "newest" means
         ' highest in string order.
-        Dim strSql As Object = "SELECT TOP 1 MAX(" & MyIDFieldName & ") AS ID FROM " & MyTableName
+        Dim strSql As String = "SELECT TOP 1 MAX(" & MyIDFieldName & ") AS ID FROM " & MyTableName
         If SqlVerFlag Then
 
             Dim cmd As New SqlCommand
