@@ -1,6 +1,6 @@
 Public Class TListProductID
     Dim FProductID As String
-    Dim strProductID As Boolean
+    Dim SaveChosen As Boolean
 
     ''' <summary>
     ''' Every read opens the dialog again, so any value stored through Set is replaced by the new
@@ -75,13 +75,13 @@ Public Class TListProductID
             .Visible = False
         End With
         If F.ShowDialog() = Windows.Forms.DialogResult.OK Then
-            strProductID = True
+            SaveChosen = True
         Else
-            strProductID = False
+            SaveChosen = False
         End If
         F.Dispose()
 
-        Return strProductID
+        Return SaveChosen
 
     End Function
 End Class
