@@ -2,7 +2,7 @@ Imports GarnoNor
 Imports CrystalDecisions.CrystalReports.Engine
 
 ''' <summary>
-''' The query dialogs of issue 6 (A001_DialogFrmBase): the journal (008), the ledger (009), the
+''' The query dialogs on A001_DialogFrmBase: the journal (008), the ledger (009), the
 ''' income statement (011) and the bonus report (013), each shown as F000 shows it, filled, and OK
 ''' pressed; then what the report viewer was given.
 ''' </summary>

@@ -1,7 +1,7 @@
 Imports GarnoNor
 
 ''' <summary>
-''' The existing modules' own calls through the stand-in, as the screens use them (issue 2), and
+''' The existing modules' own calls through the stand-in, as the screens use them, and
 ''' the pure rules they hold.
 ''' </summary>
 Public Class DataAccessTests

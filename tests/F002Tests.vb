@@ -1,7 +1,7 @@
 Imports System.Reflection
 Imports GarnoNor
 
-''' <summary>The sales-return screen F002 (code 002, issue 7) on the stand-in, as F000 shows it.</summary>
+''' <summary>The sales-return screen F002 (code 002) on the stand-in, as F000 shows it.</summary>
 Public Class F002Tests
     Private Shared ReadOnly Today As String = Format(Now, "yyyyMMdd")
 

@@ -2,8 +2,8 @@ Imports System.Reflection
 Imports GarnoNor
 
 ''' <summary>
-''' The stock-take adjustment screen (code 010) on A000_FormBase (issue 5): its jobs, then the
-''' base's rules they rest on.
+''' The stock-take adjustment screen (code 010) on A000_FormBase: what it does, then the
+''' base's rules it rests on.
 ''' </summary>
 Public Class F010Tests
     Private ReadOnly Month As String = Format(Now, "yyyyMM")
@@ -60,7 +60,7 @@ Public Class F010Tests
     End Function
 
     <Fact>
-    Public Sub Job1_open_lists_the_sheets_of_the_month_and_shows_the_last_with_its_lines()
+    Public Sub Open_lists_the_sheets_of_the_month_and_shows_the_last_with_its_lines()
         Data()
         Screen(Sub(f)
                    Assert.Equal({"PJ01", "PJ02"}, Listed(f))
@@ -72,7 +72,7 @@ Public Class F010Tests
     End Sub
 
     <Fact>
-    Public Sub Job1_each_sheet_shows_its_explanation_and_a_new_sheet_starts_empty()
+    Public Sub Each_sheet_shows_its_explanation_and_a_new_sheet_starts_empty()
         Data()
         Screen(Sub(f)
                    Assert.Equal("A", f.txtBOX5.Text)
@@ -84,7 +84,7 @@ Public Class F010Tests
     End Sub
 
     <Fact>
-    Public Sub Job2_the_list_follows_the_dates_the_sort_the_filter_and_the_query_button()
+    Public Sub The_list_follows_the_dates_the_sort_the_filter_and_the_query_button()
         Data()
         Screen(Sub(f)
                    f.bnList.PerformClick()
@@ -103,7 +103,7 @@ Public Class F010Tests
     End Sub
 
     <Fact>
-    Public Sub Job3_a_listed_sheet_opens_on_double_click_and_the_toolbar_moves_between_sheets()
+    Public Sub A_listed_sheet_opens_on_double_click_and_the_toolbar_moves_between_sheets()
         Data()
         Screen(Sub(f)
                    f.bnList.PerformClick()
@@ -125,7 +125,7 @@ Public Class F010Tests
     End Sub
 
     <Fact>
-    Public Sub Job4_add_two_counted_products_and_save_one_new_sheet_and_the_stock()
+    Public Sub Add_two_counted_products_and_save_one_new_sheet_and_the_stock()
         Data()
         Screen(Sub(f)
                    AddTwoLines(f)
@@ -150,7 +150,7 @@ Public Class F010Tests
     End Sub
 
     <Fact>
-    Public Sub Job4_choosing_the_name_order_reloads_the_product_list_in_it()
+    Public Sub Choosing_the_name_order_reloads_the_product_list_in_it()
         Data()
         Screen(Sub(f)
                    f.BindingNavigator1.Items("bnAddNew").PerformClick()
@@ -161,7 +161,7 @@ Public Class F010Tests
 
     ''' <summary>Cancel is clicked with a line's cell still being typed in.</summary>
     <Fact>
-    Public Sub Job4_cancelling_an_add_asks_when_lines_were_entered_and_leaves_everything_as_it_was()
+    Public Sub Cancelling_an_add_asks_when_lines_were_entered_and_leaves_everything_as_it_was()
         Data()
         Screen(Sub(f)
                    AddTwoLines(f)
@@ -182,7 +182,7 @@ Public Class F010Tests
     End Sub
 
     <Fact>
-    Public Sub Job5_edit_delete_and_print_are_refused_and_exit_asks_and_closes()
+    Public Sub Edit_delete_and_print_are_refused_and_exit_asks_and_closes()
         Data()
         Dim closed As Boolean
         Screen(Sub(f)
@@ -202,7 +202,7 @@ Public Class F010Tests
     End Sub
 
     <Fact>
-    Public Sub Job5_closing_with_unsaved_changes_asks_first_and_No_keeps_the_screen()
+    Public Sub Closing_with_unsaved_changes_asks_first_and_No_keeps_the_screen()
         Data()
         Screen(Sub(f)
                    f.BindingNavigator1.Items("bnAddNew").PerformClick()
@@ -214,7 +214,7 @@ Public Class F010Tests
     End Sub
 
     <Fact>
-    Public Sub Job6_the_list_pane_shows_and_hides()
+    Public Sub The_list_pane_shows_and_hides()
         Data()
         Screen(Sub(f)
                    Assert.True(f.SplitContainer1.Panel1Collapsed)

@@ -4,7 +4,7 @@ Imports GarnoNor
 Imports CrystalDecisions.CrystalReports.Engine
 
 ''' <summary>
-''' The bonus screen (issue 8, code 012): its jobs through the form as F000 shows it, then the
+''' The bonus screen (code 012): what it does through the form as F000 shows it, then the
 ''' bonus lookup and the save check.
 ''' </summary>
 Public Class F011ATests

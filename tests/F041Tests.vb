@@ -2,7 +2,7 @@ Imports System.Reflection
 Imports GarnoNor
 Imports CrystalDecisions.CrystalReports.Engine
 
-''' <summary>The sales-invoice screen F041 (code 016, issue 10) and its print-offset dialog F081, on the stand-in, as F000 shows them.</summary>
+''' <summary>The sales-invoice screen F041 (code 016) and its print-offset dialog F081, on the stand-in, as F000 shows them.</summary>
 Public Class F041Tests
     Private Shared ReadOnly R As Type = GetType(GarnoNor.My.Resources.Resources)
 
@@ -115,7 +115,7 @@ Public Class F041Tests
     End Function
 
     <Fact>
-    Public Sub Job1_opening_lists_the_range_shows_the_last_invoice_then_starts_a_new_one_from_the_delivery_note()
+    Public Sub Opening_lists_the_range_shows_the_last_invoice_then_starts_a_new_one_from_the_delivery_note()
         PutData()
         Show(Sub(f)
                  Assert.Equal({"AB00000009", "AB00000010", "CD00000001"}, f.dgListGrid.Rows.Cast(Of DataGridViewRow)().Select(Function(r) CStr(r.Cells("InvoiceNo").Value)))
@@ -150,7 +150,7 @@ Public Class F041Tests
     End Sub
 
     <Fact>
-    Public Sub Job2_the_button_beside_the_number_takes_the_next_number_of_the_book()
+    Public Sub The_button_beside_the_number_takes_the_next_number_of_the_book()
         PutData()
         StandIn.Exec("INSERT INTO D030_InvoiceBook (InvoiceBookMonth, StartNo, EndNo, NowNo) VALUES ('B4', 'GH00000001', 'GH00009999', 'GH00000999')")
         Show(Sub(f)
@@ -167,7 +167,7 @@ Public Class F041Tests
     End Sub
 
     <Fact>
-    Public Sub Job3_lines_pick_unit_and_type_work_out_amount_and_totals_and_delete_from_the_menu()
+    Public Sub Lines_pick_unit_and_type_work_out_amount_and_totals_and_delete_from_the_menu()
         PutData("SA0001")
         Show(Sub(f)
                  f.DGDetails.CurrentCell = f.DGDetails.Rows(0).Cells("Unit")
@@ -254,7 +254,7 @@ Public Class F041Tests
     End Sub
 
     <Fact>
-    Public Sub Job4_a_good_invoice_advances_the_book_and_writes_lines_header_and_the_delivery_note()
+    Public Sub A_good_invoice_advances_the_book_and_writes_lines_header_and_the_delivery_note()
         PutData("SA0001")
         Show(Sub(f)
                  f.txtInvoiceAccount.Text = "B1"
@@ -324,7 +324,7 @@ Public Class F041Tests
     End Sub
 
     <Fact>
-    Public Sub Job5_prints_by_the_kind_of_book_asks_before_printing_again_and_stamps_the_date()
+    Public Sub Prints_by_the_kind_of_book_asks_before_printing_again_and_stamps_the_date()
         PutData()
         Show(Sub(f)
                  Browse(f)
@@ -356,7 +356,7 @@ Public Class F041Tests
     End Sub
 
     <Fact>
-    Public Sub Job6_voiding_asks_twice_zeroes_the_invoice_and_refuses_a_void_invoice()
+    Public Sub Voiding_asks_twice_zeroes_the_invoice_and_refuses_a_void_invoice()
         PutData()
         Show(Sub(f)
                  Browse(f)
@@ -383,7 +383,7 @@ Public Class F041Tests
     End Sub
 
     <Fact>
-    Public Sub Job7_edit_cancel_delete_move_open_list_and_exit()
+    Public Sub Edit_cancel_delete_move_open_list_and_exit()
         PutData()
         Show(Sub(f)
                  Browse(f)
@@ -423,7 +423,7 @@ Public Class F041Tests
     End Sub
 
     <Fact>
-    Public Sub Job8_the_offset_dialog_shows_the_stored_offsets_ok_stores_and_cancel_does_not_and_the_print_set_screen_opens()
+    Public Sub The_offset_dialog_shows_the_stored_offsets_ok_stores_and_cancel_does_not_and_the_print_set_screen_opens()
         PutData()
         Show(Sub(f)
                  Dim shown As String() = Nothing

@@ -2,7 +2,7 @@ Imports System.Drawing
 Imports GarnoNor
 
 ''' <summary>
-''' F127_電子發票列印設定, the e-invoice print layouts (issue 9), shown as the program shows it: a new
+''' F127_電子發票列印設定, the e-invoice print layouts, shown as the program shows it: a new
 ''' form with ShowDialog.
 ''' </summary>
 Public Class F127Tests

@@ -1,6 +1,6 @@
 Imports GarnoNor
 
-''' <summary>The message screens, new message (004) and message history (005), shown as F000 shows them (issue 11).</summary>
+''' <summary>The message screens, new message (004) and message history (005), shown as F000 shows them.</summary>
 Public Class MessageScreenTests
     Private Shared Function Items(list As Object) As String()
         Return CType(list.Items, IList).Cast(Of Object).Select(Function(o) CStr(o)).ToArray()

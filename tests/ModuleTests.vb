@@ -1,4 +1,4 @@
-''' <summary>The shared members of M001_StarModule (issue 4), on the stand-in as F000 joins it.</summary>
+''' <summary>The shared members of M001_StarModule, on the stand-in as F000 joins it.</summary>
 Public Class ModuleTests
 
     <Fact>

@@ -3,7 +3,7 @@ Imports CrystalDecisions.CrystalReports.Engine
 
 ''' <summary>
 ''' The receivables report (083), the SMS report (107) and the plate screen (300), shown as F000
-''' shows them (issue 11).
+''' shows them.
 ''' </summary>
 Public Class QueryScreenTests
     Private Shared Sub Receivables()

@@ -2,7 +2,7 @@ Imports GarnoNor
 Imports CrystalDecisions.CrystalReports.Engine
 
 ''' <summary>
-''' The report viewer's prints (issue 3), called on the viewer's default instance as the program
+''' The report viewer's prints, called on the viewer's default instance as the program
 ''' calls them: what the viewer was given when it opened.
 ''' </summary>
 Public Class ReportTests

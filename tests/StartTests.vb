@@ -1,4 +1,4 @@
-''' <summary>The program's start (issue 2): the argument, the connection and the dispatch.</summary>
+''' <summary>The program's start: the argument, the connection and the dispatch.</summary>
 Public Class StartTests
     <Fact>
     Public Sub A_code_opens_its_screen_and_closing_it_ends_the_program()
