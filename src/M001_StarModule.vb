@@ -268,7 +268,7 @@ Module M001_StarModule
         Return 參數查詢("SELECT EL17A2 FROM EL17A WHERE 部門 = " & 參數(0), Department)
     End Function
 
-    'F006_日記帳報表, F007_分類帳報表, F008_損益表 (issue 6)
+    'F006_日記帳報表, F007_分類帳報表, F008_損益表
     ''' <summary>
     ''' The year of the first voucher dated up to the end of Year, the year the books start from;
     ''' 0 when there is none (F007 then sums the opening balances from 1999/01/01).
