@@ -1,5 +1,5 @@
 -- LabPrint.sql: schema of catalog LabPrint, which the program reaches only through three-part names
--- (LabPrint.dbo.D004_Subpoena_Main / _Details in Frm_DeliveryReport2: 列印會計傳票, 列印日記帳).
+-- (LabPrint.dbo.D004_Subpoena_Main / _Details in Frm_DeliveryReport2: 列印傳票, 列印日記帳).
 -- Plain T-SQL: tables and primary keys only, no data, views, procedures, indexes or foreign keys.
 -- The same two tables also exist in Printworks (F007 reads them there); the columns are the same.
 

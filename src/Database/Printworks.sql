@@ -98,8 +98,8 @@ CREATE TABLE D004_Subpoena_Details (
 
 -- ===== Production and stock =====
 
--- D002_LabelWorkMain: label work orders (F011A restores NotDeliveredQuantity; F041's 取得料號訂單號 reads
--- the part and order numbers of a print job for an invoice line's remark).
+-- D002_LabelWorkMain: label work orders (F041's 取得料號訂單號 reads the part and order numbers of a print
+-- job for an invoice line's remark).
 CREATE TABLE D002_LabelWorkMain (
     LabNo nvarchar(20) NOT NULL,
     NotDeliveredQuantity decimal(18,2) NULL,
@@ -108,7 +108,7 @@ CREATE TABLE D002_LabelWorkMain (
     CONSTRAINT PK_D002_LabelWorkMain PRIMARY KEY (LabNo)
 );
 
--- D005_ProductManager: products and their stock (F010, F011A, Get產品庫存餘額).
+-- D005_ProductManager: products and their stock (F010, Get產品庫存餘額).
 CREATE TABLE D005_ProductManager (
     ProductNo nvarchar(20) NOT NULL,
     ProductName nvarchar(100) NULL,
