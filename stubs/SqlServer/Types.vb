@@ -167,18 +167,18 @@ Namespace SqlServerStandin
             If FixedKey Then
                 Dim o2 As New OutBuf()
                 If K = Kind.Dtm Then
-                    WriteValue2(o2, If(v, New Date(1900, 1, 1)))
+                    WriteNullable(o2, If(v, New Date(1900, 1, 1)))
                 Else
-                    WriteValue2(o2, If(v, 0L))
+                    WriteNullable(o2, If(v, 0L))
                 End If
                 Dim b = o2.Ms.ToArray()
                 o.Ms.Write(b, 1, b.Length - 1)   ' the value without its length byte
                 Return
             End If
-            WriteValue2(o, v)
+            WriteNullable(o, v)
         End Sub
 
-        Private Sub WriteValue2(o As OutBuf, v As Object)
+        Private Sub WriteNullable(o As OutBuf, v As Object)
             Select Case K
                 Case Kind.NVarChar
                     If v Is Nothing Then o.U16(&HFFFF) : Return
@@ -199,9 +199,8 @@ Namespace SqlServerStandin
                     o.I32(If(v Is Nothing, 0, CInt(v)))
                 Case Kind.IntN
                     If v Is Nothing Then o.U8(0) : Return
-                    Dim l = CLng(v)
                     o.U8(Size)
-                    Dim b = BitConverter.GetBytes(l)
+                    Dim b = BitConverter.GetBytes(CLng(v))
                     o.Ms.Write(b, 0, Size)
                 Case Kind.Bit
                     If v Is Nothing Then o.U8(0) : Return
@@ -312,19 +311,18 @@ Namespace SqlServerStandin
                     Dim n = b.I32()
                     Return If(n < 0, CObj(DBNull.Value), b.Bytes(n))
                 Case &H30, &H34, &H38, &H7F, &H32, &H3E, &H3B, &H3D ' fixed-length types
-                    Dim size = FixedSize(t)
-                    Return Decode(t, b.Bytes(size), 0, 0)
+                    Return Decode(t, b.Bytes(FixedSize(t)), 0)
                 Case &H26, &H68, &H6D, &H6F, &H6E, &H24 ' INTN, BITN, FLTN, DATETIMN, MONEYN, GUID
                     b.U8()
                     Dim n = b.U8()
                     If n = 0 Then Return DBNull.Value
-                    Return Decode(t, b.Bytes(n), 0, 0)
+                    Return Decode(t, b.Bytes(n), 0)
                 Case &H6A, &H6C ' DECIMALN, NUMERICN
                     b.U8() : b.U8()
                     Dim scale = b.U8()
                     Dim n = b.U8()
                     If n = 0 Then Return DBNull.Value
-                    Return Decode(t, b.Bytes(n), scale, 0)
+                    Return Decode(t, b.Bytes(n), scale)
                 Case &H28 ' DATEN
                     Dim n = b.U8()
                     If n = 0 Then Return DBNull.Value
@@ -344,7 +342,7 @@ Namespace SqlServerStandin
             End Select
         End Function
 
-        Private Function Decode(t As Integer, r As Byte(), scale As Integer, unused As Integer) As Object
+        Private Function Decode(t As Integer, r As Byte(), scale As Integer) As Object
             Dim inv = CultureInfo.InvariantCulture
             Select Case t
                 Case &H26, &H30, &H34, &H38, &H7F
