@@ -4,8 +4,8 @@ Imports CrystalDecisions.CrystalReports.Engine
 ''' Test helper: what the report viewer (Frm_DeliveryReport2) was given when a print opened it.
 ''' </summary>
 Public Module Viewer
-    ''' <summary>Runs the step; closes the viewer once it is shown and gives the report it held (Nothing when it did not open).</summary>
-    Public Function Capture(step1 As Action) As ReportDocument
+    ''' <summary>Runs the print; closes the viewer once it is shown and gives the report it held (Nothing when it did not open).</summary>
+    Public Function Capture(print As Action) As ReportDocument
         Dim seen As ReportDocument = Nothing
         Using t As New Timer With {.Interval = 50}
             AddHandler t.Tick, Sub()
@@ -13,7 +13,7 @@ Public Module Viewer
                                    If v IsNot Nothing AndAlso v.Visible Then seen = v.CrystalReportViewer1.ReportSource : v.Close()
                                End Sub
             t.Start()
-            step1()
+            print()
         End Using
         Return seen
     End Function
