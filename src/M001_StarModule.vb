@@ -208,7 +208,7 @@ Module M001_StarModule
     ''' rounded as a half.
     ''' </summary>
     Public Function RoundA(ByVal Value As Double, ByVal Digits As Integer, ByVal Mode As Integer) As Double
-        Return CDbl(Math.Round(CDec(Value), Digits, CType(Mode, MidpointRounding)))
+        Return Math.Round(CDec(Value), Digits, CType(Mode, MidpointRounding))
     End Function
 
     ''' <summary>
