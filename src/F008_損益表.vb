@@ -123,7 +123,7 @@ Public Class F008_損益表
         ProgressBar1.Maximum = 取得總筆數()
         ProgressBar1.Visible = True
         Dim SubCode As String = Me.ComboBox1.Text
-        Dim day_00 As SqlClient.SqlDataReader
+        Dim SubjectReader As SqlClient.SqlDataReader
         Dim strSQL As String
         Dim i As Integer
         If SubCode = "" Then
@@ -149,11 +149,11 @@ Public Class F008_損益表
                 MyCn.Open()
                 Dim od As New SqlClient.SqlCommand(strSQL, MyCn)
                 od.ExecuteNonQuery()
-                day_00 = od.ExecuteReader
-                Do While day_00.Read
+                SubjectReader = od.ExecuteReader
+                Do While SubjectReader.Read
                     i += 1
                     ProgressBar1.Value = i : System.Windows.Forms.Application.DoEvents()
-                    SumValue = 取得科目借貸加總("借", NoNull(day_00.Item("AccountCode")), ToDataD1, ToDataD2)
+                    SumValue = 取得科目借貸加總("借", NoNull(SubjectReader.Item("AccountCode")), ToDataD1, ToDataD2)
                     Amount5 = Decimal.Add(Amount5, SumValue)
 
 
@@ -165,8 +165,8 @@ Public Class F008_損益表
                         add_i += 1
                         NewItem("ItemNo") = add_i
                         NewItem("Title") = "02 營業成本"
-                        NewItem("AccountNo") = NoNull(day_00.Item("AccountCode"))
-                        NewItem("AccountTitel") = NoNull(day_00.Item("AccountTitle"))
+                        NewItem("AccountNo") = NoNull(SubjectReader.Item("AccountCode"))
+                        NewItem("AccountTitel") = NoNull(SubjectReader.Item("AccountTitle"))
                         NewItem("Amount1") = SumValue
                         本期捐益表.Rows.Add(NewItem)
                     End If
@@ -181,11 +181,11 @@ Public Class F008_損益表
                 MyCn.Open()
                 Dim od As New SqlClient.SqlCommand(strSQL, MyCn)
                 od.ExecuteNonQuery()
-                day_00 = od.ExecuteReader
-                Do While day_00.Read
+                SubjectReader = od.ExecuteReader
+                Do While SubjectReader.Read
                     i += 1
                     ProgressBar1.Value = i : System.Windows.Forms.Application.DoEvents()
-                    SumValue = 取得科目借貸加總("貸", NoNull(day_00.Item("AccountCode")), ToDataD1, ToDataD2)
+                    SumValue = 取得科目借貸加總("貸", NoNull(SubjectReader.Item("AccountCode")), ToDataD1, ToDataD2)
                     Borrow = Decimal.Add(Borrow, SumValue)
                     If SumValue <> 0 Then
                         NewItem = 本期捐益表.NewRow
@@ -193,8 +193,8 @@ Public Class F008_損益表
                         add_i += 1
                         NewItem("ItemNo") = add_i
                         NewItem("Title") = "02 營業成本"
-                        NewItem("AccountNo") = NoNull(day_00.Item("AccountCode"))
-                        NewItem("AccountTitel") = "  : " + NoNull(day_00.Item("AccountTitle"))
+                        NewItem("AccountNo") = NoNull(SubjectReader.Item("AccountCode"))
+                        NewItem("AccountTitel") = "  : " + NoNull(SubjectReader.Item("AccountTitle"))
                         NewItem("Amount2") = SumValue
                         本期捐益表.Rows.Add(NewItem)
                     End If
@@ -234,11 +234,11 @@ Public Class F008_損益表
                 MyCn.Open()
                 Dim od As New SqlClient.SqlCommand(strSQL, MyCn)
                 od.ExecuteNonQuery()
-                day_00 = od.ExecuteReader
-                Do While day_00.Read
+                SubjectReader = od.ExecuteReader
+                Do While SubjectReader.Read
                     i += 1
                     ProgressBar1.Value = i : System.Windows.Forms.Application.DoEvents()
-                    SumValue = 取得科目借貸加總("借", NoNull(day_00.Item("AccountCode")), ToDataD1, ToDataD2)
+                    SumValue = 取得科目借貸加總("借", NoNull(SubjectReader.Item("AccountCode")), ToDataD1, ToDataD2)
                     Amount5 = Decimal.Add(Amount5, SumValue)
 
                     If SumValue <> 0 Then
@@ -247,8 +247,8 @@ Public Class F008_損益表
                         add_i += 1
                         NewItem("ItemNo") = add_i
                         NewItem("Title") = "03 營業費用"
-                        NewItem("AccountNo") = NoNull(day_00.Item("AccountCode"))
-                        NewItem("AccountTitel") = NoNull(day_00.Item("AccountTitle"))
+                        NewItem("AccountNo") = NoNull(SubjectReader.Item("AccountCode"))
+                        NewItem("AccountTitel") = NoNull(SubjectReader.Item("AccountTitle"))
                         NewItem("Amount1") = SumValue
                         If Person銷貨收入 <> 0 Then
                             NewItem("Per_Cent") = RoundA(Convert.ToDouble(Decimal.Multiply(Decimal.Divide(SumValue, Person銷貨收入), 100)), 2, 1)
@@ -267,11 +267,11 @@ Public Class F008_損益表
                 MyCn.Open()
                 Dim od As New SqlClient.SqlCommand(strSQL, MyCn)
                 od.ExecuteNonQuery()
-                day_00 = od.ExecuteReader
-                Do While day_00.Read
+                SubjectReader = od.ExecuteReader
+                Do While SubjectReader.Read
                     i += 1
                     ProgressBar1.Value = i : System.Windows.Forms.Application.DoEvents()
-                    SumValue = 取得科目借貸加總("貸", NoNull(day_00.Item("AccountCode")), ToDataD1, ToDataD2)
+                    SumValue = 取得科目借貸加總("貸", NoNull(SubjectReader.Item("AccountCode")), ToDataD1, ToDataD2)
                     Borrow = Decimal.Add(Borrow, SumValue)
                     If SumValue <> 0 Then
                         NewItem = 本期捐益表.NewRow
@@ -279,8 +279,8 @@ Public Class F008_損益表
                         add_i += 1
                         NewItem("ItemNo") = add_i
                         NewItem("Title") = "03 營業費用"
-                        NewItem("AccountNo") = NoNull(day_00.Item("AccountCode"))
-                        NewItem("AccountTitel") = NoNull(day_00.Item("AccountTitle"))
+                        NewItem("AccountNo") = NoNull(SubjectReader.Item("AccountCode"))
+                        NewItem("AccountTitel") = NoNull(SubjectReader.Item("AccountTitle"))
                         NewItem("Amount2") = SumValue
                         If Person銷貨收入 <> 0 Then
                             NewItem("Per_Cent") = RoundA(Convert.ToDouble(Decimal.Multiply(Decimal.Divide(SumValue, Person銷貨收入), 100)), 2, 1)
@@ -330,19 +330,19 @@ Public Class F008_損益表
                 MyCn.Open()
                 Dim od As New SqlClient.SqlCommand(strSQL, MyCn)
                 od.ExecuteNonQuery()
-                day_00 = od.ExecuteReader
-                Do While day_00.Read
+                SubjectReader = od.ExecuteReader
+                Do While SubjectReader.Read
                     i += 1
                     ProgressBar1.Value = i : System.Windows.Forms.Application.DoEvents()
-                    SumValue = 取得科目借貸加總("貸", NoNull(day_00.Item("AccountCode")), ToDataD1, ToDataD2)
+                    SumValue = 取得科目借貸加總("貸", NoNull(SubjectReader.Item("AccountCode")), ToDataD1, ToDataD2)
                     Amount5 = Decimal.Add(Amount5, SumValue)
                     If SumValue <> 0 Then
                         NewItem = 本期捐益表.NewRow
                         add_i += 1
                         NewItem("ItemNo") = add_i
                         NewItem("Title") = "04 營業外收入與費用"
-                        NewItem("AccountNo") = NoNull(day_00.Item("AccountCode"))
-                        NewItem("AccountTitel") = NoNull(day_00.Item("AccountTitle"))
+                        NewItem("AccountNo") = NoNull(SubjectReader.Item("AccountCode"))
+                        NewItem("AccountTitel") = NoNull(SubjectReader.Item("AccountTitle"))
                         NewItem("Amount2") = SumValue
                         本期捐益表.Rows.Add(NewItem)
                     End If
@@ -358,11 +358,11 @@ Public Class F008_損益表
                 MyCn.Open()
                 Dim od As New SqlClient.SqlCommand(strSQL, MyCn)
                 od.ExecuteNonQuery()
-                day_00 = od.ExecuteReader
-                Do While day_00.Read
+                SubjectReader = od.ExecuteReader
+                Do While SubjectReader.Read
                     i += 1
                     ProgressBar1.Value = i : System.Windows.Forms.Application.DoEvents()
-                    SumValue = 取得科目借貸加總("借", NoNull(day_00.Item("AccountCode")), ToDataD1, ToDataD2)
+                    SumValue = 取得科目借貸加總("借", NoNull(SubjectReader.Item("AccountCode")), ToDataD1, ToDataD2)
                     Borrow = Decimal.Add(Borrow, SumValue)
                     If SumValue <> 0 Then
                         NewItem = 本期捐益表.NewRow
@@ -370,8 +370,8 @@ Public Class F008_損益表
                         add_i += 1
                         NewItem("ItemNo") = add_i
                         NewItem("Title") = "04 營業外收入與費用"
-                        NewItem("AccountNo") = NoNull(day_00.Item("AccountCode"))
-                        NewItem("AccountTitel") = NoNull(day_00.Item("AccountTitle"))
+                        NewItem("AccountNo") = NoNull(SubjectReader.Item("AccountCode"))
+                        NewItem("AccountTitel") = NoNull(SubjectReader.Item("AccountTitle"))
                         NewItem("Amount1") = SumValue
                         本期捐益表.Rows.Add(NewItem)
                     End If
@@ -412,11 +412,11 @@ Public Class F008_損益表
                 MyCn.Open()
                 Dim od As New SqlClient.SqlCommand(strSQL, MyCn)
                 od.ExecuteNonQuery()
-                day_00 = od.ExecuteReader
-                Do While day_00.Read
+                SubjectReader = od.ExecuteReader
+                Do While SubjectReader.Read
                     i += 1
                     ProgressBar1.Value = i : System.Windows.Forms.Application.DoEvents()
-                    SumValue = 取得科目借貸加總("借", NoNull(day_00.Item("AccountCode")), ToDataD1, ToDataD2)
+                    SumValue = 取得科目借貸加總("借", NoNull(SubjectReader.Item("AccountCode")), ToDataD1, ToDataD2)
                     Borrow = Decimal.Add(Borrow, SumValue)
                     If SumValue <> 0 Then
                         NewItem = 本期捐益表.NewRow
@@ -424,8 +424,8 @@ Public Class F008_損益表
                         add_i += 1
                         NewItem("ItemNo") = add_i
                         NewItem("Title") = "05 所得稅費用"
-                        NewItem("AccountNo") = NoNull(day_00.Item("AccountCode"))
-                        NewItem("AccountTitel") = NoNull(day_00.Item("AccountTitle"))
+                        NewItem("AccountNo") = NoNull(SubjectReader.Item("AccountCode"))
+                        NewItem("AccountTitel") = NoNull(SubjectReader.Item("AccountTitle"))
                         NewItem("Amount1") = SumValue
                         本期捐益表.Rows.Add(NewItem)
                     End If
@@ -439,11 +439,11 @@ Public Class F008_損益表
                 MyCn.Open()
                 Dim od As New SqlClient.SqlCommand(SQL2, MyCn)
                 od.ExecuteNonQuery()
-                day_00 = od.ExecuteReader
-                Do While day_00.Read
+                SubjectReader = od.ExecuteReader
+                Do While SubjectReader.Read
                     i += 1
                     ProgressBar1.Value = i : System.Windows.Forms.Application.DoEvents()
-                    SumValue = 取得科目借貸加總("貸", NoNull(day_00.Item("AccountCode")), ToDataD1, ToDataD2)
+                    SumValue = 取得科目借貸加總("貸", NoNull(SubjectReader.Item("AccountCode")), ToDataD1, ToDataD2)
                     Amount5 = Decimal.Add(Amount5, SumValue)
                     If SumValue <> 0 Then
                         NewItem = 本期捐益表.NewRow
@@ -451,8 +451,8 @@ Public Class F008_損益表
                         add_i += 1
                         NewItem("ItemNo") = add_i
                         NewItem("Title") = "05 所得稅費用"
-                        NewItem("AccountNo") = NoNull(day_00.Item("AccountCode"))
-                        NewItem("AccountTitel") = NoNull(day_00.Item("AccountTitle"))
+                        NewItem("AccountNo") = NoNull(SubjectReader.Item("AccountCode"))
+                        NewItem("AccountTitel") = NoNull(SubjectReader.Item("AccountTitle"))
                         NewItem("Amount2") = SumValue
                         本期捐益表.Rows.Add(NewItem)
                     End If
@@ -511,17 +511,17 @@ Public Class F008_損益表
         Dim i As Integer
         Borrow = 0
         Dim SumValue As Decimal
-        Dim day_00 As SqlClient.SqlDataReader
+        Dim SubjectReader As SqlClient.SqlDataReader
         If SqlVerFlag Then
             Using MyCn As New SqlClient.SqlConnection(PrivomexSourceString)
                 MyCn.Open()
                 Dim od As New SqlClient.SqlCommand(strSQL, MyCn)
                 od.ExecuteNonQuery()
-                day_00 = od.ExecuteReader
-                Do While day_00.Read
+                SubjectReader = od.ExecuteReader
+                Do While SubjectReader.Read
                     i += 1
                     ProgressBar1.Value = i : System.Windows.Forms.Application.DoEvents()
-                    SumValue = 取得科目借貸加總("貸", NoNull(day_00.Item("AccountCode")), DataStar, DataEnd)
+                    SumValue = 取得科目借貸加總("貸", NoNull(SubjectReader.Item("AccountCode")), DataStar, DataEnd)
                     Borrow = Decimal.Add(Borrow, SumValue)
                     If SumValue <> 0 Then
                         Dim NewItem As DataRow = workTable.NewRow
@@ -529,8 +529,8 @@ Public Class F008_損益表
                         add_i += 1
                         NewItem("ItemNo") = add_i
                         NewItem("Title") = "01 營業收入"
-                        NewItem("AccountNo") = NoNull(day_00.Item("AccountCode"))
-                        NewItem("AccountTitel") = NoNull(day_00.Item("AccountTitle"))
+                        NewItem("AccountNo") = NoNull(SubjectReader.Item("AccountCode"))
+                        NewItem("AccountTitel") = NoNull(SubjectReader.Item("AccountTitle"))
                         NewItem("Amount2") = SumValue
                         If Person銷貨收入 <> 0 Then
                             NewItem("Per_Cent") = RoundA(Convert.ToDouble(Decimal.Multiply(Decimal.Divide(SumValue, Person銷貨收入), 100)), 2, 1)
@@ -548,11 +548,11 @@ Public Class F008_損益表
                 MyCn.Open()
                 Dim od As New SqlClient.SqlCommand(strSQL, MyCn)
                 od.ExecuteNonQuery()
-                day_00 = od.ExecuteReader
-                Do While day_00.Read
+                SubjectReader = od.ExecuteReader
+                Do While SubjectReader.Read
                     i += 1
                     ProgressBar1.Value = i : System.Windows.Forms.Application.DoEvents()
-                    SumValue = 取得科目借貸加總("借", NoNull(day_00.Item("AccountCode").ToString), DataStar, DataEnd)
+                    SumValue = 取得科目借貸加總("借", NoNull(SubjectReader.Item("AccountCode").ToString), DataStar, DataEnd)
                     Borrow2 = Decimal.Add(Borrow2, SumValue)
                     If SumValue <> 0 Then
                         Dim NewItem As DataRow = workTable.NewRow
@@ -560,9 +560,9 @@ Public Class F008_損益表
                         add_i += 1
                         NewItem("ItemNo") = add_i
                         NewItem("Title") = "01 營業收入"
-                        NewItem("AccountNo") = NoNull(day_00.Item("AccountCode"))
+                        NewItem("AccountNo") = NoNull(SubjectReader.Item("AccountCode"))
                         ' The "減: " prefix marks the debit-side deduction lines under revenue.
-                        NewItem("AccountTitel") = "減: " + NoNull(day_00.Item("AccountTitle"))
+                        NewItem("AccountTitel") = "減: " + NoNull(SubjectReader.Item("AccountTitle"))
                         NewItem("Amount1") = SumValue
                         If Person銷貨收入 <> 0 Then
                             NewItem("Per_Cent") = RoundA(Convert.ToDouble(Decimal.Multiply(Decimal.Divide(SumValue, Person銷貨收入), 100)), 2, 1)
