@@ -30,7 +30,7 @@ Public Class F007_分類帳報表
         Dim ItemNo As Integer
         '計算起始年月
         Dim BeginYear As String
-        Dim AccCounter As Boolean
+        Dim HasEntries As Boolean
         Dim SubjectCoden, TSQL As String
         Dim DateAbove As Date
         Dim DateBelow As Date
@@ -140,10 +140,10 @@ Public Class F007_分類帳報表
                         SqlCom.ExecuteNonQuery()
                         Dim SqlReaDR As SqlClient.SqlDataReader = SqlCom.ExecuteReader
                         SubjectCoden = ""
-                        AccCounter = False
+                        HasEntries = False
                         Do While SqlReaDR.Read
                             System.Windows.Forms.Application.DoEvents()
-                            AccCounter = True
+                            HasEntries = True
                             ' The first entry of each new subject code gets an opening row ("期初")
                             ' that shows the balance carried so far.
                             If SubjectCoden <> NoNull(SqlReaDR.Item("SubjectCode")) Then
@@ -208,7 +208,7 @@ Public Class F007_分類帳報表
                         Loop
                         ' An account with no entries in the range still shows an opening row, but
                         ' only when its balance is not zero.
-                        If Not AccCounter Then
+                        If Not HasEntries Then
                             If LLender <> 0 Then
                                 SubjectCoden = NoNull(SqlMDRea.Item("AccountCode"))
                                 Dim rowx As DataRow = APJDT.NewRow
@@ -236,7 +236,7 @@ Public Class F007_分類帳報表
                             row3("T餘額") = TotalLender - TotalBorrow
                         End If
                         ' The total row follows the entries of an account that had any in the range.
-                        If AccCounter Then APJDT.Rows.Add(row3)
+                        If HasEntries Then APJDT.Rows.Add(row3)
                         LBorrow += TotalBorrow
                         LLenderSum += TotalLender
                         System.Windows.Forms.Application.DoEvents()

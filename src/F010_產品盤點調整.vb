@@ -500,17 +500,17 @@ Public Class F010_產品盤點調整
         If BeforeEndEdit() Then
             Validate() '結束輸入才呼叫 bindingContext.
             If SqlVerFlag Then
-                Dim TempCommand As Object
-                Dim TempDetailCommand As Object
-                TempCommand = New SqlClient.SqlCommandBuilder(MainDa)
-                TempDetailCommand = New SqlClient.SqlCommandBuilder(DetilAd)
-                MainDa.UpdateCommand = TempCommand.GetUpdateCommand(True)
-                MainDa.InsertCommand = TempCommand.GetInsertCommand(True)
-                MainDa.DeleteCommand = TempCommand.GetDeleteCommand(True)
-                TempDetailCommand = New SqlClient.SqlCommandBuilder(DetilAd)
-                DetilAd.UpdateCommand = TempDetailCommand.GetUpdateCommand(True)
-                DetilAd.InsertCommand = TempDetailCommand.GetInsertCommand(True)
-                DetilAd.DeleteCommand = TempDetailCommand.GetDeleteCommand(True)
+                Dim MainCB As Object
+                Dim DetilCB As Object
+                MainCB = New SqlClient.SqlCommandBuilder(MainDa)
+                DetilCB = New SqlClient.SqlCommandBuilder(DetilAd)
+                MainDa.UpdateCommand = MainCB.GetUpdateCommand(True)
+                MainDa.InsertCommand = MainCB.GetInsertCommand(True)
+                MainDa.DeleteCommand = MainCB.GetDeleteCommand(True)
+                DetilCB = New SqlClient.SqlCommandBuilder(DetilAd)
+                DetilAd.UpdateCommand = DetilCB.GetUpdateCommand(True)
+                DetilAd.InsertCommand = DetilCB.GetInsertCommand(True)
+                DetilAd.DeleteCommand = DetilCB.GetDeleteCommand(True)
                 Dim MyTrans As System.Data.SqlClient.SqlTransaction
                 MyTrans = TelverelConn.BeginTransaction(IsolationLevel.ReadCommitted)
                 MainDa.UpdateCommand.Transaction = MyTrans
@@ -564,17 +564,17 @@ Public Class F010_產品盤點調整
                     Ds.EnforceConstraints = True
                 End Try
             Else
-                Dim TempCommand As Object
-                Dim TempDetailCommand As Object
-                TempCommand = New OleDb.OleDbCommandBuilder(MainOledbDa)
-                TempDetailCommand = New OleDb.OleDbCommandBuilder(DetilOledbAd)
-                MainOledbDa.UpdateCommand = TempCommand.GetUpdateCommand(True)
-                MainOledbDa.InsertCommand = TempCommand.GetInsertCommand(True)
-                MainOledbDa.DeleteCommand = TempCommand.GetDeleteCommand(True)
-                TempDetailCommand = New OleDb.OleDbCommandBuilder(DetilOledbAd)
-                DetilOledbAd.UpdateCommand = TempDetailCommand.GetUpdateCommand(True)
-                DetilOledbAd.InsertCommand = TempDetailCommand.GetInsertCommand(True)
-                DetilOledbAd.DeleteCommand = TempDetailCommand.GetDeleteCommand(True)
+                Dim MainCB As Object
+                Dim DetilCB As Object
+                MainCB = New OleDb.OleDbCommandBuilder(MainOledbDa)
+                DetilCB = New OleDb.OleDbCommandBuilder(DetilOledbAd)
+                MainOledbDa.UpdateCommand = MainCB.GetUpdateCommand(True)
+                MainOledbDa.InsertCommand = MainCB.GetInsertCommand(True)
+                MainOledbDa.DeleteCommand = MainCB.GetDeleteCommand(True)
+                DetilCB = New OleDb.OleDbCommandBuilder(DetilOledbAd)
+                DetilOledbAd.UpdateCommand = DetilCB.GetUpdateCommand(True)
+                DetilOledbAd.InsertCommand = DetilCB.GetInsertCommand(True)
+                DetilOledbAd.DeleteCommand = DetilCB.GetDeleteCommand(True)
                 Dim MyTrans As System.Data.OleDb.OleDbTransaction
                 MyTrans = OledbConn.BeginTransaction(IsolationLevel.ReadCommitted)
                 MainOledbDa.UpdateCommand.Transaction = MyTrans
