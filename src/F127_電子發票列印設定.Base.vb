@@ -28,9 +28,9 @@ Partial Public Class F127_電子發票列印設定
         Button2.Visible = (FStatus = "1" Or FStatus = "2")
 
     End Sub
-    Private Sub F096_物料基資_FormClosed(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosedEventArgs)
+    Private Sub F127_電子發票列印設定_FormClosed(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosedEventArgs)
     End Sub
-    Private Sub frmBase_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub F127_電子發票列印設定_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Me.WindowState = FormWindowState.Maximized
         ' Status "0" is view mode; it must be set before SetButtons, which reads it.
         MyTableStatus = "0"
@@ -258,7 +258,7 @@ Partial Public Class F127_電子發票列印設定
             Me.SetButtons()
         End Set
     End Property
-    Public Property StartFlage() As Boolean  '做為啟動控管用,如在frmBase_Load,初設值設為False.
+    Public Property StartFlage() As Boolean  '做為啟動控管用,如在F127_電子發票列印設定_Load,初設值設為False.
         '在所有屬性設定完後,再設為true
         Get
             Return (Me.FStartFlage)

@@ -172,7 +172,7 @@ Partial Public Class F127_電子發票列印設定
         mbMoving = False
     End Sub
 
-    Private Sub F057_支票樣式設定_Resize(sender As Object, e As EventArgs) Handles Me.Resize
+    Private Sub F127_電子發票列印設定_Resize(sender As Object, e As EventArgs) Handles Me.Resize
         Try
 
             With picDst2

@@ -416,7 +416,7 @@ Partial Public Class F127_電子發票列印設定
         End If
     End Sub
 
-    Private Sub fmBase_FormClosing(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
+    Private Sub F127_電子發票列印設定_FormClosing(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         ' Layout settings are assigned before the prompt, so they are kept even if the close is
         ' cancelled.
         My.Settings.PD_SplitterDistance = SplitContainer1.SplitterDistance
