@@ -68,11 +68,11 @@ Partial Public Class F127_電子發票列印設定
         End If
     End Sub
 
-    Private Sub TextBox2_TextChanged_1(sender As Object, e As EventArgs) Handles TextCapitalizationFontBold.TextChanged
+    Private Sub TextCapitalizationFontBold_TextChanged(sender As Object, e As EventArgs) Handles TextCapitalizationFontBold.TextChanged
 
     End Sub
 
-    Private Sub Label18_MouseDown(sender As Object, e As MouseEventArgs) Handles LabAmount.MouseDown, LabCapitalization.MouseDown, LabYear.MouseDown, LabDay.MouseDown, LabMonth.MouseDown, LabTitle.MouseDown
+    Private Sub PreviewLabel_MouseDown(sender As Object, e As MouseEventArgs) Handles LabAmount.MouseDown, LabCapitalization.MouseDown, LabYear.MouseDown, LabDay.MouseDown, LabMonth.MouseDown, LabTitle.MouseDown
         ' Dragging is allowed only while a record is being edited or added.
         If Not beEdit And Not beAddNew Then Exit Sub
 
@@ -125,7 +125,7 @@ Partial Public Class F127_電子發票列印設定
 
     End Sub
 
-    Private Sub Label18_MouseMove(sender As Object, e As MouseEventArgs) Handles LabAmount.MouseMove, LabCapitalization.MouseMove, LabYear.MouseMove, LabDay.MouseMove, LabMonth.MouseMove, LabTitle.MouseMove
+    Private Sub PreviewLabel_MouseMove(sender As Object, e As MouseEventArgs) Handles LabAmount.MouseMove, LabCapitalization.MouseMove, LabYear.MouseMove, LabDay.MouseMove, LabMonth.MouseMove, LabTitle.MouseMove
         Dim mMovX As Single
         Dim mMovY As Single
         If Not beEdit And Not beAddNew Then Exit Sub
@@ -161,7 +161,7 @@ Partial Public Class F127_電子發票列印設定
         End If
     End Sub
 
-    Private Sub Label18_MouseUp(sender As Object, e As MouseEventArgs) Handles LabAmount.MouseUp, LabCapitalization.MouseUp, LabYear.MouseUp, LabDay.MouseUp, LabMonth.MouseUp, LabTitle.MouseUp
+    Private Sub PreviewLabel_MouseUp(sender As Object, e As MouseEventArgs) Handles LabAmount.MouseUp, LabCapitalization.MouseUp, LabYear.MouseUp, LabDay.MouseUp, LabMonth.MouseUp, LabTitle.MouseUp
         If Not beEdit And Not beAddNew Then Exit Sub
 
         ' The ghost's final pixel position becomes the label's. The NumericUpDowns already hold it

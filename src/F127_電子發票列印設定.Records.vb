@@ -110,7 +110,7 @@ Partial Public Class F127_電子發票列印設定
     End Sub
 
 
-    Private Sub bnCancelEdit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bnSave.Click
+    Private Sub bnSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bnSave.Click
         If BeforeEndEdit() Then
             ToSave2()
         End If
