@@ -6,13 +6,13 @@ Public Class F004_新增留言
     Private Sub F004_新增留言_Load(sender As System.Object, e As System.EventArgs) Handles Me.Load
         ' Departments load first because the staff list is filtered by ComboBox1.Text.
         M001_StarModule.載入部門清單(ComboBox1)
-        M001_StarModule.載入員工資料(lstAll, ComboBox1.Text.ToString)
+        M001_StarModule.載入員工資料(lstAll, ComboBox1.Text)
     End Sub
 #End Region
 
 #Region "按下comboBox1准備備切換"
     Private Sub ComboBox1_Click(sender As Object, e As System.EventArgs) Handles ComboBox1.Click
-        M001_StarModule.載入員工資料(lstAll, ComboBox1.Text.ToString)
+        M001_StarModule.載入員工資料(lstAll, ComboBox1.Text)
         ' Names already on the right stay off the left, so no one is added twice.
         For Each Chosen As Object In Me.lstSelected.Items
             Me.lstAll.Items.Remove(Chosen)
@@ -22,7 +22,7 @@ Public Class F004_新增留言
 
 #Region "部門下拉式選單選擇變更後"
     Private Sub ComboBox1_SelectedIndexChanged(sender As System.Object, e As System.EventArgs) Handles ComboBox1.SelectedIndexChanged
-        M001_StarModule.載入員工資料(lstAll, ComboBox1.Text.ToString)
+        M001_StarModule.載入員工資料(lstAll, ComboBox1.Text)
         For Each Chosen As Object In Me.lstSelected.Items
             Me.lstAll.Items.Remove(Chosen)
         Next
@@ -31,9 +31,9 @@ Public Class F004_新增留言
 
 #Region "從部門資料庫中選擇  加入人員到右邊清單-單筆"
     Private Sub Button1_Click(sender As System.Object, e As System.EventArgs) Handles Button1.Click
-        Dim opolA As Integer
-        Dim CopD As Integer
-        Dim moollA As Boolean
+        Dim leftIndex As Integer
+        Dim rightIndex As Integer
+        Dim nameChosen As Boolean
 
 
         If Me.lstAll.Items.Count = 0 Then
@@ -42,10 +42,10 @@ Public Class F004_新增留言
 
             Me.Button5.Enabled = True
 
-            moollA = (Me.lstAll.Text <> "")
-            If moollA Then
-                CopD = Me.lstSelected.Items.Add(Me.lstAll.Text)
-                opolA = Me.lstAll.SelectedIndex
+            nameChosen = (Me.lstAll.Text <> "")
+            If nameChosen Then
+                rightIndex = Me.lstSelected.Items.Add(Me.lstAll.Text)
+                leftIndex = Me.lstAll.SelectedIndex
                 Me.lstAll.Items.Remove(Me.lstAll.Items(Me.lstAll.SelectedIndex).ToString)
                 Me.lstAll.Refresh()
 
@@ -55,10 +55,10 @@ Public Class F004_新增留言
                 ' Keeps the highlight at the same position. With 5 names, removing index 4 leaves
                 ' 4, so index 3 is selected.
                 If (Me.lstAll.Items.Count > 0) Then
-                    If (opolA > (Me.lstAll.Items.Count - 1)) Then
-                        Me.lstAll.SelectedIndex = (opolA - 1)
+                    If (leftIndex > (Me.lstAll.Items.Count - 1)) Then
+                        Me.lstAll.SelectedIndex = (leftIndex - 1)
                     Else
-                        Me.lstAll.SelectedIndex = opolA
+                        Me.lstAll.SelectedIndex = leftIndex
                     End If
                 End If
 
@@ -69,7 +69,7 @@ Public Class F004_新增留言
                 Else
                     Me.Button5.Enabled = False
                 End If
-                Me.lstSelected.SelectedIndex = CopD
+                Me.lstSelected.SelectedIndex = rightIndex
 
             Else
                 MsgBox(My.Resources.請選擇要加入的姓名)
@@ -179,17 +179,17 @@ Public Class F004_新增留言
             ' recipients stay, and the form stays open.
             On Error GoTo ErrOne
 
-            Dim str0001 As String
-            Dim int001 As Integer
-            Dim Chk001 As Integer
+            Dim SQLString As String
+            Dim receiverIndex As Integer
+            Dim receipt As Integer
 
 
-            For int001 = 0 To Me.lstSelected.Items.Count - 1
+            For receiverIndex = 0 To Me.lstSelected.Items.Count - 1
 
                 If (Me.CheckBox1.Checked) Then
-                    Chk001 = 1
+                    receipt = 1
                 Else
-                    Chk001 = 0
+                    receipt = 0
                 End If
 
                 ' SqlVerFlag picks the date syntax: CONVERT with style 101 in this branch, a value
@@ -197,14 +197,14 @@ Public Class F004_新增留言
                 If M001_StarModule.SqlVerFlag Then
                     ' Doubling single quotes keeps names and text that contain an apostrophe
                     ' inside the literal, so it's becomes it''s.
-                    str0001 = "INSERT INTO " & "D024_Immediate_Communication" & " (Sender,Receiver,Message,SenderDate,receipt ) VALUES (  '" & Replace(UserName, "'", "''") & "' , " & " '" & Replace(CStr(Me.lstSelected.Items(int001)), "'", "''") & "' , " & " '" & Replace(Me.TextBox1.Text, "'", "''") & "' , " & " CONVERT(DATETIME,'" & Format(Now, "yyyy/MM/dd HH:mm:ss") & "',101) " & "," & Chk001 & ") "
+                    SQLString = "INSERT INTO " & "D024_Immediate_Communication" & " (Sender,Receiver,Message,SenderDate,receipt ) VALUES (  '" & Replace(UserName, "'", "''") & "' , " & " '" & Replace(CStr(Me.lstSelected.Items(receiverIndex)), "'", "''") & "' , " & " '" & Replace(Me.TextBox1.Text, "'", "''") & "' , " & " CONVERT(DATETIME,'" & Format(Now, "yyyy/MM/dd HH:mm:ss") & "',101) " & "," & receipt & ") "
 
                 Else
-                    str0001 = "INSERT INTO " & "D024_Immediate_Communication" & " (Sender,Receiver,Message,SenderDate,receipt) VALUES (  '" & Replace(UserName, "'", "''") & "' , " & " '" & Replace(CStr(Me.lstSelected.Items(int001)), "'", "''") & "' , " & " '" & Replace(Me.TextBox1.Text, "'", "''") & "' , " & "#" & Format(Now, "yyyy/MM/dd HH:mm:ss") & "# , " & Chk001 & ") "
+                    SQLString = "INSERT INTO " & "D024_Immediate_Communication" & " (Sender,Receiver,Message,SenderDate,receipt) VALUES (  '" & Replace(UserName, "'", "''") & "' , " & " '" & Replace(CStr(Me.lstSelected.Items(receiverIndex)), "'", "''") & "' , " & " '" & Replace(Me.TextBox1.Text, "'", "''") & "' , " & "#" & Format(Now, "yyyy/MM/dd HH:mm:ss") & "# , " & receipt & ") "
                 End If
 
                 ' Only a raised error stops the loop; the returned value does not change the flow.
-                If SqlCommandFun(str0001) Then
+                If SqlCommandFun(SQLString) Then
 
                 End If
             Next
