@@ -112,7 +112,7 @@ Public Class F025_歷史訊息
 
     ' The combo text is matched against the same resource strings as the headers, so items must
     ' use the current UI language; any other text, empty included, sorts by Sender.
-    Select Case ComboBox1.Text.ToString
+    Select Case ComboBox1.Text
       Case My.Resources.留言時間
         SortString = " Order By SenderDate"
       Case My.Resources.閱讀時間
@@ -198,8 +198,7 @@ Public Class F025_歷史訊息
         CmdText = "Delete FROM D024_Immediate_Communication WHERE Receiver ='" + Replace(UserName, "'", "''") + "' AND Reada=1 "
       End If
       ' The grid is queried again whether or not the delete reports success.
-      Dim Res = SqlCommandFun(CmdText)
-      If Res Then MsgBox(My.Resources.清除完畢)
+      If SqlCommandFun(CmdText) Then MsgBox(My.Resources.清除完畢)
       查詢()
     Catch ex As Exception
       MsgBox(Err.Description)
