@@ -23,7 +23,7 @@ Public Class F083_應收帳款查詢
         Me.Close()
     End Sub
 
-    Private Sub F083A_應收帳款查詢_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
+    Private Sub F083_應收帳款查詢_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
 
         載入單一欄位清單(CombCompanyNo, "CompanyAccount", "CompanyNo")
         ' The pickers show only year and month, because the query works by billing month.
