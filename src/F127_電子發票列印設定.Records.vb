@@ -496,10 +496,8 @@ Partial Public Class F127_電子發票列印設定
     End Sub
 
     Private Sub BnDelete_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bnDelete.Click
-        Dim yn As Integer
         If BeforeDelete() Then
-            yn = MsgBox("確定刪除這筆資料嗎", MsgBoxStyle.YesNo)
-            If yn = MsgBoxResult.Yes Then
+            If MsgBox("確定刪除這筆資料嗎", MsgBoxStyle.YesNo) = MsgBoxResult.Yes Then
                 ' The list reloads only when DeleteData returns True.
                 If DeleteData() Then
                     LoadData()
@@ -511,9 +509,7 @@ Partial Public Class F127_電子發票列印設定
 
 
     Private Sub bnExit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bnExit.Click
-        Dim Btn As MsgBoxResult
-        Btn = MsgBox("離開嗎", MsgBoxStyle.YesNo, "詢問")
-        If Btn = MsgBoxResult.Yes Then
+        If MsgBox("離開嗎", MsgBoxStyle.YesNo, "詢問") = MsgBoxResult.Yes Then
             Me.Close()
         End If
     End Sub
