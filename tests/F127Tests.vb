@@ -16,7 +16,7 @@ Public Class F127Tests
                             "('CL00000002', '乙', 10, 5, 'DejaVu Sans', 14, 1, 20, 40, 0, 12, 30, 60, 'a')")
     End Sub
 
-''' <summary>
+    ''' <summary>
     ''' Shows a new form and drives it; one left adding or editing is cancelled before it closes
     ''' (under Mono a box raised while a form closes is not answered).
     ''' </summary>
