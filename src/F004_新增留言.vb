@@ -12,8 +12,15 @@ Public Class F004_新增留言
 
 #Region "按下comboBox1准備備切換"
     Private Sub ComboBox1_Click(sender As Object, e As System.EventArgs) Handles ComboBox1.Click
+        載入部門員工()
+    End Sub
+
+    ''' <summary>
+    ''' Lists the department's employees on the left. Names already on the right stay off the left,
+    ''' so no one is added twice.
+    ''' </summary>
+    Private Sub 載入部門員工()
         M001_StarModule.載入員工資料(lstAll, ComboBox1.Text)
-        ' Names already on the right stay off the left, so no one is added twice.
         For Each Chosen As Object In Me.lstSelected.Items
             Me.lstAll.Items.Remove(Chosen)
         Next
@@ -22,10 +29,7 @@ Public Class F004_新增留言
 
 #Region "部門下拉式選單選擇變更後"
     Private Sub ComboBox1_SelectedIndexChanged(sender As System.Object, e As System.EventArgs) Handles ComboBox1.SelectedIndexChanged
-        M001_StarModule.載入員工資料(lstAll, ComboBox1.Text)
-        For Each Chosen As Object In Me.lstSelected.Items
-            Me.lstAll.Items.Remove(Chosen)
-        Next
+        載入部門員工()
     End Sub
 #End Region
 
