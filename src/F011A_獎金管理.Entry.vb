@@ -381,6 +381,18 @@ Partial Public Class F011A_獎金管理
         If Me.DGDetails.Rows(CountIndex).Cells("員工姓名").Value Is Nothing Then Exit Sub
         Me.填入獎金規則(Me.DGDetails.Rows(CountIndex).Cells("員工姓名").Value.ToString, Val(Me.DGDetails.Rows(CountIndex).Cells("業績").Value.ToString), CountIndex)
     End Sub
+
+    ''' <summary>With no rule for the sales, line NowRowIndex's method is 不詳 and its figures are zero.</summary>
+    Private Sub 清除獎金(ByVal NowRowIndex As Integer)
+        With Me.DGDetails
+            .Rows(NowRowIndex).Cells("計價方式").Value = "不詳"
+            .Rows(NowRowIndex).Cells("比率").Value = 0
+            .Rows(NowRowIndex).Cells("提撥金額").Value = 0
+            .Rows(NowRowIndex).Cells("業績獎金").Value = 0
+            .Rows(NowRowIndex).Cells("團體獎金").Value = 0
+        End With
+    End Sub
+
     ''' <summary>
     ''' Looks up the bonus rule whose amount range holds this employee's sales, then fills the
     ''' method, rate, contribution, personal bonus and group bonus for one grid row.
@@ -427,13 +439,7 @@ Partial Public Class F011A_獎金管理
                             .Rows(NowRowIndex).Cells("團體獎金").Value = Val(.Rows(NowRowIndex).Cells("提撥金額").Value) * ((100 - Val(NoNull(rs("提撥比率")))) / 100)
                         End With
                     Else
-                        With Me.DGDetails
-                            .Rows(NowRowIndex).Cells("計價方式").Value = "不詳"
-                            .Rows(NowRowIndex).Cells("比率").Value = 0
-                            .Rows(NowRowIndex).Cells("提撥金額").Value = 0
-                            .Rows(NowRowIndex).Cells("業績獎金").Value = 0
-                            .Rows(NowRowIndex).Cells("團體獎金").Value = 0
-                        End With
+                        清除獎金(NowRowIndex)
                     End If
                     MyC.Close()
                     rs = Nothing
@@ -463,13 +469,7 @@ Partial Public Class F011A_獎金管理
                             .Rows(NowRowIndex).Cells("團體獎金").Value = Val(.Rows(NowRowIndex).Cells("提撥金額").Value) * ((100 - Val(NoNull(rs("提撥比率")))) / 100)
                         End With
                     Else
-                        With Me.DGDetails
-                            .Rows(NowRowIndex).Cells("計價方式").Value = "不詳"
-                            .Rows(NowRowIndex).Cells("比率").Value = 0
-                            .Rows(NowRowIndex).Cells("提撥金額").Value = 0
-                            .Rows(NowRowIndex).Cells("業績獎金").Value = 0
-                            .Rows(NowRowIndex).Cells("團體獎金").Value = 0
-                        End With
+                        清除獎金(NowRowIndex)
 
                     End If
                     OneC.Close()
