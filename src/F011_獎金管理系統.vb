@@ -456,6 +456,21 @@ Public Class F011_獎金管理系統
         填入獎金規則(Me.DGDetails.Rows(CountIndex).Cells("員工姓名").Value.ToString, Val(Me.DGDetails.Rows(CountIndex).Cells("業績").Value.ToString), CountIndex)
     End Sub
 
+    ''' <summary>Line CountIndex takes the method, the figure and the bonuses of the rule that reader is on.</summary>
+    Private Sub 填入規則列(ByVal reader As IDataRecord, ByVal CountIndex As Integer)
+        With Me.DGDetails
+            .Rows(CountIndex).Cells("計價方式").Value = NoNull(reader.Item("提撥方式"))
+            .Rows(CountIndex).Cells("比率").Value = NoNull(reader.Item("總金額或比率"))
+            Select Case NoNull(reader.Item("提撥方式"))
+                Case "比例提撥", "比率提撥"
+                    .Rows(CountIndex).Cells("提撥金額").Value = (Val(.Rows(CountIndex).Cells("業績").Value)) * (Val(NoNull(reader.Item("總金額或比率"))) / 100)
+                Case Else
+                    .Rows(CountIndex).Cells("提撥金額").Value = Val(NoNull(reader.Item("總金額或比率")))
+            End Select
+            .Rows(CountIndex).Cells("業績獎金").Value = (Val(.Rows(CountIndex).Cells("提撥金額").Value)) * (Val(NoNull(reader.Item("提撥比率"))) / 100)
+        End With
+    End Sub
+
     Public Sub 填入獎金規則(ByVal Pn As String, ByVal Tsum As Decimal, ByVal CountIndex As Integer)
 
         If Tsum = 0 Or Pn = "" Then
@@ -471,17 +486,7 @@ Public Class F011_獎金管理系統
                     cmd.ExecuteNonQuery()
                     Dim reader As SqlClient.SqlDataReader = cmd.ExecuteReader
                     If reader.Read Then
-                        With Me.DGDetails
-                            .Rows(CountIndex).Cells("計價方式").Value = NoNull(reader.Item("提撥方式"))
-                            .Rows(CountIndex).Cells("比率").Value = NoNull(reader.Item("總金額或比率"))
-                            Select Case NoNull(reader.Item("提撥方式"))
-                                Case "比例提撥", "比率提撥"
-                                    .Rows(CountIndex).Cells("提撥金額").Value = (Val(.Rows(CountIndex).Cells("業績").Value)) * (Val(NoNull(reader.Item("總金額或比率"))) / 100)
-                                Case Else
-                                    .Rows(CountIndex).Cells("提撥金額").Value = Val(NoNull(reader.Item("總金額或比率")))
-                            End Select
-                            .Rows(CountIndex).Cells("業績獎金").Value = (Val(.Rows(CountIndex).Cells("提撥金額").Value)) * (Val(NoNull(reader.Item("提撥比率"))) / 100)
-                        End With
+                        填入規則列(reader, CountIndex)
                     End If
                     Conn.Close()
                     reader = Nothing
@@ -495,17 +500,7 @@ Public Class F011_獎金管理系統
                     Dim cmd As New OleDb.OleDbCommand(StrSql, Conn)
                     Dim reader As OleDbDataReader = cmd.ExecuteReader
                     If reader.Read Then
-                        With Me.DGDetails
-                            .Rows(CountIndex).Cells("計價方式").Value = NoNull(reader.Item("提撥方式"))
-                            .Rows(CountIndex).Cells("比率").Value = NoNull(reader.Item("總金額或比率"))
-                            Select Case NoNull(reader.Item("提撥方式"))
-                                Case "比例提撥", "比率提撥"
-                                    .Rows(CountIndex).Cells("提撥金額").Value = (Val(.Rows(CountIndex).Cells("業績").Value)) * (Val(NoNull(reader.Item("總金額或比率"))) / 100)
-                                Case Else
-                                    .Rows(CountIndex).Cells("提撥金額").Value = Val(NoNull(reader.Item("總金額或比率")))
-                            End Select
-                            .Rows(CountIndex).Cells("業績獎金").Value = (Val(.Rows(CountIndex).Cells("提撥金額").Value)) * (Val(NoNull(reader.Item("提撥比率"))) / 100)
-                        End With
+                        填入規則列(reader, CountIndex)
                     End If
                     Conn.Close()
                     reader = Nothing
