@@ -402,6 +402,19 @@ Public Class frmBase
 
     End Sub
 
+    ''' <summary>
+    ''' The value that mCmd returns on MyConnection, which is opened for it and closed again, also
+    ''' when the command throws.
+    ''' </summary>
+    Private Function 查詢單值(ByVal mCmd As SqlClient.SqlCommand) As Object
+        MyConnection.Open()
+        Try
+            Return mCmd.ExecuteScalar
+        Finally
+            MyConnection.Close()
+        End Try
+    End Function
+
     Private Sub bnFirst_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles bnFirst.Click
 
 
@@ -420,14 +433,9 @@ Public Class frmBase
 
             ' MyConnection must be assigned and closed before any move button is used. Open throws
             ' on a connection that is already open.
-            MyConnection.Open()
-            Try
-                ' On an empty table MIN returns DBNull, and DBNull.ToString gives "". The check
-                ' below then treats it as no record.
-                mId = mCmd.ExecuteScalar.ToString
-            Finally
-                MyConnection.Close()
-            End Try
+            ' On an empty table MIN returns DBNull, and DBNull.ToString gives "". The check
+            ' below then treats it as no record.
+            mId = 查詢單值(mCmd).ToString
 
             ' In VB a string compared with Nothing is compared as "", so an empty result leaves
             ' the current record shown.
@@ -465,14 +473,9 @@ Public Class frmBase
             mCmd.Connection = MyConnection
             mCmd.Parameters.AddWithValue("@ID", If(MyID, ""))
 
-            MyConnection.Open()
-            Try
-                ' ExecuteScalar returns Nothing when no row matches, so the first record stays in
-                ' place.
-                mId = mCmd.ExecuteScalar
-            Finally
-                MyConnection.Close()
-            End Try
+            ' ExecuteScalar returns Nothing when no row matches, so the first record stays in
+            ' place.
+            mId = 查詢單值(mCmd)
 
             If mId <> Nothing Then
 
@@ -510,12 +513,7 @@ Public Class frmBase
                 mCmd.Connection = MyConnection
                 mCmd.Parameters.AddWithValue("@ID", MyID)
 
-                MyConnection.Open()
-                Try
-                    mId = mCmd.ExecuteScalar
-                Finally
-                    MyConnection.Close()
-                End Try
+                mId = 查詢單值(mCmd)
 
                 If mId <> Nothing Then
 
@@ -549,12 +547,7 @@ Public Class frmBase
             mCmd.CommandText = mSQL
             mCmd.Connection = MyConnection
 
-            MyConnection.Open()
-            Try
-                mId = mCmd.ExecuteScalar.ToString
-            Finally
-                MyConnection.Close()
-            End Try
+            mId = 查詢單值(mCmd).ToString
 
             If mId <> Nothing Then
 
@@ -602,12 +595,7 @@ Public Class frmBase
             mCmd.Connection = MyConnection
             mCmd.Parameters.AddWithValue("@ID", SearchTextBox.Text)
 
-            MyConnection.Open()
-            Try
-                mId = mCmd.ExecuteScalar
-            Finally
-                MyConnection.Close()
-            End Try
+            mId = 查詢單值(mCmd)
 
             If mId <> Nothing Then
 
